@@ -1,0 +1,173 @@
+Partial Class frmPassCacheCustomize
+	Inherits System.Windows.Forms.Form
+
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	Friend WithEvents btnSave As System.Windows.Forms.Button
+	Friend WithEvents btnCancel As System.Windows.Forms.Button
+	Friend WithEvents cbShowPassword As System.Windows.Forms.CheckBox
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents txtDefaultLogin As System.Windows.Forms.TextBox
+	Friend WithEvents txtDefaultEmail As System.Windows.Forms.TextBox
+	Friend WithEvents txtDefaultName As System.Windows.Forms.TextBox
+	Friend WithEvents statBar As System.Windows.Forms.StatusBar
+	Friend WithEvents sbPanel1 As System.Windows.Forms.StatusBarPanel
+	Friend WithEvents btnClose As System.Windows.Forms.Button
+	Friend WithEvents hpCategory As System.Windows.Forms.HelpProvider
+	'NOTE: The following placeholder declaration is required by the Windows Form Designer
+	'Do not delete or move it.
+	Private components As System.ComponentModel.IContainer
+
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<DebuggerStepThrough()> Private Sub InitializeComponent()
+		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmPassCacheCustomize))
+		Me.btnSave = New System.Windows.Forms.Button()
+		Me.btnCancel = New System.Windows.Forms.Button()
+		Me.cbShowPassword = New System.Windows.Forms.CheckBox()
+		Me.txtDefaultLogin = New System.Windows.Forms.TextBox()
+		Me.Label1 = New System.Windows.Forms.Label()
+		Me.Label2 = New System.Windows.Forms.Label()
+		Me.Label3 = New System.Windows.Forms.Label()
+		Me.txtDefaultName = New System.Windows.Forms.TextBox()
+		Me.txtDefaultEmail = New System.Windows.Forms.TextBox()
+		Me.statBar = New System.Windows.Forms.StatusBar()
+		Me.sbPanel1 = New System.Windows.Forms.StatusBarPanel()
+		Me.btnClose = New System.Windows.Forms.Button()
+		Me.hpCategory = New System.Windows.Forms.HelpProvider()
+		CType(Me.sbPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'btnSave
+		'
+		Me.btnSave.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.btnSave.Location = New System.Drawing.Point(103, 150)
+		Me.btnSave.Name = "btnSave"
+		Me.btnSave.TabIndex = 0
+		Me.btnSave.Text = "Save"
+		'
+		'btnCancel
+		'
+		Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.btnCancel.Location = New System.Drawing.Point(191, 150)
+		Me.btnCancel.Name = "btnCancel"
+		Me.btnCancel.TabIndex = 1
+		Me.btnCancel.Text = "Cancel"
+		'
+		'cbShowPassword
+		'
+		Me.cbShowPassword.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.cbShowPassword.Location = New System.Drawing.Point(128, 110)
+		Me.cbShowPassword.Name = "cbShowPassword"
+		Me.cbShowPassword.Size = New System.Drawing.Size(224, 24)
+		Me.cbShowPassword.TabIndex = 2
+		Me.cbShowPassword.Text = "Default to Show Password?"
+		'
+		'txtDefaultLogin
+		'
+		Me.txtDefaultLogin.Location = New System.Drawing.Point(128, 24)
+		Me.txtDefaultLogin.Name = "txtDefaultLogin"
+		Me.txtDefaultLogin.Size = New System.Drawing.Size(168, 20)
+		Me.txtDefaultLogin.TabIndex = 3
+		Me.txtDefaultLogin.Text = "TextBox1"
+		'
+		'Label1
+		'
+		Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.Label1.Location = New System.Drawing.Point(16, 24)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(112, 23)
+		Me.Label1.TabIndex = 4
+		Me.Label1.Text = "Default User Login:"
+		'
+		'Label2
+		'
+		Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.Label2.Location = New System.Drawing.Point(16, 48)
+		Me.Label2.Name = "Label2"
+		Me.Label2.Size = New System.Drawing.Size(112, 23)
+		Me.Label2.TabIndex = 5
+		Me.Label2.Text = "Default User Name:"
+		'
+		'Label3
+		'
+		Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.Label3.Location = New System.Drawing.Point(16, 72)
+		Me.Label3.Name = "Label3"
+		Me.Label3.Size = New System.Drawing.Size(112, 23)
+		Me.Label3.TabIndex = 6
+		Me.Label3.Text = "Default User Email:"
+		'
+		'txtDefaultName
+		'
+		Me.txtDefaultName.Location = New System.Drawing.Point(128, 48)
+		Me.txtDefaultName.Name = "txtDefaultName"
+		Me.txtDefaultName.Size = New System.Drawing.Size(168, 20)
+		Me.txtDefaultName.TabIndex = 7
+		Me.txtDefaultName.Text = "TextBox2"
+		'
+		'txtDefaultEmail
+		'
+		Me.txtDefaultEmail.Location = New System.Drawing.Point(128, 72)
+		Me.txtDefaultEmail.Name = "txtDefaultEmail"
+		Me.txtDefaultEmail.Size = New System.Drawing.Size(288, 20)
+		Me.txtDefaultEmail.TabIndex = 8
+		Me.txtDefaultEmail.Text = "TextBox3"
+		'
+		'statBar
+		'
+		Me.statBar.Location = New System.Drawing.Point(0, 192)
+		Me.statBar.Name = "statBar"
+		Me.statBar.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.sbPanel1})
+		Me.statBar.ShowPanels = True
+		Me.statBar.Size = New System.Drawing.Size(456, 22)
+		Me.statBar.TabIndex = 10
+		'
+		'sbPanel1
+		'
+		Me.sbPanel1.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+		Me.sbPanel1.Width = 440
+		'
+		'btnClose
+		'
+		Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.btnClose.Location = New System.Drawing.Point(279, 150)
+		Me.btnClose.Name = "btnClose"
+		Me.btnClose.TabIndex = 11
+		Me.btnClose.Text = "Close"
+		'
+		'frmPassCacheCustomize
+		'
+		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		Me.ClientSize = New System.Drawing.Size(456, 214)
+		Me.Controls.Add(Me.btnClose)
+		Me.Controls.Add(Me.statBar)
+		Me.Controls.Add(Me.txtDefaultEmail)
+		Me.Controls.Add(Me.txtDefaultName)
+		Me.Controls.Add(Me.Label3)
+		Me.Controls.Add(Me.Label2)
+		Me.Controls.Add(Me.Label1)
+		Me.Controls.Add(Me.txtDefaultLogin)
+		Me.Controls.Add(Me.cbShowPassword)
+		Me.Controls.Add(Me.btnCancel)
+		Me.Controls.Add(Me.btnSave)
+		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+		Me.Name = "frmPassCacheCustomize"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Customize Pass Cache Settings"
+		CType(Me.sbPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class
