@@ -202,7 +202,7 @@ Public Class frmPassCache
         Dim browse As String
         Dim p As Process
 
-        browse = CType((CType(ListBox1.SelectedItem, passCache)).WebSite, String)
+        browse = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite, String)
         p = New Process
 
         Try
@@ -217,16 +217,16 @@ Public Class frmPassCache
     ''' edits.
     ''' </summary>
     Private Sub LoadScreenFields()
-        txtTarget.Text = CType((CType(ListBox1.SelectedItem, passCache)).Description, String)
-        cmbCategory.SelectedValue = (CType(ListBox1.SelectedItem, passCache)).Category
-        txtLogin.Text = CType((CType(ListBox1.SelectedItem, passCache)).LogIn, String)
-        txtPassword.Text = CType((CType(ListBox1.SelectedItem, passCache)).Password, String)
-        txtAnswer.Text = CType((CType(ListBox1.SelectedItem, passCache)).PasswordQuestionAnswer, String)
-        txtUserName.Text = CType((CType(ListBox1.SelectedItem, passCache)).UserName, String)
-        txtEmail.Text = CType((CType(ListBox1.SelectedItem, passCache)).Email, String)
-        txtWebSite.Text = CType((CType(ListBox1.SelectedItem, passCache)).WebSite, String)
-        txtFtpSite.Text = CType((CType(ListBox1.SelectedItem, passCache)).Ftp, String)
-        txtNotes.Text = CType((CType(ListBox1.SelectedItem, passCache)).Notes, String)
+        txtTarget.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Description, String)
+        cmbCategory.SelectedValue = (CType(ListBox1.SelectedItem, obmeVex.passCache)).Category
+        txtLogin.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).LogIn, String)
+        txtPassword.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Password, String)
+        txtAnswer.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer, String)
+        txtUserName.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).UserName, String)
+        txtEmail.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Email, String)
+        txtWebSite.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite, String)
+        txtFtpSite.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Ftp, String)
+        txtNotes.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Notes, String)
 
         pnlBarLeft.Text = "Record Loaded..."
     End Sub
@@ -236,12 +236,12 @@ Public Class frmPassCache
     End Sub
 
     Private Sub SaveChanges()
-        Dim pcItem As passCache
+        Dim pcItem As obmeVex.passCache
 
         ' A new record is built from the screen and tagged with the current user's id before it is
         ' validated and saved.
         If mNewRecord Then
-            pcItem = New passCache
+            pcItem = New obmeVex.passCache
 
             pcItem.UserId = theGlobal.BrarimexUserId
             UnloadScreen(pcItem)
@@ -253,8 +253,8 @@ Public Class frmPassCache
             If ScreenHasChanges() = True Then
                 ' The screen values are written into the bound list item itself before it is
                 ' validated and saved.
-                UnloadScreen(CType(ListBox1.SelectedItem, passCache))
-                SavePassCacheRecord(CType(ListBox1.SelectedItem, passCache))
+                UnloadScreen(CType(ListBox1.SelectedItem, obmeVex.passCache))
+                SavePassCacheRecord(CType(ListBox1.SelectedItem, obmeVex.passCache))
             End If
         End If
     End Sub
@@ -267,24 +267,24 @@ Public Class frmPassCache
         Dim changesExist As Boolean = False
 
         If ListBox1.SelectedItem IsNot Nothing Then
-            If txtTarget.Text <> (CType(ListBox1.SelectedItem, passCache)).Description Then changesExist = True
+            If txtTarget.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Description Then changesExist = True
             ' SelectedValue is compared late-bound against the record's Category, which holds the
             ' categoryId value.
-            If cmbCategory.SelectedValue <> (CType(ListBox1.SelectedItem, passCache)).Category Then changesExist = True
-            If txtLogin.Text <> (CType(ListBox1.SelectedItem, passCache)).LogIn Then changesExist = True
-            If txtPassword.Text <> (CType(ListBox1.SelectedItem, passCache)).Password Then changesExist = True
-            If txtUserName.Text <> (CType(ListBox1.SelectedItem, passCache)).UserName Then changesExist = True
-            If txtEmail.Text <> (CType(ListBox1.SelectedItem, passCache)).Email Then changesExist = True
-            If txtWebSite.Text <> (CType(ListBox1.SelectedItem, passCache)).WebSite Then changesExist = True
-            If txtFtpSite.Text <> (CType(ListBox1.SelectedItem, passCache)).Ftp Then changesExist = True
-            If txtNotes.Text <> (CType(ListBox1.SelectedItem, passCache)).Notes Then changesExist = True
-            If txtAnswer.Text <> (CType(ListBox1.SelectedItem, passCache)).PasswordQuestionAnswer Then changesExist = True
+            If cmbCategory.SelectedValue <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Category Then changesExist = True
+            If txtLogin.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).LogIn Then changesExist = True
+            If txtPassword.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Password Then changesExist = True
+            If txtUserName.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).UserName Then changesExist = True
+            If txtEmail.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Email Then changesExist = True
+            If txtWebSite.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite Then changesExist = True
+            If txtFtpSite.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Ftp Then changesExist = True
+            If txtNotes.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Notes Then changesExist = True
+            If txtAnswer.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer Then changesExist = True
         End If
 
         Return changesExist
     End Function
 
-    Private Sub UnloadScreen(ByVal passCacheItem As passCache)
+    Private Sub UnloadScreen(ByVal passCacheItem As obmeVex.passCache)
         passCacheItem.Description = CType(txtTarget.Text, Object)
         passCacheItem.Category = cmbCategory.SelectedValue
         passCacheItem.LogIn = CType(txtLogin.Text, Object)
@@ -302,7 +302,7 @@ Public Class frmPassCache
     ''' saved in that case. After a successful Persist, the list is reloaded from the manager and
     ''' PassCacheUpdated is raised.
     ''' </summary>
-    Private Sub SavePassCacheRecord(ByVal passCacheItem As passCache)
+    Private Sub SavePassCacheRecord(ByVal passCacheItem As obmeVex.passCache)
         Dim tvList As BrarimexValidationList
         Dim cve As BrarimexValidate
         Dim errors As String
@@ -430,7 +430,7 @@ Public Class frmPassCache
             Case DialogResult.Yes
                 ' After a successful delete the list is reloaded and PassCacheUpdated is raised,
                 ' so other views can refresh.
-                If (CType(ListBox1.SelectedItem, passCache)).Delete() = True Then
+                If (CType(ListBox1.SelectedItem, obmeVex.passCache)).Delete() = True Then
                     pnlBarLeft.Text = "Record deleted..."
                     EmptyScreenFields()
 

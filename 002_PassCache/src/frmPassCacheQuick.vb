@@ -115,7 +115,7 @@ Public Class frmPassCacheQuick
     ''' </summary>
     Private Sub mnuConEditRecord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConEditRecord.Click
         If Me.siteListBox.SelectedIndex > -1 Then
-            OpenEditForm(False, CInt(CType(siteListBox.SelectedItem, passCache).RecordId))
+            OpenEditForm(False, CInt(CType(siteListBox.SelectedItem, obmeVex.passCache).RecordId))
         Else
             OpenEditForm(True)
         End If
@@ -256,13 +256,13 @@ Public Class frmPassCacheQuick
     ''' </summary>
     Private Sub mnuConCopyUserId_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConCopyUserId.Click
         If siteListBox.SelectedIndex > -1 Then
-            System.Windows.Forms.Clipboard.SetDataObject(CStr(CType(siteListBox.SelectedItem, passCache).LogIn))
+            System.Windows.Forms.Clipboard.SetDataObject(CStr(CType(siteListBox.SelectedItem, obmeVex.passCache).LogIn))
         End If
     End Sub
 
     Private Sub mnuConCopyPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConCopyPassword.Click
         If siteListBox.SelectedIndex > -1 Then
-            System.Windows.Forms.Clipboard.SetDataObject(CStr(CType(siteListBox.SelectedItem, passCache).Password))
+            System.Windows.Forms.Clipboard.SetDataObject(CStr(CType(siteListBox.SelectedItem, obmeVex.passCache).Password))
         End If
     End Sub
 
@@ -276,7 +276,7 @@ Public Class frmPassCacheQuick
     ''' </summary>
     Private Sub OpenSelectedSite()
         If siteListBox.SelectedIndex > -1 Then
-            Dim siteToLaunch As String = CStr(CType(siteListBox.SelectedItem, passCache).WebSite)
+            Dim siteToLaunch As String = CStr(CType(siteListBox.SelectedItem, obmeVex.passCache).WebSite)
             Dim webProc As New System.Diagnostics.Process
             Try
                 System.Diagnostics.Process.Start(siteToLaunch)

@@ -1,7 +1,6 @@
 Option Explicit On 
 Option Strict On 
 
-Imports QuaroVio.IQuaroVioBase
 Imports System.Data.OleDb
 Imports WeltaRo
 Imports QuaroVio.BrarimexException

@@ -478,7 +478,7 @@ Public Class BrarimexDataException
        ' Begin Public Methods
        '----------------------------------------------------------------
 
-       Public Function LogException() As Boolean
+       Public Overridable Function LogException() As Boolean
            'Purpose:  LogException() is the method used to
            'log this instance of the exception object in
            'the exception database table.
