@@ -68,7 +68,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsPC.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"))
+            dsPC.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"), XmlWriteMode.WriteSchema)
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in SavePassCacheRecord.  Message: " & ex.Message)
@@ -97,7 +97,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsPC.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"))
+            dsPC.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"), XmlWriteMode.WriteSchema)
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in DeletePassCacheRecord.  Message: " & ex.Message)
@@ -238,7 +238,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsIn.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"))
+            dsIn.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("PassCacheXMLDataFile"), XmlWriteMode.WriteSchema)
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in SavePassCacheRecord.  Message: " & ex.Message)
@@ -281,7 +281,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsCat.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"))
+            dsCat.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"), XmlWriteMode.WriteSchema)
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in SavePassCacheRecord.  Message: " & ex.Message)
@@ -357,7 +357,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsCat.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"))
+            dsCat.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"), XmlWriteMode.WriteSchema)
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in DeletePassCacheRecord.  Message: " & ex.Message)
@@ -416,7 +416,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsUser.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"))
+            dsUser.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"), XmlWriteMode.WriteSchema)
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in SavePassCacheRecord.  Message: " & ex.Message)
@@ -441,7 +441,7 @@ Public Class passCacheXmlMgr
 
         'Now write the updated data back to the XML file
         Try
-            dsUser.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"))
+            dsUser.WriteXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"), XmlWriteMode.WriteSchema)
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in DeletePassCacheUser.  Message: " & ex.Message)
