@@ -132,15 +132,13 @@ Public Class BrarimexUtility
     End Function
 
     Public Function GetUser(ByVal assocId As Integer) As brarimexUser
-        Dim user As brarimexUser = Nothing
-
+        Dim user As New brarimexUser(CStr(assocId))
 
         Return user
     End Function
 
     Public Function GetUser(ByVal userIdIn As String) As brarimexUser
-        Dim user As brarimexUser = Nothing
-
+        Dim user As New brarimexUser(userIdIn)
 
         Return user
     End Function

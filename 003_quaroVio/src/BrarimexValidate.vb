@@ -47,8 +47,18 @@ Public Class BrarimexValidate
 
 #Region "  Utilities  "
     Public Function GetXml() As Object
-        Dim xml As Object = ""
-        Return xml
+        Dim xml = <BrarimexValidate>
+                      <ValidationKey><%= mValidationKey %></ValidationKey>
+                      <ErrorCode><%= mErrorCode %></ErrorCode>
+                      <ErrorDescription><%= mErrorDescription %></ErrorDescription>
+                      <SuggestedSolution><%= mSuggestedSolution %></SuggestedSolution>
+                      <ModuleId><%= mModuleId %></ModuleId>
+                      <Process><%= mProcess %></Process>
+                      <ErrorDate><%= mErrorDate.ToShortDateString %></ErrorDate>
+                      <ErrorTime><%= mErrorTime %></ErrorTime>
+                      <ErrorOtherInfo><%= mErrorOtherInfo %></ErrorOtherInfo>
+                  </BrarimexValidate>
+        Return xml.ToString()
     End Function
 
     Public Overrides Function ToString() As String

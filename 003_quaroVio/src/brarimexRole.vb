@@ -131,7 +131,17 @@ Public Class brarimexRole
     End Function
 
     Public Function Persist() As Boolean
+        Dim myPList As New BrarimexDbParmList()
+        myPList.Add(New BrarimexDbParm("@roleId", mRoleId))
+        myPList.Add(New BrarimexDbParm("@roleName", mRoleDescrip))
+        myPList.Add(New BrarimexDbParm("@roleAbbrev", mRoleAbbrev))
+        myPList.Add(New BrarimexDbParm("@roleSynopsis", mRoleSynopsis))
 
+        Dim mydbx As New BrarimexDbXfer
+        mydbx.DatabaseMgr = WeltaRo.WeltaRoMgr.GetDatabaseObject()
+        mydbx.DatabaseName = "quaroVio"
+        mydbx.ParmList = myPList
+        Return New BrarimexDbAccess().Insert(mydbx, "spBrarimexInsertRole", True, "spBrarimexUpdateRole")
     End Function
 
 End Class

@@ -416,7 +416,16 @@ Public Class BrarimexSystemRole
     End Function
 
     Public Function Persist() As Boolean
+        Dim myPList As New BrarimexDbParmList()
+        myPList.Add(New BrarimexDbParm("@systemRoleKey", mSystemRoleKey))
+        myPList.Add(New BrarimexDbParm("@systemId", mApplicationId))
+        myPList.Add(New BrarimexDbParm("@roleId", mRoleId))
 
+        Dim mydbx As New BrarimexDbXfer
+        mydbx.DatabaseMgr = WeltaRo.WeltaRoMgr.GetDatabaseObject()
+        mydbx.DatabaseName = "quaroVio"
+        mydbx.ParmList = myPList
+        Return New BrarimexDbAccess().Insert(mydbx, "spBrarimexInsertSystemRole", True, "spBrarimexUpdateSystemRole")
     End Function
 
 End Class

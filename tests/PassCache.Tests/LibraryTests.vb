@@ -49,3 +49,44 @@ Public Class SerialNumberTests
         Assert.False(mgr.CheckSerialNumber("test-only-key", "me@example.com", "not-a-serial"))
     End Sub
 End Class
+
+Public Class BusinessRuleTests
+    <Fact>
+    Public Sub CheckForNullTurnsDbNullIntoEmptyOrNothing()
+        Assert.Equal("", CheckForNull(DBNull.Value))
+        Assert.Equal("12", CheckForNull(12))
+        Assert.Equal(12, CheckForNull("12", "Integer"))
+        Assert.Equal(#1/2/2020#, CheckForNull("2020-01-02", "DATE"))
+        Assert.Equal(2.5, CheckForNull("2.5", "other"))
+        Assert.Null(CheckForNull(DBNull.Value, "string"))
+    End Sub
+
+    <Fact>
+    Public Sub ValidChecksAcceptAndRefuse()
+        Assert.True(IsValidEmail("joe.public@example.com"))
+        Assert.False(IsValidEmail("joe.public@"))
+        Assert.True(IsValidTaxId("12-3456789"))
+        Assert.False(IsValidTaxId("12-3456789x"))
+        Assert.True(IsValidSsn("123-45-6789"))
+        Assert.False(IsValidSsn("123456789"))
+        Assert.True(IsValidPhoneNumber("(555) 123-4567"))
+        Assert.False(IsValidPhoneNumber("5551234"))
+        Assert.True(IsValidZipCode("12345-6789"))
+        Assert.False(IsValidZipCode("1234"))
+        Assert.True(IsValidWebSite("www.example.com"))
+        Assert.False(IsValidWebSite("example"))
+    End Sub
+
+    <Fact>
+    Public Sub ValidationListCarriesFormattedErrorsAndXml()
+        Dim list As New BrarimexValidationList
+        list.Add(New BrarimexValidate(1001, "Invalid email address.", "Check it", 3, "Save", "wizard"))
+        Assert.Contains("Error Code1001", list(0).FormattedErrorString)
+        Assert.Contains("Invalid email address.", list(0).FormattedErrorString)
+        Dim xml = XElement.Parse(CStr(list(0).GetXml()))
+        Assert.Equal("1001", xml.<ErrorCode>.Value)
+        Assert.Equal("Check it", xml.<SuggestedSolution>.Value)
+        Assert.Throws(Of Exception)(Function() list(1))
+        Assert.Equal("Validate - No Error Code found", New BrarimexValidate().ToString())
+    End Sub
+End Class
