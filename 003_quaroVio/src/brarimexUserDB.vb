@@ -229,14 +229,16 @@ Friend Class BrarimexUserDb
         'to make the call as fast as possible, use the ExecuteScalar
         'method
         Try
-            ' Unlike Fill, ExecuteScalar does not open the connection, so cnCommon must already be
-            ' open. With no row it returns Nothing, which replaces the default.
+            ' Unlike Fill, ExecuteScalar does not open the connection, so it is opened here and
+            ' closed in Finally. With no row it returns Nothing, which replaces the default.
+            cnCommon.Open()
             orgLvlName = cmdOrgLvl.ExecuteScalar
 
         Catch e As SqlException
             Throw New BrarimexException("Unable to read Database in GetOrgLevelName() in brarimexUserDb. Org Id in is " & orgIdIn & ". Sql Error in is " & e.Number & " - " & e.Message, Today.ToShortDateString, Now.ToShortTimeString)
         Finally
             cmdOrgLvl = Nothing
+            cnCommon.Close()
         End Try
 
         Return orgLvlName
@@ -262,14 +264,16 @@ Friend Class BrarimexUserDb
         'to make the call as fast as possible, use the ExecuteScalar
         'method
         Try
-            ' Same rules as GetOrgLevelName: the connection must be open, and Nothing comes back
+            ' Same rules as GetOrgLevelName: the connection is opened here, and Nothing comes back
             ' when no department matches.
+            cnCommon.Open()
             deptName = cmdOrgLvl.ExecuteScalar
 
         Catch e As SqlException
             Throw New BrarimexException("Unable to read Database in GetDepartmentName() in brarimexUserDb. Org Id in is " & deptIdIn & ". Sql Error in is " & e.Number & " - " & e.Message, Today.ToShortDateString, Now.ToShortTimeString)
         Finally
             cmdOrgLvl = Nothing
+            cnCommon.Close()
         End Try
 
         Return deptName
@@ -295,14 +299,16 @@ Friend Class BrarimexUserDb
         'to make the call as fast as possible, use the ExecuteScalar
         'method
         Try
-            ' The connection must be open, and Nothing comes back when no association type
+            ' The connection is opened here, and Nothing comes back when no association type
             ' matches.
+            cnCommon.Open()
             assocTypeDescrip = cmdAssocType.ExecuteScalar
 
         Catch e As SqlException
             Throw New BrarimexException("Unable to read Database in GetAssocTypeDescrip() in brarimexUserDb. Org Id in is " & assocTypeIn & ". Sql Error in is " & e.Number & " - " & e.Message, Today.ToShortDateString, Now.ToShortTimeString)
         Finally
             cmdAssocType = Nothing
+            cnCommon.Close()
         End Try
 
         Return assocTypeDescrip

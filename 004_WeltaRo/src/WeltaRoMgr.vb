@@ -112,7 +112,7 @@ Public Class WeltaRoMgr
             ' In Visual Basic a Nothing string compares equal to "", so this also covers a user id
             ' that was never set.
             If mUserId = "" Then
-                GetAssocId()
+                GetUserId()
             End If
             Return mUserId
         End Get
@@ -719,9 +719,9 @@ Public Class WeltaRoMgr
                 'load data set
                 lDa.Fill(lDs)
 
-                'If we found a user record, load the assoc id
+                'If we found a user record, load the user id
                 If lDs.Tables(0).Rows.Count > 0 Then
-                    mAssocId = CInt(lDs.Tables(0).Rows(0).Item("associateId"))
+                    mUserId = CStr(lDs.Tables(0).Rows(0).Item("userID"))
                 Else
                     'throw not found error
                     Dim lEx As New BrarimexDataException( _
