@@ -3,7 +3,7 @@ Imports quaroVio
 Imports WeltaRo
 
 ' Jobs 19 to 26, against the SQL Server stand-in that tests/run starts (PASSCACHE_SQL_SERVER)
-' with the rows of seed.sql.
+' with the rows of example/seed.sql.
 Public Class DatabaseTests
     Private ReadOnly mServer As String = Environment.GetEnvironmentVariable("PASSCACHE_SQL_SERVER")
     Private ReadOnly mDb As WeltaRoMgr

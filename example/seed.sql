@@ -1,4 +1,4 @@
--- Rows the database tests put into the SQL Server stand-in (stubs/) at its start.
+-- Rows that the libraries' example and the database tests put into the SQL Server stand-in (stubs/) at its start.
 INSERT INTO tblDepartment VALUES (10, 'Engineering');
 INSERT INTO tblOrgLevel VALUES (2, 'Manager');
 INSERT INTO tblAssocType VALUES (1, 'Employee');
