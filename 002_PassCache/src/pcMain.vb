@@ -21,7 +21,9 @@ Module pcMain
         AddHandler Microsoft.Win32.SystemEvents.SessionEnding, New Microsoft.Win32.SessionEndingEventHandler(AddressOf SessionEnding)
 
         ' Any exception from these steps, including the BrarimexException from LoadGlobal, is shown in
-        ' frmShowException. Main then returns, which ends the tool.
+        ' frmShowException. Main then returns, which ends the tool. One thrown in a form's handler stops
+        ' at the message loop (Mono has no ThrowException mode), so StartException shows it.
+        AddHandler Application.ThreadException, AddressOf StartException
         Try
             Application.EnableVisualStyles()
             Call LoadGlobal()
@@ -29,6 +31,11 @@ Module pcMain
             If Not CheckSystem Then Return
             ' Exit if the login is not valid, no messages to the user.
             If Not CallLogin() Then Return
+            ' "/buildxml" on the command line runs frmBuildXmlFiles in place of the quick window.
+            If Environment.GetCommandLineArgs().Contains("/buildxml") Then
+                Application.Run(New frmBuildXmlFiles)
+                Return
+            End If
             Application.EnableVisualStyles()
             Application.DoEvents()
             ' Run blocks until frmPassCacheQuick closes.
@@ -38,6 +45,13 @@ Module pcMain
             displayException.SetException = brarimexExcept
             displayException.ShowDialog()
         End Try
+    End Sub
+
+    Private Sub StartException(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
+        Dim displayException As New frmShowException
+        displayException.SetException = e.Exception
+        displayException.ShowDialog()
+        Application.Exit()
     End Sub
 
     Private Sub SessionEnding(ByVal sender As Object, ByVal e As Microsoft.Win32.SessionEndingEventArgs)
@@ -50,10 +64,10 @@ Module pcMain
             theGlobal = BrarimexPassCacheGlobal.GetBrarimexGlobal(appPath & "/PassCacheParms.xml")           ' ...\bin\ is set above in StartupPath
             theGlobal.ApplicationXmlDataPath = Application.StartupPath & "\Data\"
 
-        Catch
-            ' The original exception is dropped here. The startup path is put in the message
+        Catch loadEx As Exception
+            ' The original message is carried over. The startup path is put in the message
             ' because that is where the parms file is looked for.
-            Throw New BrarimexException("System Error. Cannot get the Global Object in pcMain.  Contact System Support. Startup Path: " & Application.StartupPath)
+            Throw New BrarimexException("System Error. Cannot get the Global Object in pcMain.  Contact System Support. Startup Path: " & Application.StartupPath & " - " & loadEx.Message)
         End Try
     End Sub
 

@@ -258,7 +258,8 @@ Public Class BrarimexPassCacheGlobal
         Catch loadEx As Exception
             ' Only the message text is carried over; the original exception is not attached.
             Dim myBrarimexException As New BrarimexException("Error loading " & parmDir & " file in LoadParameters() in BrarimexGlobal - Error message: " & loadEx.Message)
-            myBrarimexException.LogException()
+            ' The exception log is a SQL Server database: it is written only when LogExceptions is True.
+            If GetParameter("LogExceptions") IsNot Nothing AndAlso LogExceptions Then myBrarimexException.LogException()
             Throw myBrarimexException
         End Try
     End Sub

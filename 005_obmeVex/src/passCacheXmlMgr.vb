@@ -345,6 +345,7 @@ Public Class passCacheXmlMgr
         Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
+        If CategoryIdExistsInPassCacheTable(catIn.CategoryId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
         'Get the existing record from the XML files
         dsCat = LoadDatasetFromXML(XML_FILE.CATEGORY)
 
@@ -362,6 +363,7 @@ Public Class passCacheXmlMgr
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in DeletePassCacheRecord.  Message: " & ex.Message)
         End Try
+        Return If(isDeleted, passCacheMgr.DeleteResults.Deleted, passCacheMgr.DeleteResults.NotDeletedDbError)
     End Function
     Public Function CategoryIdExistsInPassCacheTable(ByVal catId As Integer) As Boolean Implements IPassCacheDAL.CategoryIdExistsInPassCacheTable
         Dim record As Integer = 0
@@ -400,6 +402,11 @@ Public Class passCacheXmlMgr
                     Exit For
                 End If
             Next i
+            ' An id not yet in the file, such as the wizard's first user, gets a new row under that id.
+            If i = dsUser.Tables(0).Rows.Count Then
+                dsUser.Tables(0).Rows.Add(dsUser.Tables(0).NewRow())
+                dsUser.Tables(0).Rows(i)("userId") = userIn.UserId
+            End If
         Else
             dr = dsUser.Tables(0).NewRow()
             dsUser.Tables(0).Rows.Add(dr)
@@ -429,6 +436,7 @@ Public Class passCacheXmlMgr
         Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
+        If UserIdExistsInPassCacheTable(userIn.UserId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
         'Get the existing record from the XML files
         dsUser = LoadDatasetFromXML(XML_FILE.USER)
 
@@ -446,6 +454,7 @@ Public Class passCacheXmlMgr
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in DeletePassCacheUser.  Message: " & ex.Message)
         End Try
+        Return If(isDeleted, passCacheMgr.DeleteResults.Deleted, passCacheMgr.DeleteResults.NotDeletedDbError)
     End Function
     Public Function UserIdExistsInPassCacheTable(ByVal userId As Integer) As Boolean Implements IPassCacheDAL.UserIdExistsInPassCacheTable
         Dim record As Integer = 0
@@ -505,9 +514,7 @@ Public Class passCacheXmlMgr
                 Exit For
             End If
         Next i
-        If dsReturn.Tables(0).Rows.Count = 0 Then
-            Return Nothing
-        End If
+        ' An id with no row returns the empty table: the wizard and passCacheUser check its row count.
 
         Return dsReturn
     End Function
