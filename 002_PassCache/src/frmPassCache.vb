@@ -185,9 +185,10 @@ Public Class frmPassCache
     Private Sub LoadListBox()
         LoadPassCacheList()
 
-        ListBox1.DataSource = mPcList
+        ' The members are set before the data source, so that Mono keeps the first record selected.
         ListBox1.DisplayMember = "Description"
         ListBox1.ValueMember = "RecordId"
+        ListBox1.DataSource = mPcList
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox1.SelectedIndexChanged
@@ -218,7 +219,8 @@ Public Class frmPassCache
     ''' </summary>
     Private Sub LoadScreenFields()
         txtTarget.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Description, String)
-        cmbCategory.SelectedValue = (CType(ListBox1.SelectedItem, obmeVex.passCache)).Category
+        ' The data files keep categoryId as text, so the record's numeric Category is matched as text.
+        cmbCategory.SelectedValue = CStr((CType(ListBox1.SelectedItem, obmeVex.passCache)).Category)
         txtLogin.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).LogIn, String)
         txtPassword.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Password, String)
         txtAnswer.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer, String)
@@ -248,7 +250,6 @@ Public Class frmPassCache
             SavePassCacheRecord(pcItem)
 
             pcItem = Nothing
-            mNewRecord = False
         Else
             If ScreenHasChanges() = True Then
                 ' The screen values are written into the bound list item itself before it is
@@ -319,6 +320,8 @@ Public Class frmPassCache
         Else
             If passCacheItem.Persist() = True Then
                 pnlBarLeft.Text = "Saved completed..."
+                ' A refused new record stays new, so the next save does not overwrite the selected one.
+                mNewRecord = False
 
                 ' Rebinding the list replaces its data source, so the selection moves to the
                 ' reloaded list's default item.
