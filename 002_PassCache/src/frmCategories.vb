@@ -77,12 +77,13 @@ Public Class frmCategories
         ' Fetches a fresh list, so item objects held from an earlier load are no longer the ones
         ' in the list box.
         LoadPassCacheCatList()
-        'Loads ListBox with the categories
-        ListBox1.DataSource = mCatList
         ' These strings must match property names on passCacheCategory, or the list shows and
-        ' returns the wrong values.
+        ' returns the wrong values. They are set before the data source, since setting them after it
+        ' rebinds the items and drops the selection.
         ListBox1.DisplayMember = "Category"
         ListBox1.ValueMember = "CategoryId"
+        'Loads ListBox with the categories
+        ListBox1.DataSource = mCatList
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged

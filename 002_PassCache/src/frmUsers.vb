@@ -94,9 +94,10 @@ Public Class frmUsers
         LoadPassCacheUserList()
 
         With ListBox1
-            .DataSource = mUserList
+            ' The members come before the data source: set after it, they rebind the items and drop the selection.
             .DisplayMember = "UserName"
             .ValueMember = "UserId"
+            .DataSource = mUserList
         End With
 
         ' The list is hidden for zero or one users (1 is hidden, 2 is shown), so a single account
