@@ -22,7 +22,8 @@ Module pcMain
 
         ' Any exception from these steps, including the BrarimexException from LoadGlobal, is shown in
         ' frmShowException. Main then returns, which ends the tool. One thrown in a form's handler stops
-        ' at the message loop (Mono has no ThrowException mode), so StartException shows it.
+        ' at the message loop (Mono has no ThrowException mode): StartException shows it, and the form
+        ' goes on.
         AddHandler Application.ThreadException, AddressOf StartException
         Try
             Application.EnableVisualStyles()
@@ -51,7 +52,6 @@ Module pcMain
         Dim displayException As New frmShowException
         displayException.SetException = e.Exception
         displayException.ShowDialog()
-        Application.Exit()
     End Sub
 
     Private Sub SessionEnding(ByVal sender As Object, ByVal e As Microsoft.Win32.SessionEndingEventArgs)
