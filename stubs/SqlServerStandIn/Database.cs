@@ -54,11 +54,17 @@ class Database
         Procedure current = null;
         foreach (var line in File.ReadAllLines(Path.Combine(folder, "procedures.sql")))
         {
-            var m = Regex.Match(line, @"^--\s*PROCEDURE\s+(\w+)");
-            if (m.Success) procs[m.Groups[1].Value] = current = new Procedure(m.Groups[1].Value);
+            // One body may serve several names: "-- PROCEDURE name1 name2".
+            var m = Regex.Match(line, @"^--\s*PROCEDURE\s+(\w+(?:\s+\w+)*)\s*$");
+            if (m.Success)
+            {
+                var names = m.Groups[1].Value.Split(' ', StringSplitOptions.RemoveEmptyEntries);
+                current = new Procedure(names[0]);
+                foreach (var name in names) procs[name] = current;
+            }
             else if (current != null && !line.TrimStart().StartsWith("--")) current.Body += line + "\n";
         }
-        foreach (var p in procs.Values)
+        foreach (var p in procs.Values.Distinct())
         {
             p.Statements = p.Body.Split(';').Select(s => s.Trim()).Where(s => s.Length > 0).ToArray();
             p.Parameters = Regex.Matches(p.Body, @"@\w+").Select(m => m.Value).Distinct(StringComparer.OrdinalIgnoreCase).ToArray();

@@ -107,15 +107,7 @@ SELECT * FROM tblErrorLog WHERE errorCode = @errorCode ORDER BY errorLogId;
 
 -- Exception log: BrarimexErrorLogDb (quaroVio) and BrarimexDataExceptionDb (common) write the
 -- same table. Dates may come as short date strings; todate stores them as dates.
--- PROCEDURE spInsertException
-INSERT INTO tblExceptionLog (exceptionDate, exceptionTime, exceptionType, exceptionModule,
-        exceptionFunction, exceptionCode, exceptionIdentifier, exceptionMisc, displayTitle,
-        displaySuggestion, exceptionMessage, exceptionTrace, exceptionSource)
-    VALUES (todate(@exceptionDate), @exceptionTime, @exceptionType, @exceptionModule,
-        @exceptionFunction, @exceptionCode, @exceptionIdentifier, @exceptionMisc, @displayTitle,
-        @displaySuggestion, @exceptionMessage, @exceptionTrace, @exceptionSource);
-RETURN last_insert_rowid();
--- PROCEDURE spBrarimexInsertException
+-- PROCEDURE spInsertException spBrarimexInsertException
 INSERT INTO tblExceptionLog (exceptionDate, exceptionTime, exceptionType, exceptionModule,
         exceptionFunction, exceptionCode, exceptionIdentifier, exceptionMisc, displayTitle,
         displaySuggestion, exceptionMessage, exceptionTrace, exceptionSource)
