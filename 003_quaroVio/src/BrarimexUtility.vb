@@ -57,7 +57,9 @@ Public Class BrarimexUtility
 
 
         userDs = userDb.GetAllUsers
-        ' Reads only the first table of the result; an empty table gives an empty collection.
+        ' BrarimexUserDb.GetAllUsers gives Nothing for an empty table.
+        If userDs Is Nothing Then Return users
+        ' Reads only the first table of the result.
         While rowIdx < userDs.Tables(0).Rows.Count
             ' The associateID is passed as a string; because it is numeric, the user constructor
             ' looks it up as an associate ID, not as a user ID.

@@ -102,8 +102,7 @@ Public Class brarimexRole
     End Sub
 
     ''' <summary>
-    ''' Only columns that are not DBNull are copied. mRoleId is never changed here and keeps the
-    ''' id passed in.
+    ''' Only columns that are not DBNull are copied. mRoleId takes the id loaded.
     ''' </summary>
     Public Function Load(ByVal roleIdIn As Integer) As Object
         Dim myDs As DataSet
@@ -114,6 +113,7 @@ Public Class brarimexRole
         ' the object half filled.
         If myDs.Tables(0).Rows.Count > 0 Then
             ' We have a record - populate the object
+            mRoleId = roleIdIn
             If Not myDs.Tables(0).Rows(0)("roleName") Is DBNull.Value Then
                 mRoleDescrip = CStr(myDs.Tables(0).Rows(0)("roleName"))
             End If

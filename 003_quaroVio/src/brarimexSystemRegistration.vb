@@ -258,6 +258,7 @@ Public Class brarimexSystemRegistration
             If myDs.Tables(0).Rows.Count > 0 Then
                 ' We have data to work with...Populate the object
                 mSystemSerialNumber.SerialNumber = myDs.Tables(0).Rows(0)("serialKey")
+                myReturn = True
             End If
 
             ' Mark the new record tag for business methods

@@ -344,11 +344,7 @@ Public Class BrarimexSystemRole
         ' Initialize the object variables
         Initialize()
 
-        ' These ids keep the values passed in. Load does not read them back from the row.
-        mRoleId = roleIdIn
-        mApplicationId = applicationIdIn
-
-        ' Load the rest of the data
+        ' Load the data
         Load(applicationIdIn, roleIdIn)
 
     End Sub
@@ -362,8 +358,8 @@ Public Class BrarimexSystemRole
     End Sub
 
     ''' <summary>
-    ''' Fills the system role key, the role description and the application name from the first
-    ''' row. A missing row throws.
+    ''' Fills the ids, the system role key, the role description and the application name from
+    ''' the first row. A missing row throws.
     ''' </summary>
     Public Function Load(ByVal applicationIdIn As Integer, ByVal roleIdIn As Integer) As Object
         Dim mySystemRoleDb As BrarimexSystemRoleDb
@@ -380,6 +376,8 @@ Public Class BrarimexSystemRole
                 ' We have a record - populate the object
 
                 mSystemRoleKey = myDs.Tables(0).Rows(0)("systemRoleKey")
+                mApplicationId = applicationIdIn
+                mRoleId = roleIdIn
 
                 ' Get and assign the Role Descrip from the role object
                 ' Since we aren't saving the role and application here, we have to find the role and application objects in the collection manager

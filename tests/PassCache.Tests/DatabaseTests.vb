@@ -90,6 +90,8 @@ Public Class DatabaseTests
         Assert.False(sub1.HasRole(1, 1))
         Assert.Equal(0, mUtil.GetUser("nobody").AssocId)
         Assert.Equal(3, mUtil.GetAllUsers().Count)
+        WeltaRoMgr.CreateLocalDatabaseObject(100, "jboss", Environment.GetEnvironmentVariable("PASSCACHE_SQL_SERVER_EMPTY"))
+        Assert.Empty(mUtil.GetAllUsers())
     End Sub
 
     <Fact>
@@ -114,6 +116,9 @@ Public Class DatabaseTests
         Assert.True(role.Persist())
         Assert.Equal("Plain user", New brarimexRole(2).RoleDescrip)
         Assert.Equal("USR", mUtil.GetAllRoles().GetRole(2).RoleAbbrev)
+        Dim reloaded As New brarimexRole(1)
+        reloaded.Load(2)
+        Assert.Equal(2, reloaded.RoleId)
 
         Dim sysRole As New BrarimexSystemRole() With {.ApplicationId = 1, .RoleId = 2}
         Assert.True(sysRole.Persist())
@@ -121,6 +126,10 @@ Public Class DatabaseTests
         Dim loaded As New BrarimexSystemRole(1, 2)
         Assert.Equal("Plain user", loaded.RoleDescrip)
         Assert.Equal("PassCache", loaded.ApplicationName)
+        Dim sysReloaded As New BrarimexSystemRole()
+        sysReloaded.Load(1, 2)
+        Assert.Equal(1, sysReloaded.ApplicationId)
+        Assert.Equal(2, sysReloaded.RoleId)
         Assert.NotNull(mUtil.GetAllSystemRolesForApplication(1).GetRole(2, 1))
         Assert.Throws(Of BrarimexException)(Function() New BrarimexSystemRole(1, 99))
     End Sub
@@ -131,11 +140,12 @@ Public Class DatabaseTests
         Assert.True(reg.Persist())
         Assert.True(New brarimexSystemRegistration(1, "cust@example.com", New brarimexSerialNumber With {.SerialNumber = "ABC-2"}).Persist())
         Dim loaded As New brarimexSystemRegistration() With {.SystemId = 1, .CustomerEmail = "cust@example.com"}
-        loaded.Load()
+        Assert.True(loaded.Load())
         Assert.Equal("ABC-2", CType(loaded.SystemSerialNumber, brarimexSerialNumber).SerialNumber)
         Dim mgr As New brarimexSystemRegistrationManager
         Assert.Equal(1, mgr.GetRegistrationKeyRecordsBySystem(1).Tables(0).Rows.Count)
         Assert.True(loaded.Delete())
+        Assert.False(loaded.Load())
         Assert.Equal(0, mgr.GetAllRegistrationKeyRecords().Tables(0).Rows.Count)
         Assert.Equal(3, New brarimexSystemRegistration(0, "bad", New brarimexSerialNumber()).Validate().Count)
     End Sub
