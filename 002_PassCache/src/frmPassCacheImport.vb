@@ -83,7 +83,7 @@ Public Class frmPassCacheImport
         Return OpenFileDialog1.FileName
     End Function
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click, btnCancel.Click
         Me.Close()
     End Sub
 End Class

@@ -286,7 +286,7 @@ Public Class frmPassCacheQuick
         End If
     End Sub
 
-    Private Sub mnuPcHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPcHelp.Click
+    Private Sub mnuPcHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPcHelp.Click, mnuConHelp.Click
         Dim helpFile As String = Application.StartupPath & "\Help\pcHelp.chm"
         Dim helpProc As New System.Diagnostics.Process
         Try
@@ -352,9 +352,13 @@ Public Class frmPassCacheQuick
         Me.Show()
     End Sub
 
+    ''' <summary>
+    ''' The close waits until the tray icon has finished its mouse-up, whose Click handler still
+    ''' uses the form (Mono raises that Click after this menu item's).
+    ''' </summary>
     Private Sub mnuExitPc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExitPc.Click
         mExitSystem = True
-        Me.Close()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
     End Sub
 
     ''' <summary>

@@ -197,6 +197,8 @@ Public Class ListTests
             FormHarness.Invoke(form, "btnImport_Click")
             Assert.Equal("Import has completed.", harness.Messages.Last())
             Assert.True(form.ImportWorked)
+            FormHarness.Field(Of Button)(form, "btnCancel").PerformClick()
+            Assert.False(form.Visible)
         End Using
         Dim stored As String = File.ReadAllText(Path.Combine(Application.StartupPath, "Data", "tblPassCache.xml"))
         Assert.DoesNotContain(CStr(rec.Description), stored)

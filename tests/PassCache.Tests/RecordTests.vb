@@ -80,6 +80,8 @@ Public Class RecordTests
             FormHarness.Invoke(quick, "mnuOpenSite_Click")
             Dim opener = Environment.GetEnvironmentVariable("PATH").Split(":"c).Any(Function(d) File.Exists(d & "/xdg-open"))
             Assert.Equal(Not opener, harness.Messages.Last.Contains("cannot be started"))
+            FormHarness.Field(Of MenuItem)(quick, "mnuConHelp").PerformClick()
+            Assert.StartsWith("Pass Cache Help (pchelp.chm) cannot be found.", harness.Messages.Last)
 
             For Each menu In {"EditRecs", "EditCategories", "EditUsers", "About"}
                 FormHarness.Invoke(quick, "mnuQuick" & menu & "_Click")
@@ -96,9 +98,57 @@ Public Class RecordTests
             FormHarness.Invoke(quick, "mnuSHowPc_Click")
             Assert.True(quick.Visible And Not tray.Visible)
             FormHarness.Invoke(quick, "mnuExitPc_Click")
+            Application.DoEvents()
             Assert.True(quick.IsDisposed)
         End Using
         EndQuick(quick)
+    End Sub
+
+    ' Runs xdotool and gives what it printed.
+    Private Shared Function Xdo(ByVal args As String) As String
+        Using tool = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output = tool.StandardOutput.ReadToEndAsync()
+            If Not tool.WaitForExit(20000) Then tool.Kill() : Throw New TimeoutException("xdotool " & args)
+            Return output.Result
+        End Using
+    End Function
+
+    ' The tray as Mono runs it: PassCache.exe, a copy of its own with an empty registry, through the
+    ' trial wizard and the login; File > Exit hides it to the tray (trayer), whose menu ends it.
+    <Fact>
+    Public Sub TrayMenuExitEndsTheProgram()
+        Dim here As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(here, "tray" & mTag, "Data")).Parent.FullName
+        For Each name In Directory.GetFiles(here, "*.dll").Concat(Directory.GetFiles(here, "PassCache*")).Concat(Directory.GetFiles(Path.Combine(here, "Data")))
+            File.Copy(name, name.Replace(here, folder & "/"), True)
+        Next
+        Dim tray = Process.Start(New ProcessStartInfo("trayer", "--edge top --align left --widthtype request --height 24") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim start As New ProcessStartInfo("mono", "PassCache.exe") With {.WorkingDirectory = folder, .UseShellExecute = False}
+        start.EnvironmentVariables("MONO_REGISTRY_PATH") = Path.Combine(folder, "registry")
+        Dim program = Process.Start(start)
+        Try
+            ' The password boxes keep the designer's text; Okay follows the serial number.
+            Xdo("search --sync --onlyvisible --name ""^PassCache Setup$"" mousemove --window %1 200 25 click 1")
+            Xdo("type --delay 20 ""tray" & vbTab & "Tray User" & vbTab & "tray@example.com" & vbTab & vbTab & vbTab & vbTab & """")
+            Xdo("key Return")
+            Xdo("search --sync --onlyvisible --name ""^Trial Notification$"" mousemove --window %1 10 10")
+            Xdo("key Return")
+            Xdo("search --sync --onlyvisible --name ""^Pass Cache Login$"" mousemove --window %1 260 35 click 1")
+            Xdo("type --delay 20 ""tray" & vbTab & "TextBox1""")
+            Xdo("key Return")
+            Xdo("search --sync --onlyvisible --name ""^PassCache - Tray User$"" mousemove --window %1 13 10 click 1")
+            Xdo("search --sync --onlyvisible --name ""^Menu PopUp$"" mousemove --window %1 20 40 click 1")
+            ' The icon's menu opens once the icon is in the panel; Exit Pass Cache is its second item.
+            For i = 1 To 30
+                Xdo("search --name ""^panel$"" mousemove --window %1 13 12 click 3 sleep 0.3")
+                If Xdo("search --onlyvisible --name ""^Menu PopUp$""") <> "" Then Exit For
+            Next
+            Xdo("search --onlyvisible --name ""^Menu PopUp$"" mousemove --window %1 40 33 click 1")
+            Assert.True(program.WaitForExit(10000))
+        Finally
+            If Not program.HasExited Then program.Kill()
+            tray.Kill()
+        End Try
     End Sub
 
     <Fact>
