@@ -12,7 +12,7 @@ Public Class passCacheRegistryHelper
 
         Try
             regKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
-            regKey.CreateSubKey("The Quavatix Group\PassCache")
+            regKey.CreateSubKey("The Quavatix Group\PassCache").Close()
         Catch ex As Exception
             result = False
         End Try
@@ -28,11 +28,12 @@ Public Class passCacheRegistryHelper
         ' Rather than worrying about whether or not exists, just send an empty string back
         ' and assume there is nothing there....
         Dim result As String
-        Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("software\The Quavatix Group\PassCache", True)
+        Dim regKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("software\The Quavatix Group\PassCache")
         If regKey Is Nothing Then
             result = ""
         Else
             result = CStr(regKey.GetValue(keyNameIn))
+            regKey.Close()
         End If
 
         Return result
