@@ -38,8 +38,8 @@ Public Class BrarimexPassCacheGlobal
         mClassRelease = "a"
         mClassDescrip = "Global singleton application class for the Pass Cache System."
 
-        ' The flag is set here, not in GetBrarimexGlobal, so running this constructor is what
-        ' makes later GetBrarimexGlobal calls return the stored instance.
+        ' The flag is set here, so running this constructor is what makes later GetBrarimexGlobal
+        ' calls return the stored instance; the overload with a path sets it only once it loads.
         mIsInstantiated = True
     End Sub
 
@@ -55,13 +55,13 @@ Public Class BrarimexPassCacheGlobal
 
     Public ReadOnly Property ClassVersion()
         Get
-            Return mClassRelease
+            Return mClassVersion
         End Get
     End Property
 
     Public ReadOnly Property ClassRelease()
         Get
-            Return mClassVersion
+            Return mClassRelease
         End Get
     End Property
 
@@ -83,13 +83,15 @@ Public Class BrarimexPassCacheGlobal
     End Function
 
     ''' <summary>
-    ''' parmDir is read only on the first call; once an instance exists, any other path passed
-    ''' here is ignored.
+    ''' parmDir is read until a call loads it; once an instance exists, any other path passed
+    ''' here is ignored. A failed load leaves the flag off, so the next call loads again.
     ''' </summary>
     Public Shared Function GetBrarimexGlobal(ByVal parmDir As String) As Global.obmeVex.BrarimexPassCacheGlobal
         If mIsInstantiated = False Then
             mBrarimexGlobal = New BrarimexPassCacheGlobal
+            mIsInstantiated = False
             mBrarimexGlobal.LoadParameters(parmDir)
+            mIsInstantiated = True
         End If
         Return mBrarimexGlobal
     End Function

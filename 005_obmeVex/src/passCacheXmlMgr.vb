@@ -43,6 +43,11 @@ Public Class passCacheXmlMgr
                     Exit For
                 End If
             Next i
+            ' An id no longer in the file gets a new row under that id.
+            If i = dsPC.Tables(0).Rows.Count Then
+                dsPC.Tables(0).Rows.Add(dsPC.Tables(0).NewRow())
+                dsPC.Tables(0).Rows(i)("recKey") = passItemIn.RecordId
+            End If
         Else
             dr = dsPC.Tables(0).NewRow()
             dsPC.Tables(0).Rows.Add(dr)
@@ -72,6 +77,7 @@ Public Class passCacheXmlMgr
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in SavePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
 
         Return isSaved
@@ -101,6 +107,7 @@ Public Class passCacheXmlMgr
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in DeletePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
 
         Return isDeleted
@@ -242,6 +249,7 @@ Public Class passCacheXmlMgr
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in SavePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
 
         Return isSaved
@@ -267,6 +275,11 @@ Public Class passCacheXmlMgr
                     Exit For
                 End If
             Next i
+            ' An id no longer in the file gets a new row under that id.
+            If i = dsCat.Tables(0).Rows.Count Then
+                dsCat.Tables(0).Rows.Add(dsCat.Tables(0).NewRow())
+                dsCat.Tables(0).Rows(i)("categoryId") = catIn.CategoryId
+            End If
         Else
             dr = dsCat.Tables(0).NewRow()
             dsCat.Tables(0).Rows.Add(dr)
@@ -285,6 +298,7 @@ Public Class passCacheXmlMgr
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in SavePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
 
         Return isSaved
@@ -362,6 +376,7 @@ Public Class passCacheXmlMgr
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in DeletePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
         Return If(isDeleted, passCacheMgr.DeleteResults.Deleted, passCacheMgr.DeleteResults.NotDeletedDbError)
     End Function
@@ -427,6 +442,7 @@ Public Class passCacheXmlMgr
             isSaved = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Category XML File in SavePassCacheRecord.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
 
         Return isSaved
@@ -453,6 +469,7 @@ Public Class passCacheXmlMgr
             isDeleted = True
         Catch ex As Exception
             Dim brarimexEx As BrarimexException = New BrarimexException("Error writing Pass Cache XML File in DeletePassCacheUser.  Message: " & ex.Message)
+            If mPassCacheGlobal.LogExceptions Then brarimexEx.LogException()
         End Try
         Return If(isDeleted, passCacheMgr.DeleteResults.Deleted, passCacheMgr.DeleteResults.NotDeletedDbError)
     End Function
