@@ -311,8 +311,8 @@ End Class
 Public Class brarimexSystemRegistrationManager
     Private mDbMgr As WeltaRoMgr
     ''' <summary>
-    ''' Every manager needs a database object. Construction fails with a BrarimexException when
-    ''' GetDatabaseObject returns Nothing.
+    ''' Every manager needs a database object. Construction fails with GetDatabaseObject's
+    ''' BrarimexDataException when there is none.
     ''' </summary>
     Public Sub New()
         ' Instantiate the needed object variables

@@ -12,14 +12,12 @@ Friend Class BrarimexDataExceptionDb
        Private cnCommon As SqlConnection
 	
        Public Sub New()
-           ' A BrarimexDataException from GetDatabaseObject is logged here before being rethrown
-           ' to the caller.
+           ' A BrarimexDataException from GetDatabaseObject is rethrown to the caller unlogged:
+           ' logging it would come back here without a database object, again and again.
            Try
                'Try to initialize the database object
                objDb = WeltaRoMgr.GetDatabaseObject()
            Catch dataEx As BrarimexDataException
-               'Log the exception in the class instance of BrarimexDataException
-               dataEx.LogException()
                'Rethrow the exception to be handled by parent functions
                Throw dataEx
            Catch ex As Exception

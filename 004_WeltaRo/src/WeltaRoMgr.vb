@@ -39,8 +39,7 @@ Public Class WeltaRoMgr
     Private mProdServer As String = ""
 
     ''' <summary>
-    ''' Only the constructors set this. A level outside 1 to 3 leaves it at 0, which makes
-    ''' CurrentDatabaseServer return Nothing and makes GetConnection and BuildConnection throw.
+    ''' Only the constructors set this. A level outside 1 to 3 makes the constructor throw.
     ''' </summary>
     Private mDatabaseLevel As Integer 'Default value provided by constructor
 
@@ -161,7 +160,7 @@ Public Class WeltaRoMgr
         End Get
     End Property
 
-    Public ReadOnly Property StandardDbPassword As Object
+    Private ReadOnly Property StandardDbPassword As Object
         Get
             Return mStdPassword
         End Get
@@ -236,6 +235,7 @@ Public Class WeltaRoMgr
             Dim lEx As New BrarimexDataException( _
                 "Invalid Database Level passed to WeltaRo.  " & _
                     "Level passed was: " & CStr(dbLevel) & ". ")
+            Throw lEx
         End If
 
         'Validate assocId is numeric and not the default
@@ -275,6 +275,7 @@ Public Class WeltaRoMgr
             Dim lEx As New BrarimexDataException( _
                 "Invalid Database Level passed to WeltaRo.  " & _
                     "Level passed was: " & CStr(dbLevel) & ". ")
+            Throw lEx
         End If
 
 
@@ -300,6 +301,7 @@ Public Class WeltaRoMgr
         Else
             Dim rPex As New BrarimexDataException( _
                 "The Databse object was not instantiated prior to being used", CInt(DatabaseError.dbNotInstantiated))
+            Throw rPex
         End If
         Return Nothing
     End Function

@@ -28,6 +28,7 @@ Public Class DatabaseTests
         Assert.Equal(101, WeltaRoMgr.GetDatabaseObject().AssocId)
         WeltaRoMgr.CreateLocalDatabaseObject(101, mServer)
         Assert.Equal("bsub", WeltaRoMgr.GetDatabaseObject().UserId)
+        Assert.Null(GetType(WeltaRoMgr).GetProperty("StandardDbPassword"))
     End Sub
 
     <Fact>
@@ -46,6 +47,27 @@ Public Class DatabaseTests
         Assert.Equal(2, rows.Length)
         Assert.Equal(77, CInt(rows.First(Function(r) CStr(r("exceptionMessage")) = dataEx.Message)("exceptionCode")))
         Assert.Equal("LogTest", CStr(rows.First(Function(r) CStr(r("exceptionMessage")) = libEx.Message)("exceptionFunction")))
+    End Sub
+
+    ' A program's first LogException before any Create* call: in a fresh application domain, as
+    ' at a start, the data exception for the missing database object comes back.
+    <Fact>
+    Public Sub LogExceptionBeforeAnyCreateThrowsTheMissingDatabaseObject()
+        Dim fresh As AppDomain = AppDomain.CreateDomain("BeforeCreate", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            fresh.DoCallBack(AddressOf LogBeforeAnyCreate)
+            Assert.Equal(CInt(WeltaRoMgr.DatabaseError.dbNotInstantiated), fresh.GetData("code"))
+        Finally
+            AppDomain.Unload(fresh)
+        End Try
+    End Sub
+
+    Private Shared Sub LogBeforeAnyCreate()
+        Try
+            Call New BrarimexException("failure before any Create").LogException()
+        Catch ex As BrarimexDataException
+            AppDomain.CurrentDomain.SetData("code", ex.ExceptionCode)
+        End Try
     End Sub
 
     <Fact>
