@@ -148,7 +148,7 @@ Public Class BrarimexDbXfer
     ' Any non-empty name compares greater than "". Example output: "BrarimexDbXfer v.1.0 - 3
     ' quaroVio", followed by one "Param: @systemId - 5" line for each parm.
     If mDatabaseName > "" Or mDatabaseId > 0 Then
-      If mParmList.Count > 0 Then
+      If Not mParmList Is Nothing AndAlso mParmList.Count > 0 Then
         sXml = mClassName & " v." & mClassVersion & " - " & mDatabaseId & " " & mDatabaseName & vbCrLf
         For Each myParm In mParmList
           sXml &= "Param: " & myParm.ParmName & " - " & myParm.ParmValue & vbCrLf
@@ -248,10 +248,10 @@ Public Class BrarimexDbParmList
   End Property
 
   'Return the parm in the List collection by name... 
-  Public Function GetParmByName(ByVal parmNameIn As Integer) As BrarimexDbParm
+  Public Function GetParmByName(ByVal parmNameIn As String) As BrarimexDbParm
     Dim item As BrarimexDbParm
     For Each item In List
-      If CType(item.ParmName, Double) = parmNameIn Then
+      If item.ParmName = parmNameIn Then
         Return item
       End If
     Next
@@ -298,10 +298,10 @@ Public Class BrarimexDbParmCollection
   End Property
 
   'Return the parm in the List collection by name... 
-  Public Function GetParmByName(ByVal parmNameIn As Integer) As BrarimexDbParm
+  Public Function GetParmByName(ByVal parmNameIn As String) As BrarimexDbParm
     Dim item As BrarimexDbParm
     For Each item In List
-      If CType(item.ParmName, Double) = parmNameIn Then
+      If item.ParmName = parmNameIn Then
         Return item
       End If
     Next
@@ -546,7 +546,7 @@ Public Class BrarimexDbAccess
 
     Catch exc As Exception
 
-      Throw exc
+      Throw
 
     End Try
 
@@ -577,7 +577,7 @@ Public Class BrarimexDbAccess
     command.CommandType = CommandType.StoredProcedure
 
     For Each parm In mParmList
-      command.Parameters.Add(New SqlParameter(parm.ParmName, parm.ParmValue))
+      command.Parameters.Add(New SqlParameter(parm.ParmName, If(parm.ParmValue Is Nothing AndAlso parm.ParmCanBeNull, DBNull.Value, parm.ParmValue)))
     Next
 
     ' This captures the procedure's RETURN status into ReturnValue. No parm in the list may use
@@ -608,6 +608,8 @@ Public Class BrarimexDbAccess
     Catch sqlExc As SqlException
 
       If sqlExc.Number = mRecordAlreadyExists And tryUpdateAfterFailFlag And updateSproc > "" Then
+        ' Update opens a connection of its own in cn, so Insert's is closed first.
+        cn.Close()
         successfulFlag = Update(dbXferIn, updateSproc)
       Else
         Throw New BrarimexDataException("Unable to insert record in Insert() in WeltaRo.WeltaRoAccess. . Sql Error in is " & sqlExc.Number & " - " & sqlExc.Message, Today.ToShortDateString, Now.ToShortTimeString)
@@ -646,7 +648,7 @@ Public Class BrarimexDbAccess
     command.CommandType = CommandType.StoredProcedure
 
     For Each parm In mParmList
-      command.Parameters.Add(New SqlParameter(parm.ParmName, parm.ParmValue))
+      command.Parameters.Add(New SqlParameter(parm.ParmName, If(parm.ParmValue Is Nothing AndAlso parm.ParmCanBeNull, DBNull.Value, parm.ParmValue)))
     Next
 
     Try
@@ -696,7 +698,7 @@ Public Class BrarimexDbAccess
     command.CommandType = CommandType.StoredProcedure
 
     For Each parm In mParmList
-      command.Parameters.Add(New SqlParameter(parm.ParmName, parm.ParmValue))
+      command.Parameters.Add(New SqlParameter(parm.ParmName, If(parm.ParmValue Is Nothing AndAlso parm.ParmCanBeNull, DBNull.Value, parm.ParmValue)))
     Next
 
     Try
@@ -746,7 +748,7 @@ Public Class BrarimexDbAccess
 
     If Not mParmList Is Nothing Then
       For Each parm In mParmList
-        adapter.SelectCommand.Parameters.Add(New SqlParameter(parm.ParmName, parm.ParmValue))
+        adapter.SelectCommand.Parameters.Add(New SqlParameter(parm.ParmName, If(parm.ParmValue Is Nothing AndAlso parm.ParmCanBeNull, DBNull.Value, parm.ParmValue)))
       Next
     End If
 
@@ -801,7 +803,7 @@ Public Class BrarimexDbAccess
 
     If Not mParmList Is Nothing Then
       For Each parm In mParmList
-        command.Parameters.Add(New SqlParameter(parm.ParmName, parm.ParmValue))
+        command.Parameters.Add(New SqlParameter(parm.ParmName, If(parm.ParmValue Is Nothing AndAlso parm.ParmCanBeNull, DBNull.Value, parm.ParmValue)))
       Next
     End If
 

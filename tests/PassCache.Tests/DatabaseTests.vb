@@ -90,6 +90,14 @@ Public Class DatabaseTests
         keyParms.Add(New BrarimexDbParm("@custEmail", "access@example.com"))
         Dim keyXfer As New BrarimexDbXfer("quaroVio", keyParms, mDb)
         Assert.Equal("S2", CStr(db.GetRecord(keyXfer, "spBrarimexSelKeyRegistration", "keys").Tables("keys").Rows(0)("serialKey")))
+        Assert.Same(parms(2), parms.GetParmByName("@serialKey"))
+        Dim parmColl As New BrarimexDbParmCollection
+        parmColl.Add(parms(1))
+        Assert.Same(parms(1), parmColl.GetParmByName("@custEmail"))
+        parms.GetParmByName("@serialKey").ParmValue = Nothing
+        parms.GetParmByName("@serialKey").ParmCanBeNull = True
+        Assert.True(db.Update(xfer, "spBrarimexUpdateKeyRegistration"))
+        Assert.True(IsDBNull(db.GetRecord(keyXfer, "spBrarimexSelKeyRegistration", "keys").Tables("keys").Rows(0)("serialKey")))
         Assert.Equal(1, CInt(db.GetValue(keyXfer, "spBrarimexSelKeyRegistration")))
         Assert.True(db.Delete(keyXfer, "spBrarimexDeleteKeyRegistration"))
         Assert.Throws(Of BrarimexDataException)(Function() db.Delete(keyXfer, "spBrarimexDeleteKeyRegistration"))
