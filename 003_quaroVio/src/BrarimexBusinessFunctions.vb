@@ -51,12 +51,12 @@ Public Module BrarimexBusinessFunctions
 
     Public Function IsValidWebSite(ByVal strIn As String) As Boolean
         Dim bFlag As Boolean = False
-        If Regex.IsMatch(strIn, "http://([\w-]\.)+[\w-](/[\w- ./?%=]*)?") Or Regex.IsMatch(strIn, "([\w-]\.)+[\w-](/[\w- ./?%=]*)?") Then bFlag = True
+        If Regex.IsMatch(strIn, "^https?://([\w-]+\.)+[\w-]+(/[\w- ./?%=]*)?") Or Regex.IsMatch(strIn, "^([\w-]+\.)+[\w-]+(/[\w- ./?%=]*)?") Then bFlag = True
         Return bFlag
     End Function
 
     Public Function IsValidPhoneNumber(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "((\(\d{3}\) ?)|(\d{3}-))?\d{3}-\d{4}")
+        Return Regex.IsMatch(strIn, "^((\(\d{3}\) ?)|(\d{3}-))?\d{3}-\d{4}$")
     End Function
 
     Public Function IsValidTaxId(ByVal strIn As String) As Boolean
@@ -70,6 +70,6 @@ Public Module BrarimexBusinessFunctions
     End Function
 
     Public Function IsValidZipCode(ByVal strIn As String) As Boolean
-        Return Regex.IsMatch(strIn, "\d{5}(-\d{4})?")
+        Return Regex.IsMatch(strIn, "^\d{5}(-\d{4})?$")
     End Function
 End Module

@@ -71,10 +71,14 @@ Public Class BusinessRuleTests
         Assert.False(IsValidSsn("123456789"))
         Assert.True(IsValidPhoneNumber("(555) 123-4567"))
         Assert.False(IsValidPhoneNumber("5551234"))
+        Assert.False(IsValidPhoneNumber("call 555-123-4567 today"))
         Assert.True(IsValidZipCode("12345-6789"))
         Assert.False(IsValidZipCode("1234"))
+        Assert.False(IsValidZipCode("123456"))
         Assert.True(IsValidWebSite("www.example.com"))
+        Assert.True(IsValidWebSite("https://www.example.com/login"))
         Assert.False(IsValidWebSite("example"))
+        Assert.False(IsValidWebSite("Meet at 5.30"))
     End Sub
 
     <Fact>
