@@ -20,13 +20,13 @@ Public Class brarimexRole
     Public ReadOnly Property ClassVersion() As Object _
         Implements IQuaroVioBase.ClassVersion
         Get
-            Return mClassRelease
+            Return mClassVersion
         End Get
     End Property
     Public ReadOnly Property ClassRelease() As Object _
         Implements IQuaroVioBase.ClassRelease
         Get
-            Return mClassVersion
+            Return mClassRelease
         End Get
     End Property
     Public ReadOnly Property ClassDescription() As Object _
@@ -83,7 +83,7 @@ Public Class brarimexRole
         ' Initialize the object variables
         mRoleId = 0
         mRoleDescrip = ""
-        mRoleAbbrev = 0
+        mRoleAbbrev = ""
         mRoleSynopsis = ""
     End Sub
     ''' <summary>
@@ -94,7 +94,7 @@ Public Class brarimexRole
         ' Initialize the object variables
         mRoleId = roleIdIn
         mRoleDescrip = ""
-        mRoleAbbrev = 0
+        mRoleAbbrev = ""
         mRoleSynopsis = ""
 
         ' Load the rest of the data

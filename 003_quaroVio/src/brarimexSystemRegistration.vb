@@ -66,13 +66,13 @@ Public Class brarimexSystemRegistration
     Public ReadOnly Property ClassVersion() As Object _
         Implements IQuaroVioBase.ClassVersion
         Get
-            Return mClassRelease
+            Return mClassVersion
         End Get
     End Property
     Public ReadOnly Property ClassRelease() As Object _
         Implements IQuaroVioBase.ClassRelease
         Get
-            Return mClassVersion
+            Return mClassRelease
         End Get
     End Property
     Public ReadOnly Property ClassDescription() As Object _
