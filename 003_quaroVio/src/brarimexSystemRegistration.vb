@@ -66,13 +66,13 @@ Public Class brarimexSystemRegistration
     Public ReadOnly Property ClassVersion() As Object _
         Implements IQuaroVioBase.ClassVersion
         Get
-            Return mClassRelease
+            Return mClassVersion
         End Get
     End Property
     Public ReadOnly Property ClassRelease() As Object _
         Implements IQuaroVioBase.ClassRelease
         Get
-            Return mClassVersion
+            Return mClassRelease
         End Get
     End Property
     Public ReadOnly Property ClassDescription() As Object _
@@ -311,8 +311,8 @@ End Class
 Public Class brarimexSystemRegistrationManager
     Private mDbMgr As WeltaRoMgr
     ''' <summary>
-    ''' Every manager needs a database object. Construction fails with a BrarimexException when
-    ''' GetDatabaseObject returns Nothing.
+    ''' Every manager needs a database object. Construction fails with GetDatabaseObject's
+    ''' BrarimexDataException when there is none.
     ''' </summary>
     Public Sub New()
         ' Instantiate the needed object variables

@@ -28,6 +28,7 @@ Public Class DatabaseTests
         Assert.Equal(101, WeltaRoMgr.GetDatabaseObject().AssocId)
         WeltaRoMgr.CreateLocalDatabaseObject(101, mServer)
         Assert.Equal("bsub", WeltaRoMgr.GetDatabaseObject().UserId)
+        Assert.Null(GetType(WeltaRoMgr).GetProperty("StandardDbPassword"))
     End Sub
 
     <Fact>
@@ -46,6 +47,27 @@ Public Class DatabaseTests
         Assert.Equal(2, rows.Length)
         Assert.Equal(77, CInt(rows.First(Function(r) CStr(r("exceptionMessage")) = dataEx.Message)("exceptionCode")))
         Assert.Equal("LogTest", CStr(rows.First(Function(r) CStr(r("exceptionMessage")) = libEx.Message)("exceptionFunction")))
+    End Sub
+
+    ' A program's first LogException before any Create* call: in a fresh application domain, as
+    ' at a start, the data exception for the missing database object comes back.
+    <Fact>
+    Public Sub LogExceptionBeforeAnyCreateThrowsTheMissingDatabaseObject()
+        Dim fresh As AppDomain = AppDomain.CreateDomain("BeforeCreate", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        Try
+            fresh.DoCallBack(AddressOf LogBeforeAnyCreate)
+            Assert.Equal(CInt(WeltaRoMgr.DatabaseError.dbNotInstantiated), fresh.GetData("code"))
+        Finally
+            AppDomain.Unload(fresh)
+        End Try
+    End Sub
+
+    Private Shared Sub LogBeforeAnyCreate()
+        Try
+            Call New BrarimexException("failure before any Create").LogException()
+        Catch ex As BrarimexDataException
+            AppDomain.CurrentDomain.SetData("code", ex.ExceptionCode)
+        End Try
     End Sub
 
     <Fact>
@@ -68,6 +90,14 @@ Public Class DatabaseTests
         keyParms.Add(New BrarimexDbParm("@custEmail", "access@example.com"))
         Dim keyXfer As New BrarimexDbXfer("quaroVio", keyParms, mDb)
         Assert.Equal("S2", CStr(db.GetRecord(keyXfer, "spBrarimexSelKeyRegistration", "keys").Tables("keys").Rows(0)("serialKey")))
+        Assert.Same(parms(2), parms.GetParmByName("@serialKey"))
+        Dim parmColl As New BrarimexDbParmCollection
+        parmColl.Add(parms(1))
+        Assert.Same(parms(1), parmColl.GetParmByName("@custEmail"))
+        parms.GetParmByName("@serialKey").ParmValue = Nothing
+        parms.GetParmByName("@serialKey").ParmCanBeNull = True
+        Assert.True(db.Update(xfer, "spBrarimexUpdateKeyRegistration"))
+        Assert.True(IsDBNull(db.GetRecord(keyXfer, "spBrarimexSelKeyRegistration", "keys").Tables("keys").Rows(0)("serialKey")))
         Assert.Equal(1, CInt(db.GetValue(keyXfer, "spBrarimexSelKeyRegistration")))
         Assert.True(db.Delete(keyXfer, "spBrarimexDeleteKeyRegistration"))
         Assert.Throws(Of BrarimexDataException)(Function() db.Delete(keyXfer, "spBrarimexDeleteKeyRegistration"))
