@@ -135,8 +135,9 @@ Public Class frmPassCacheCustomize
 			retBool = True
 			sbPanel1.Text = "Configuration file saved..."
 		Catch exp As Exception
+			' Reported in the status bar; the False return makes the caller show its error message.
 			Dim myBrarimexException As New BrarimexException("Exception saving Parm Values in frmCustomize. Message is: " & exp.Message)
-			Throw myBrarimexException
+			sbPanel1.Text = myBrarimexException.Message
 		End Try
 
 		Return retBool

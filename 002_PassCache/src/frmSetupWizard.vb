@@ -124,14 +124,15 @@ Public Class frmSetupWizard
                     MessageBox.Show("The following errors have been encountered: " & "Invalid Serial Number.  Please contact The Quavatix Group for assistance.", "Error on Screen", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 Else
-                    CreateNewUser()
+                    ' A user record that is refused or not saved leaves the wizard open.
+                    If Not CreateNewUser() Then Exit Sub
                     SetPermRegistryValues()
                     mProcessingComplete = True
                     Me.Close()
                 End If
             Else
                 If Not TempRegistryIsSet() Then
-                    CreateNewUser()
+                    If Not CreateNewUser() Then Exit Sub
                     SetTempRegistryValues()
                 End If
 
@@ -154,16 +155,16 @@ Public Class frmSetupWizard
 
     End Sub
 
-    Private Sub CreateNewUser()
+    Private Function CreateNewUser() As Boolean
         Dim passCacheUserObject As New obmeVex.passCacheUser
 
         passCacheUserObject.UserId = systemIdNumber
         passCacheUserObject.UserLogon = txtDefaultLogin.Text
         passCacheUserObject.UserName = txtDefaultName.Text
         passCacheUserObject.UserPassword = txtUserPassword.Text
-        SavePassCacheUserRecord(passCacheUserObject)
+        Return SavePassCacheUserRecord(passCacheUserObject)
 
-    End Sub
+    End Function
 
     Private Function CheckScreenFieldsForError() As Boolean
         Dim isError As Boolean = False 'start w/o error assumption
@@ -201,7 +202,7 @@ Public Class frmSetupWizard
 
     End Function
 
-    Private Sub SavePassCacheUserRecord(ByVal passCacheUserItem As obmeVex.passCacheUser)
+    Private Function SavePassCacheUserRecord(ByVal passCacheUserItem As obmeVex.passCacheUser) As Boolean
         Dim validationList As QuaroVio.BrarimexValidationList
         Dim result As String
         Dim validationItem As quaroVio.BrarimexValidate
@@ -213,11 +214,12 @@ Public Class frmSetupWizard
                 result &= validationItem.FormattedErrorString & Chr(13) & Chr(10)
             Next
             MessageBox.Show(result, "Errors in User Data", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         Else
-            Call passCacheUserItem.Persist()
+            Return passCacheUserItem.Persist()
         End If
 
-    End Sub
+    End Function
 
     Private Function SerialNumberValid() As Boolean
         Dim licenseKey As String

@@ -184,7 +184,7 @@ Public Class StartTests
         Dim parms As String = Application.StartupPath & "/PassCacheParms.xml"
         Dim shipped As String = File.ReadAllText(parms)
         Try
-            Using harness As New FormHarness(DialogResult.Cancel, DialogResult.Yes), form As New frmPassCacheCustomize
+            Using harness As New FormHarness(DialogResult.OK, DialogResult.Cancel, DialogResult.Yes), form As New frmPassCacheCustomize
                 Run(form, "frmPassCacheCustomize_Load")
                 Dim before As String = TextOf(form, "txtDefaultLogin")
                 Fill(form, "txtDefaultLogin", "changed")
@@ -192,6 +192,13 @@ Public Class StartTests
                 Assert.Equal(before, TextOf(form, "txtDefaultLogin"))
                 Fill(form, "txtDefaultLogin", "deflogin", "txtDefaultName", "", "txtDefaultEmail", "def@example.com")
                 FormHarness.Field(Of CheckBox)(form, "cbShowPassword").Checked = True
+                ' A settings file that can't be written (a folder in its place): Save says so and the form goes on.
+                File.Delete(parms)
+                Directory.CreateDirectory(parms)
+                Run(form, "btnSave_Click")
+                Directory.Delete(parms)
+                File.WriteAllText(parms, shipped)
+                Assert.StartsWith("Error saving configuration file.", harness.Messages(0))
                 Dim closing As New CancelEventArgs
                 Run(form, "frmPassCacheCustomize_Closing", form, closing)
                 Assert.True(closing.Cancel)
@@ -212,6 +219,7 @@ Public Class StartTests
                 Assert.Equal("def@example.com", TextOf(record, "txtEmail"))
             End Using
         Finally
+            If Directory.Exists(parms) Then Directory.Delete(parms)
             File.WriteAllText(parms, shipped)
             theGlobal.LoadParameters(parms)
         End Try
