@@ -137,38 +137,53 @@ Public Class frmPassCacheExport
             ' The path always gets ".txt" appended, so the file name is entered without an
             ' extension. For example, "C:\Out" and "logins" give "C:\Out\logins.txt". An existing
             ' file at that path is overwritten.
-            Dim sw As New StreamWriter(txtDirectory.Text & "\" & txtFileName.Text & ".txt")
-            sw.WriteLine(line)
-            For i As Integer = 0 To dsOut.Tables(0).Rows.Count - 1
-                line = ""
-                line += dsOut.Tables(0).Rows(i)("recKey") & delimChar
-                line += dsOut.Tables(0).Rows(i)("userId") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetDescription") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetCategory") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetLogIn") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetPassword") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetUserName") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetEmail") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetWebSite") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetFtp") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetComments") & delimChar
-                line += dsOut.Tables(0).Rows(i)("targetpasswordAnswer") & delimChar
-                line += dsOut.Tables(0).Rows(i)("lastUpdatedDate")
+            ' Using closes the file on every path, a failed write included.
+            Using sw As New StreamWriter(txtDirectory.Text & "\" & txtFileName.Text & ".txt")
                 sw.WriteLine(line)
-                ' The cap keeps Value within Maximum, which the ProgressBar requires. With 3 rows
-                ' the bar goes 33, 66, 99 and then 100 instead of 132.
-                progBar.Value = Math.Min(progBar.Value + onePercent, 100)
-            Next
-            progBar.Value = 100
-            sw.Close()
+                For i As Integer = 0 To dsOut.Tables(0).Rows.Count - 1
+                    line = ""
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("recKey"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("userId"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetDescription"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetCategory"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetLogIn"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetPassword"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetUserName"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetEmail"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetWebSite"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetFtp"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetComments"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("targetpasswordAnswer"), delimChar) & delimChar
+                    line += DelimitedValue(dsOut.Tables(0).Rows(i)("lastUpdatedDate"), delimChar)
+                    sw.WriteLine(line)
+                    ' The cap keeps Value within Maximum, which the ProgressBar requires. With 3 rows
+                    ' the bar goes 33, 66, 99 and then 100 instead of 132.
+                    progBar.Value = Math.Min(progBar.Value + onePercent, 100)
+                Next
+                progBar.Value = 100
+            End Using
         Catch ex As Exception
+            ' Thrown on, so that the export is not reported as done.
             Dim brarimexEx As New BrarimexException("Error Writing Export File: " & ex.Message)
+            Throw brarimexEx
         End Try
     End Sub
 
     ''' <summary>
-    ''' Every missing field is collected into one message and shown once. Only emptiness is checked
-    ''' here.
+    ''' A value that holds the delimiter, a double quote or a line break is put in double quotes,
+    ''' its own double quotes doubled, so that it stays one field; any other value is written as is.
+    ''' </summary>
+    Private Function DelimitedValue(ByVal value As Object, ByVal delimChar As String) As String
+        Dim text As String = "" & value
+        If text.Contains(delimChar) OrElse text.IndexOfAny(New Char() {""""c, ControlChars.Cr, ControlChars.Lf}) > -1 Then
+            Return """" & text.Replace("""", """""") & """"
+        End If
+        Return text
+    End Function
+
+    ''' <summary>
+    ''' Every missing field, and a missing format, is collected into one message and shown once.
+    ''' Only emptiness is checked here.
     ''' </summary>
     Private Function ValidateScreen() As Boolean
         Dim returnVal As Boolean = True
@@ -186,6 +201,10 @@ Public Class frmPassCacheExport
         ' character.
         If cbOutputOtherDelim.Checked = True AndAlso txtDelimChar.Text = "" Then
             errorMsg &= "A delimiter character is required when selecting Other Delimeter;"
+            returnVal = False
+        End If
+        If Not (cbOutputXml.Checked OrElse cbOutputCsd.Checked OrElse cbOutputOtherDelim.Checked) Then
+            errorMsg &= "An output format is required;"
             returnVal = False
         End If
 

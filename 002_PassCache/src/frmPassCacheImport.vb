@@ -56,6 +56,8 @@ Public Class frmPassCacheImport
         If responseDialog = 6 Then
             Dim ds As DataSet
             Dim fName As String = GetFile()
+            ' Cancel in the file dialog ends the import with the records untouched.
+            If fName = "" Then Exit Sub
 
             ds = mPcMgr.ImportUnencryptedPassCacheFile(fName)
 
@@ -79,7 +81,7 @@ Public Class frmPassCacheImport
     End Sub
 
     Private Function GetFile() As String
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Return ""
         Return OpenFileDialog1.FileName
     End Function
 

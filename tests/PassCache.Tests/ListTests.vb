@@ -163,6 +163,7 @@ Public Class ListTests
     Public Sub ExportWritesTheRecordsDecryptedAsXmlCommaAndOtherDelimited()
         Dim user = LogIn()
         Dim rec = NewRecord(user, 0, Unique("exp"))
+        Dim comma = NewRecord(user, 0, Unique("exp") & ", home")
         Dim folder = Directory.CreateDirectory(Path.Combine(Application.StartupPath, Unique("export"))).FullName
         For Each kind In {"cbOutputXml", "cbOutputCsd", "cbOutputOtherDelim"}
             Assert.Equal(3, Export(folder, kind, kind).Count)
@@ -175,6 +176,12 @@ Public Class ListTests
         Assert.Contains(File.ReadAllLines(Path.Combine(folder, "cbOutputCsd.txt")), Function(l) l.StartsWith(line))
         Assert.Contains(File.ReadAllLines(Path.Combine(folder, "cbOutputOtherDelim.txt")), Function(l) l.StartsWith(line.Replace(",", "|")))
         Assert.StartsWith("RecordKey|UserId|Description|", File.ReadAllLines(Path.Combine(folder, "cbOutputOtherDelim.txt"))(0))
+        ' A value that holds the delimiter is quoted, so in the comma file only.
+        Dim quoted = Function(v As Object) """" & CStr(v) & """"
+        line = String.Join(",", {comma.RecordId, user.UserId, quoted(comma.Description), 0, "me <&>", quoted(comma.Password), ""})
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "cbOutputCsd.txt")), Function(l) l.StartsWith(line))
+        line = String.Join("|", {comma.RecordId, user.UserId, comma.Description, 0, "me <&>", comma.Password, ""})
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "cbOutputOtherDelim.txt")), Function(l) l.StartsWith(line))
     End Sub
 
     <Fact>
@@ -182,6 +189,8 @@ Public Class ListTests
         LogIn()
         Assert.Equal("An output directory is required;An output file name is required;", Export("", "", "cbOutputXml")(1))
         Assert.Equal("A delimiter character is required when selecting Other Delimeter;", Export(Path.GetTempPath(), "x", "cbOutputOtherDelim", "")(1))
+        ' A comma file that can't be written (no such folder) is not reported as exported.
+        Assert.Throws(Of quaroVio.BrarimexException)(Sub() Export(Path.Combine(Path.GetTempPath(), Unique("none")), "x", "cbOutputCsd"))
     End Sub
 
     <Fact>
@@ -191,9 +200,15 @@ Public Class ListTests
         Dim before = New passCacheMgr().GetAllPassCacheRecordsUnencrypted().Tables(0)
         Dim folder = Directory.CreateDirectory(Path.Combine(Application.StartupPath, Unique("import"))).FullName
         Export(folder, "all", "cbOutputXml")
-        Using harness As New FormHarness(DialogResult.Yes, DialogResult.OK, DialogResult.OK), form As New frmPassCacheImport
+        ' The file dialog's Open button (Mono's dialog answers OK only to it).
+        Dim openFile As Action(Of Form) = Sub(f) f.BeginInvoke(New MethodInvoker(Sub() CType(f.AcceptButton, Button).PerformClick()))
+        Using harness As New FormHarness(DialogResult.Yes, DialogResult.Cancel, DialogResult.Yes, openFile, DialogResult.OK), form As New frmPassCacheImport
             form.Show()
             FormHarness.Field(Of OpenFileDialog)(form, "OpenFileDialog1").FileName = Path.Combine(folder, "all.xml")
+            ' Cancel in the file dialog imports nothing.
+            FormHarness.Invoke(form, "btnImport_Click")
+            Assert.Equal(2, harness.Messages.Count)
+            Assert.False(form.ImportWorked)
             FormHarness.Invoke(form, "btnImport_Click")
             Assert.Equal("Import has completed.", harness.Messages.Last())
             Assert.True(form.ImportWorked)
