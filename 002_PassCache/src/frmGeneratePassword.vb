@@ -61,26 +61,25 @@ Public Class frmGeneratePassword
             Dim i As Integer = MessageBox.Show("This is a very short password length.  Unless it is required by the using system, the " & _
             "password length should be increased.", _
             "Password Generation Warning", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning)
-            ' 2 is DialogResult.Cancel, which returns focus to the length field. Retry also ends
-            ' without generating, because only lengths above 5 reach the Else branch.
-            If i = 2 Then
+            ' 2 is DialogResult.Cancel, which returns focus to the length field. Retry keeps a
+            ' short length of 1 to 5, as a using system may require, and generates below.
+            If i = 2 OrElse CType(txtPasswordLen.Text, Integer) < 1 Then
                 txtPasswordLen.Focus()
                 Exit Sub
             End If
-        Else
-            Dim brarimexC As quaroVio.brarimexCryptoSimple = New quaroVio.brarimexCryptoSimple
-            Dim charset As Char()
-            charset = txtCharSet.Text.ToCharArray
-            ' Characters are taken exactly as typed, including any duplicates or line breaks from
-            ' the multiline box.
-            mPassword = brarimexC.AutoGeneratePassword(charset, CType(txtPasswordLen.Text, Integer))
-            ' The caller reads PasswordWasGenerated to know whether GeneratedPassword holds a
-            ' result.
-            mPasswordGenerated = True
-
-            'return to calling form.
-            Me.Close()
         End If
+        Dim brarimexC As quaroVio.brarimexCryptoSimple = New quaroVio.brarimexCryptoSimple
+        Dim charset As Char()
+        charset = txtCharSet.Text.ToCharArray
+        ' Characters are taken exactly as typed, including any duplicates or line breaks from
+        ' the multiline box.
+        mPassword = brarimexC.AutoGeneratePassword(charset, CType(txtPasswordLen.Text, Integer))
+        ' The caller reads PasswordWasGenerated to know whether GeneratedPassword holds a
+        ' result.
+        mPasswordGenerated = True
+
+        'return to calling form.
+        Me.Close()
 
     End Sub
 End Class

@@ -319,9 +319,10 @@ Public Class frmPassCacheQuick
     ''' <summary>
     ''' This relies on the list box being bound to mPcList in the same order, so row i is mPcList
     ''' item i. With no match, the loop ends without Return and yields 0, so the first row is
-    ''' selected.
+    ''' selected; an empty list yields -1, which selects nothing.
     ''' </summary>
     Private Function GetListBoxIndex(ByVal recIdIn As Object) As Integer
+        If Me.siteListBox.Items.Count = 0 Then Return -1
         For i As Integer = 0 To Me.siteListBox.Items.Count - 1
             If Me.mPcList.Item(i).RecordId = recIdIn Then
                 Return i

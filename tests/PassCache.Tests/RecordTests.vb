@@ -104,6 +104,19 @@ Public Class RecordTests
         EndQuick(quick)
     End Sub
 
+    <Fact>
+    Public Sub QuickWindowFindWithNoRecordsSelectsNothing()
+        SignIn()
+        Dim closeFind As Action(Of Form) = Sub(find) FormHarness.Invoke(find, "btnClose_Click")
+        Dim quick As New frmPassCacheQuick
+        Using harness As New FormHarness(closeFind)
+            quick.Show()
+            FormHarness.Invoke(quick, "mnuQuickFind_Click")
+            Assert.Equal(-1, FormHarness.Field(Of ListBox)(quick, "siteListBox").SelectedIndex)
+        End Using
+        EndQuick(quick)
+    End Sub
+
     ' Runs xdotool and gives what it printed.
     Private Shared Function Xdo(ByVal args As String) As String
         Using tool = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
@@ -266,20 +279,20 @@ Public Class RecordTests
 
     <Fact>
     Public Sub GeneratorRefusesAnEmptySetOrAWrongLengthAndWarnsOfWeakOnes()
-        Using harness As New FormHarness(DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.Cancel, DialogResult.Retry), gen As New frmGeneratePassword
+        Using harness As New FormHarness(DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.Cancel, DialogResult.OK, DialogResult.Retry), gen As New frmGeneratePassword
             gen.Show()
             Assert.Equal("32", Box(gen, "txtPasswordLen").Text)
-            For Each attempt In {":32", "abc:ten", "abcdefghijklmnopqrstuvwxyz:5", "abcdefghijklmnopqrstuvwxyz:5", "xyz:6"}
+            For Each attempt In {":32", "abc:ten", "abcdefghijklmnopqrstuvwxyz:5", "xyz:5"}
                 Box(gen, "txtCharSet").Text = attempt.Split(":"c)(0)
                 Box(gen, "txtPasswordLen").Text = attempt.Split(":"c)(1)
                 Assert.False(gen.PasswordWasGenerated)
                 FormHarness.Invoke(gen, "btnGenerate_Click")
             Next
-            ' Short lengths are refused whether the warning is answered Cancel or Retry.
-            Dim expected = {"empty Character Set", "so few", "must be a number", "very short password", "very short password", "so few"}
+            ' A short length is refused when the warning is answered Cancel, and kept on Retry.
+            Dim expected = {"empty Character Set", "so few", "must be a number", "very short password", "so few", "very short password"}
             Assert.Equal(expected.Length, harness.Messages.Count)
             Assert.All(expected.Zip(harness.Messages, Function(e, m) m.Contains(e)), AddressOf Assert.True)
-            Assert.Matches("^[xyz]{6}$", gen.GeneratedPassword)
+            Assert.Matches("^[xyz]{5}$", gen.GeneratedPassword)
         End Using
     End Sub
 
