@@ -87,10 +87,11 @@ Partial Public Class frmShowException
 		' The check ignores case, so an address that already starts with "mailto:" is not prefixed
 		' twice.
 		If LCase(Microsoft.VisualBasic.Left(cData, 7)) <> "mailto:" Then cData = "mailto:" & cData
-		If subject <> "" Then cData = cData & "?subject=" & subject
+		' The subject and body are escaped, so "&", "#", spaces and line breaks in them stay in the text.
+		If subject <> "" Then cData = cData & "?subject=" & Uri.EscapeDataString(subject)
 		If body <> "" Then
 			' "?" starts the query and "&" joins later parts, e.g. "mailto:x?subject=S&body=B".
-			cData = cData & IIf(subject = "", "?", "&") & "body=" & body
+			cData = cData & IIf(subject = "", "?", "&") & "body=" & Uri.EscapeDataString(body)
 		End If
 		Try
 			' Any exception from launching the mail handler makes the function return False.
@@ -115,6 +116,8 @@ Partial Public Class frmShowException
 			pp.ShowDialog()
 		Catch ex As Exception
 			MsgBox("An error occurred while trying to load the document for Print Preview. Make sure you currently have access to a printer. A printer must be connected and accessible for Print Preview to work.", MsgBoxStyle.Critical, Me.Text)
+		Finally
+			pp.Dispose()
 		End Try
 
 	End Sub
@@ -175,6 +178,8 @@ Partial Public Class frmShowException
 			intCurrentChar = 0
 
 		End If
+		font.Dispose()
+		objFormat.Dispose()
 
 	End Sub
 
