@@ -40,6 +40,6 @@ Public Class frmAboutPassCache
     End Sub
 
     Private Sub llWebSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llWebSite.LinkClicked
-        Process.Start("http:\\www.contoso.example")
+        Process.Start("http://www.contoso.example")
     End Sub
 End Class

@@ -34,7 +34,7 @@ Partial Public Class frmBrarimexAbout
 
         ' The target is fixed here and never reads llWebSite.Text, so changing the displayed
         ' address leaves the opened link unchanged.
-        System.Diagnostics.Process.Start("http:\\www.brightfield.example")
+        System.Diagnostics.Process.Start("http://www.brightfield.example")
 
     End Sub
 

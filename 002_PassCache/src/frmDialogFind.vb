@@ -286,7 +286,7 @@ Public Class frmDialogFind
             Case "Ftp"
                 tableStyleObject.GridColumnStyles.Add(ftpCol)
             Case "Description"
-                tableStyleObject.GridColumnStyles.Add(commentsCol)
+                ' Description is already shown.
         End Select
         ' A new style is built on every search. The old one is removed first because the grid
         ' rejects two styles with the same MappingName.
