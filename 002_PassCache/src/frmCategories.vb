@@ -87,11 +87,15 @@ Public Class frmCategories
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' A category picked in the list is edited, so a pending new record is left.
+        mNewRecord = False
         LoadScreenFields()
     End Sub
 
     Private Sub LoadScreenFields()
         'Loads/Refreshes the fields on the screen
+        ' An empty list has no item to load.
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         txtCategoryId.Text = CType(ListBox1.SelectedItem, passCacheCategory).CategoryId
         txtCategory.Text = CType(ListBox1.SelectedItem, passCacheCategory).Category
         pnlBarLeft.Text = "Record Loaded..."
@@ -112,15 +116,15 @@ Public Class frmCategories
             UnloadScreen(catitem)
             SavePassCacheCatRecord(catitem)
             catitem = Nothing
-            mNewRecord = False
         Else
             'routine save
             If ScreenHasChanges() Then
                 'save any changes
-                UnloadScreen(CType(ListBox1.SelectedItem, passCacheCategory))
-                ' UnloadScreen has already written the text into the selected item itself, so this
-                ' saves that same object.
-                SavePassCacheCatRecord(CType(ListBox1.SelectedItem, passCacheCategory))
+                ' The text goes into a copy of the selected item, so a failed save leaves the item
+                ' as stored and the screen still counts as changed.
+                Dim catitem As New passCacheCategory(CInt(CType(ListBox1.SelectedItem, passCacheCategory).CategoryId))
+                UnloadScreen(catitem)
+                SavePassCacheCatRecord(catitem)
             Else
                 'skip and do nothing.
             End If
@@ -162,9 +166,10 @@ Public Class frmCategories
         Else
             'Save the record
             If passCacheCatItem.Persist() Then
-                ' The list is reloaded only after a successful Persist, so a failed save leaves
-                ' the edited item in place.
+                ' The list is reloaded only after a successful Persist, and only then does a new
+                ' record stop being new, so a failed save keeps the screen's record as it was.
                 pnlBarLeft.Text = "Saved completed..."
+                mNewRecord = False
                 'Refresh List
                 LoadListBox()
             Else
@@ -218,8 +223,8 @@ Public Class frmCategories
         If mNewRecord Then
             '1. empty fields
             EmptyScreenFields()
-            '2. Reset listbox item
-            ListBox1.SelectedIndex = 0
+            '2. Reset listbox item, when there is one
+            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
             ' 3.Load current record info
             LoadScreenFields()
             ' Back to editing an existing record, so the next Save only writes when there are
@@ -231,7 +236,8 @@ Public Class frmCategories
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        'deletes current record
+        'deletes current record, when one is selected
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         Select Case MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             Case DialogResult.Yes
                 ' Delete returns 0 when deleted, 1 when the category is in use and 2 on a database

@@ -17,7 +17,7 @@ Public Class frmUsers
     Private mNewRecord As Boolean = False
     ''' <summary>
     ''' When True, UnloadScreen requires the password and confirmation fields to match before the
-    ''' password is copied.
+    ''' password is copied, as it does for a new record. LoadScreenFields clears it.
     ''' </summary>
     Private mNewPassword As Boolean = False
     ''' <summary>
@@ -110,15 +110,18 @@ Public Class frmUsers
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' A user picked in the list is edited, so a pending new record is left.
+        mNewRecord = False
         LoadScreenFields()
     End Sub
 
     ''' <summary>
-    ''' Assumes SelectedItem is a passCacheUser. It unlocks logon and name, which the
-    ''' change-password path locks, and hides the password fields again.
+    ''' Does nothing when no user is selected. It unlocks logon and name, which the
+    ''' change-password path locks, and hides the password fields again, ending that path.
     ''' </summary>
     Private Sub LoadScreenFields()
 
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         txtUserId.Text = CType(ListBox1.SelectedItem, passCacheUser).UserId
         txtUserLogon.Text = CType(ListBox1.SelectedItem, passCacheUser).UserLogon
         txtUserFullName.Text = CType(ListBox1.SelectedItem, passCacheUser).UserName
@@ -130,6 +133,7 @@ Public Class frmUsers
         txtUserFullName.ReadOnly = False
 
         ClosePasswordFields()
+        mNewPassword = False
 
     End Sub
 
@@ -150,21 +154,19 @@ Public Class frmUsers
 
             Dim passCacheUserItem As New passCacheUser
 
-            UnloadScreen(passCacheUserItem)
-            SavePassCacheUserRecord(passCacheUserItem)
+            If UnloadScreen(passCacheUserItem) Then SavePassCacheUserRecord(passCacheUserItem)
 
             passCacheUserItem = Nothing
-            mNewRecord = False
         Else
             '-- Here we check if the screen has changes on it.  If so, we 
             '   then take the screen and update the values in the
             '   passCacheUser object.
             '--
             If ScreenHasChanges() Then
-                ' The selected list item is changed in place before validation, so on a validation
-                ' or persist failure it holds the screen values until the list is reloaded.
-                UnloadScreen(CType(ListBox1.SelectedItem, passCacheUser))
-                SavePassCacheUserRecord(CType(ListBox1.SelectedItem, passCacheUser))
+                ' The screen goes into a copy of the selected item, so a refused or failed save
+                ' leaves the item as stored and the screen still counts as changed.
+                Dim passCacheUserItem As New passCacheUser(CInt(CType(ListBox1.SelectedItem, passCacheUser).UserId))
+                If UnloadScreen(passCacheUserItem) Then SavePassCacheUserRecord(passCacheUserItem)
             End If
         End If
 
@@ -195,24 +197,26 @@ Public Class frmUsers
     End Function
 
     ''' <summary>
-    ''' In change-password mode the password is copied only when both password fields match. On a
-    ''' mismatch the item keeps its old password, but logon and name are still copied.
+    ''' For a new record and in change-password mode the password is copied only when both password
+    ''' fields match. On a mismatch it returns False and the item is not to be saved.
     ''' </summary>
-    Private Sub UnloadScreen(ByVal passCacheUserItem As passCacheUser)
+    Private Function UnloadScreen(ByVal passCacheUserItem As passCacheUser) As Boolean
 
         passCacheUserItem.UserLogon = CType(txtUserLogon.Text, Object)
         passCacheUserItem.UserName = CType(txtUserFullName.Text, Object)
-        If mNewPassword Then
+        If mNewPassword Or mNewRecord Then
             If txtUserPassword.Text = txtConfirmPassword.Text Then
                 passCacheUserItem.UserPassword = CType(txtUserPassword.Text, Object)
             Else
                 MessageBox.Show("System Password and Password Confirmation do not match.  Cannot continue.", "Password Error")
+                Return False
             End If
         Else
             passCacheUserItem.UserPassword = CType(txtUserPassword.Text, Object)
         End If
+        Return True
 
-    End Sub
+    End Function
 
     Private Sub SavePassCacheUserRecord(ByVal passCacheUserItem As passCacheUser)
 
@@ -237,6 +241,8 @@ Public Class frmUsers
         '--
         If passCacheUserItem.Persist() = True Then
             pnlBarLeft.Text = "Saved completed..."
+            ' Only a saved new record stops being new; a refused one stays new.
+            mNewRecord = False
             '-- Here we externally reload the UserList object
             '   in order to get a new ListBox populated
             '   correctly.
@@ -312,8 +318,8 @@ Public Class frmUsers
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If mNewRecord Then
             EmptyScreenFields()
-            ' This needs at least one user in the list; setting index 0 on an empty list throws.
-            ListBox1.SelectedIndex = 0
+            ' The first user is selected again, when the list has one.
+            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
             LoadScreenFields()
             btnNew.Enabled = True
             btnDelete.Enabled = True
@@ -331,6 +337,8 @@ Public Class frmUsers
         Dim userResponse As Integer
         Dim intResult As Integer
 
+        ' With no user selected there is nothing to delete.
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         ' No is the default, so pressing Enter does not delete.
         userResponse = MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If userResponse = DialogResult.Yes Then

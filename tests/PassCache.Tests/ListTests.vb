@@ -83,11 +83,49 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub CategoriesKeepAFailedSaveAndBearAnEmptyList()
+        Dim folder = FreshData()
+        LogIn(folder)
+        Try
+            ' The first Yes would confirm a delete: with no categories it is not asked.
+            Using harness As New FormHarness(DialogResult.Yes, DialogResult.OK, DialogResult.Yes), form As New frmCategories
+                form.Show()
+                ' No categories: New then Cancel, and Delete, leave the form as it is.
+                FormHarness.Invoke(form, "btnNew_Click")
+                FormHarness.Invoke(form, "btnCancel_Click")
+                FormHarness.Invoke(form, "btnDelete_Click")
+                ' While another program holds the file, a save fails (Mono empties a file that it
+                ' cannot write: the test puts it back); the new category stays new and the edited one
+                ' stays changed, so closing asks about it.
+                Dim saveHeld = Sub()
+                                   Dim kept = File.ReadAllBytes(folder & "tblCategory.xml")
+                                   Using held = File.Open(folder & "tblCategory.xml", FileMode.Open, FileAccess.Read, FileShare.Read)
+                                       FormHarness.Invoke(form, "btnSave_Click")
+                                   End Using
+                                   File.WriteAllBytes(folder & "tblCategory.xml", kept)
+                               End Sub
+                FormHarness.Invoke(form, "btnNew_Click")
+                FormHarness.Field(Of TextBox)(form, "txtCategory").Text = "Bank"
+                saveHeld()
+                FormHarness.Invoke(form, "btnSave_Click")
+                Assert.Equal({"Bank"}, Categories())
+                FormHarness.Field(Of TextBox)(form, "txtCategory").Text = "Banking"
+                saveHeld()
+                form.Close()
+                Assert.Equal({"Save failed.", "Save failed.", "Save existing changes before closing application?"}, harness.Messages)
+                Assert.Equal({"Banking"}, Categories())
+            End Using
+        Finally
+            FormHarness.LoadGlobal()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UsersEditChangePasswordAddDelete()
         Dim only = LogIn(FreshData())
         Dim mgr As New passCacheMgr
         Try
-            Using harness As New FormHarness(DialogResult.OK, DialogResult.Yes), form As New frmUsers
+            Using harness As New FormHarness(DialogResult.OK, DialogResult.OK, DialogResult.Yes), form As New frmUsers
                 form.Show()
                 ' One user, as after the wizard: the list is hidden and the user is on screen.
                 Assert.False(FormHarness.Field(Of Panel)(form, "pnlListUsers").Visible)
@@ -95,9 +133,10 @@ Public Class ListTests
                 FormHarness.Invoke(form, "btnSave_Click")
                 Assert.Equal("Renamed Person", New passCacheUser(CInt(only.UserId)).UserName)
 
+                ' A mismatched confirmation is refused and can be corrected.
+                FormHarness.Invoke(form, "btnChangePassword_Click")
+                FormHarness.Field(Of TextBox)(form, "txtUserPassword").Text = "second"
                 For Each confirm In {"typo", "second"}
-                    FormHarness.Invoke(form, "btnChangePassword_Click")
-                    FormHarness.Field(Of TextBox)(form, "txtUserPassword").Text = "second"
                     FormHarness.Field(Of TextBox)(form, "txtConfirmPassword").Text = confirm
                     FormHarness.Invoke(form, "btnSave_Click")
                 Next
@@ -108,15 +147,23 @@ Public Class ListTests
                 FormHarness.Field(Of TextBox)(form, "txtUserLogon").Text = "second.user"
                 FormHarness.Field(Of TextBox)(form, "txtUserFullName").Text = "Second User"
                 FormHarness.Field(Of TextBox)(form, "txtUserPassword").Text = "first"
-                FormHarness.Field(Of TextBox)(form, "txtConfirmPassword").Text = "first"
-                FormHarness.Invoke(form, "btnSave_Click")
+                For Each confirm In {"frist", "first"}
+                    FormHarness.Field(Of TextBox)(form, "txtConfirmPassword").Text = confirm
+                    FormHarness.Invoke(form, "btnSave_Click")
+                Next
+                Assert.Equal(harness.Messages(0), harness.Messages(1))
                 Assert.True(mgr.CheckUserAndPassword("second.user", "first"))
                 Assert.True(FormHarness.Field(Of Panel)(form, "pnlListUsers").Visible)
+                ' A later edit of a name is saved: the password change is over.
+                SelectItem(FormHarness.Field(Of ListBox)(form, "ListBox1"), Function(u) CInt(CType(u, passCacheUser).UserId) = CInt(only.UserId))
+                FormHarness.Field(Of TextBox)(form, "txtUserFullName").Text = "Person Again"
+                FormHarness.Invoke(form, "btnSave_Click")
+                Assert.Equal("Person Again", New passCacheUser(CInt(only.UserId)).UserName)
 
                 SelectItem(FormHarness.Field(Of ListBox)(form, "ListBox1"), Function(u) CStr(CType(u, passCacheUser).UserLogon) = "second.user")
                 FormHarness.Invoke(form, "btnDelete_Click")
                 Assert.Equal({CStr(only.UserLogon)}, Users().Select(Function(u) CStr(u.UserLogon)))
-                Assert.Equal(2, harness.Messages.Count)
+                Assert.Equal(3, harness.Messages.Count)
             End Using
         Finally
             FormHarness.LoadGlobal()
