@@ -192,6 +192,8 @@ Public Class frmPassCache
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' A record picked in the list is edited, so a pending new record is left.
+        mNewRecord = False
         LoadScreenFields()
     End Sub
 
@@ -203,6 +205,7 @@ Public Class frmPassCache
         Dim browse As String
         Dim p As Process
 
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         browse = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite, String)
         p = New Process
 
@@ -215,9 +218,10 @@ Public Class frmPassCache
 
     ''' <summary>
     ''' This reloads every field from the selected item. Btn Cancel uses it to throw away unsaved
-    ''' edits.
+    ''' edits. With no record selected it does nothing.
     ''' </summary>
     Private Sub LoadScreenFields()
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         txtTarget.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Description, String)
         ' The data files keep categoryId as text, so the record's numeric Category is matched as text.
         cmbCategory.SelectedValue = CStr((CType(ListBox1.SelectedItem, obmeVex.passCache)).Category)
@@ -252,10 +256,11 @@ Public Class frmPassCache
             pcItem = Nothing
         Else
             If ScreenHasChanges() = True Then
-                ' The screen values are written into the bound list item itself before it is
-                ' validated and saved.
-                UnloadScreen(CType(ListBox1.SelectedItem, obmeVex.passCache))
-                SavePassCacheRecord(CType(ListBox1.SelectedItem, obmeVex.passCache))
+                ' The screen values are written into a copy of the selected record, so a refused or
+                ' failed save leaves the list item as stored and the screen still counts as changed.
+                pcItem = New obmeVex.passCache(CType(ListBox1.SelectedItem, obmeVex.passCache).RecordId)
+                UnloadScreen(pcItem)
+                SavePassCacheRecord(pcItem)
             End If
         End If
     End Sub
@@ -406,14 +411,14 @@ Public Class frmPassCache
     End Sub
 
     ''' <summary>
-    ''' For a new record, the first record in the list is selected again and redisplayed. For an
-    ''' existing record, the screen is reloaded from the list item.
+    ''' For a new record, the first record in the list, if there is one, is selected again and
+    ''' redisplayed. For an existing record, the screen is reloaded from the list item.
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         If mNewRecord Then
             EmptyScreenFields()
 
-            ListBox1.SelectedIndex = 0
+            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
 
             LoadScreenFields()
 
@@ -427,6 +432,8 @@ Public Class frmPassCache
         Dim response As DialogResult
         Dim updatedArgs As PassCacheUpdatedArgs
 
+        ' With no record selected there is nothing to delete.
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         response = MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
         Select Case response

@@ -158,7 +158,7 @@ Public Class RecordTests
         Assert.True(category.Persist())
         NewRecord(user, "Existing", "old")
         Dim quick As New frmPassCacheQuick
-        Using harness As New FormHarness(DialogResult.OK, DialogResult.Cancel, DialogResult.Yes, DialogResult.Yes)
+        Using harness As New FormHarness(DialogResult.OK, DialogResult.Cancel, DialogResult.OK, DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
             quick.Show()
             Dim quickList = FormHarness.Field(Of ListBox)(quick, "siteListBox")
             Dim quickText = Function(i As Integer) quickList.GetItemText(quickList.Items(i))
@@ -185,6 +185,14 @@ Public Class RecordTests
             Assert.Equal({"0", CStr(category.CategoryId)}, Stored(user, "Category"))
             Assert.Equal("New " & mTag & " (Id: newbie)", quickText(1))
 
+            ' New, then a record picked in the list: Save changes that record and adds none.
+            edit.CurrentRecordId = Stored(user, "RecordId")(1)
+            FormHarness.Invoke(edit, "btnNew_Click")
+            FormHarness.Field(Of ListBox)(edit, "ListBox1").SelectedIndex = 0
+            Box(edit, "txtNotes").Text = "picked"
+            FormHarness.Invoke(edit, "btnSave_Click")
+            Assert.Equal({"picked", ""}, Stored(user, "Notes"))
+
             ' Shown again with its category; Show Password shows or hides the password box.
             edit.CurrentRecordId = Stored(user, "RecordId")(1)
             Assert.Equal("Cat " & mTag, combo.Text)
@@ -197,22 +205,27 @@ Public Class RecordTests
             FormHarness.Invoke(edit, "btnNew_Click")
             Assert.Equal("Save existing changes before New record?", harness.Messages(1))
             Assert.Equal("changed", Box(edit, "txtLogin").Text)
+            ' A refused save keeps the record as stored, so Cancel still drops them.
+            Box(edit, "txtTarget").Text = ""
+            FormHarness.Invoke(edit, "btnSave_Click")
             FormHarness.Invoke(edit, "btnCancel_Click")
             Assert.Equal("newbie", Box(edit, "txtLogin").Text)
             Box(edit, "txtLogin").Text = "changed"
             edit.Close()
-            Assert.Equal("Save existing changes before closing application?", harness.Messages(2))
+            Assert.Equal("Save existing changes before closing application?", harness.Messages(3))
             Assert.False(edit.Visible)
             Assert.Equal({"edited", "changed"}, Stored(user, "LogIn"))
             Assert.Equal("New " & mTag & " (Id: changed)", quickText(1))
 
-            ' Delete asks, then the record leaves the file and the quick list.
+            ' Delete asks, then the record leaves the file and the quick list; so does the last one.
             FormHarness.Invoke(quick, "mnuQuickEditRecs_Click")
             FormHarness.Field(Of ListBox)(edit, "ListBox1").SelectedIndex = 0
             FormHarness.Invoke(edit, "btnDelete_Click")
-            Assert.Equal("Are you sure you want to delete this record?", harness.Messages(3))
+            Assert.Equal("Are you sure you want to delete this record?", harness.Messages(4))
             Assert.Equal({"New " & mTag}, Stored(user, "Description"))
             Assert.Equal(1, quickList.Items.Count)
+            FormHarness.Invoke(edit, "btnDelete_Click")
+            Assert.Empty(Stored(user, "Description"))
             edit.CloseForm(True)
             edit.Dispose()
         End Using
@@ -222,7 +235,7 @@ Public Class RecordTests
     <Fact>
     Public Sub SaveShowsEveryValidationErrorOfARecordAndWritesNothing()
         Dim user = SignIn()
-        Using harness As New FormHarness(), edit As New frmPassCache
+        Using harness As New FormHarness(DialogResult.OK, DialogResult.Yes), edit As New frmPassCache
             edit.Show()
             FormHarness.Invoke(edit, "btnNew_Click")
             Box(edit, "txtWebSite").Text = "nosite"
@@ -233,6 +246,10 @@ Public Class RecordTests
                 Assert.Contains(part, harness.Messages(0))
             Next
             Assert.Empty(Stored(user, "Description"))
+            ' With no records, Cancel leaves the new record and Delete has nothing to delete.
+            FormHarness.Invoke(edit, "btnCancel_Click")
+            FormHarness.Invoke(edit, "btnDelete_Click")
+            Assert.Single(harness.Messages)
             edit.CloseForm(True)
         End Using
         ' A record with no user is refused by the manager too.
