@@ -83,8 +83,8 @@ Public Class BrarimexPassCacheGlobal
     End Function
 
     ''' <summary>
-    ''' parmDir is read until a call loads it; once an instance exists, any other path passed
-    ''' here is ignored. A failed load leaves the flag off, so the next call loads again.
+    ''' parmDir is read until a call loads it; once one has, any other path passed here is
+    ''' ignored. A failed load leaves the flag off, so the next call loads again.
     ''' </summary>
     Public Shared Function GetBrarimexGlobal(ByVal parmDir As String) As Global.obmeVex.BrarimexPassCacheGlobal
         If mIsInstantiated = False Then
