@@ -203,8 +203,8 @@ Public Class WeltaRoMgr
         mWeltaRo = New WeltaRoMgr(dbLevelIn, assocIdIn, "", "")
         mIsInstantiated = True
     End Sub
-    Public Shared Sub CreateDatabaseObject(ByVal dbLevel2 As Integer, ByVal userId2 As String)
-        mWeltaRo = New WeltaRoMgr(dbLevel2, userId2, "")
+    Public Shared Sub CreateDatabaseObject(ByVal dbLevelIn As Integer, ByVal userIdIn As String)
+        mWeltaRo = New WeltaRoMgr(dbLevelIn, userIdIn, "")
         mIsInstantiated = True
     End Sub
 #End Region
