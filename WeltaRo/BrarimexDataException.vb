@@ -501,7 +501,6 @@ Public Class BrarimexDataException
            'using a random number + the sysdate + the sys time.
 
            'Declare Variables
-           Dim strReturn As String
            Dim intNumber As Integer
 
            ' This reseeds from the system timer on every call. Ids generated within the same
