@@ -56,7 +56,6 @@ Friend Class BrarimexApplicationDb
 
     Public Function GetApplication ( ByVal applicationId as String ) as DataSet 
         ' Creates instance of a Sql Command object
-        dim boolCheck as Boolean = False
 
         Dim sqlData As SqlDataAdapter
         Dim dsGetError As New DataSet

@@ -64,7 +64,6 @@ Friend Class BrarimexRoleDb
     '       pulls back a dataset with the role for a passed role id
     '-------------------------------------------------------------------
     Public Function GetRole(ByVal roleId As Integer) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscRole As DataSet
         Dim daRole As SqlDataAdapter
 

@@ -65,7 +65,6 @@ Friend Class BrarimexSystemRoleDb
     '       system role key
     '-------------------------------------------------------------------
     Public Function GetSystemRole(ByVal sysRoleKey As Integer) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscRole As DataSet
         Dim daRole As SqlDataAdapter
 
@@ -96,7 +95,6 @@ Friend Class BrarimexSystemRoleDb
     '-------------------------------------------------------------------
     Public Function GetSystemRole(ByVal applicationIdIn As Integer, _
                                   ByVal roleId As Integer) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscRole As DataSet
         Dim daRole As SqlDataAdapter
 

@@ -43,7 +43,6 @@ Friend Class BrarimexUserDb
     '       user id
     '-------------------------------------------------------------------
     Public Function GetUser(ByVal userId As String) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscUsr As DataSet
         Dim daUser As SqlDataAdapter
 
@@ -78,7 +77,6 @@ Friend Class BrarimexUserDb
     '       user number
     '-------------------------------------------------------------------
     Public Function GetUser(ByVal userId As Integer) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscUsr As DataSet
         Dim daUser As SqlDataAdapter
 
@@ -161,7 +159,6 @@ Friend Class BrarimexUserDb
     'data BrarimexUserDb.GetSubordinateList()
     '-------------------------------------------------------------------
     Public Function GetSubordinateList(ByVal assocId As Integer) As DataSet
-        Dim blnRollback As Boolean = False
         Dim dscSubordLst As DataSet
         Dim daSubordLst As SqlDataAdapter
 
