@@ -34,7 +34,7 @@ Friend Class BrarimexApplicationDb
     Public Function GetAllApplications () As DataSet 
         ' Creates instance of a Sql Command object
         Dim sqlData As SqlDataAdapter
-        Dim dsGetError As New DataSet
+        Dim dsApplications As New DataSet
 
         sqlData = New SqlDataAdapter("spBrarimexSelAllSystems", cnCommon)
         sqlData.SelectCommand.CommandType = CommandType.StoredProcedure
@@ -42,7 +42,7 @@ Friend Class BrarimexApplicationDb
         Try
             ' No table name is given, so Fill names the result table "Table". Callers reach it by
             ' that name or by index 0.
-            sqlData.Fill(dsGetError)
+            sqlData.Fill(dsApplications)
         Catch ex As SqlException
             Dim excpt As New BrarimexException("Unable to read Database in GetAllApplications() in BrarimexApplicationDb. . Sql Error in is " & ex.Number & " - " & ex.Message, Today.ToShortDateString ,Now.ToShortTimeString)
             Throw excpt
@@ -51,14 +51,14 @@ Friend Class BrarimexApplicationDb
             sqlData = Nothing
         End Try
 
-        Return dsGetError
+        Return dsApplications
     End Function
 
     Public Function GetApplication ( ByVal applicationId as String ) as DataSet 
         ' Creates instance of a Sql Command object
 
         Dim sqlData As SqlDataAdapter
-        Dim dsGetError As New DataSet
+        Dim dsApplication As New DataSet
 
         sqlData = New SqlDataAdapter("spBrarimexSelSystemById", cnCommon)
         sqlData.SelectCommand.CommandType = CommandType.StoredProcedure
@@ -67,7 +67,7 @@ Friend Class BrarimexApplicationDb
         sqlData.SelectCommand.Parameters.Add(new SqlParameter("@systemId", applicationId))
 
         Try
-            sqlData.Fill(dsGetError)
+            sqlData.Fill(dsApplication)
         Catch ex As SqlException
             Dim excpt As New BrarimexException("Unable to read Database in GetApplication() in BrarimexApplicationDb. Application Id in is " & applicationId & ". Sql Error in is " & ex.Number & " - " & ex.Message, Today.ToShortDateString ,Now.ToShortTimeString)
             Throw excpt
@@ -76,7 +76,7 @@ Friend Class BrarimexApplicationDb
             sqlData = Nothing
         End Try
 
-        Return dsGetError
+        Return dsApplication
     End Function
 
 #End Region

@@ -250,13 +250,13 @@ Friend Class BrarimexUserDb
     '       passed in
     '-------------------------------------------------------------------
     Function GetDepartmentName(ByVal deptIdIn As Integer) As String
-        Dim cmdOrgLvl As SqlCommand
+        Dim cmdDept As SqlCommand
         Dim deptName As String = ""
 
         'readied the command object
-        cmdOrgLvl = New SqlCommand("spBrarimexSelDeptNameById", cnCommon)
-        cmdOrgLvl.CommandType = CommandType.StoredProcedure
-        cmdOrgLvl.Parameters.Add(New SqlParameter("@deptID", deptIdIn))
+        cmdDept = New SqlCommand("spBrarimexSelDeptNameById", cnCommon)
+        cmdDept.CommandType = CommandType.StoredProcedure
+        cmdDept.Parameters.Add(New SqlParameter("@deptID", deptIdIn))
 
         'to make the call as fast as possible, use the ExecuteScalar
         'method
@@ -264,12 +264,12 @@ Friend Class BrarimexUserDb
             ' Same rules as GetOrgLevelName: the connection is opened here, and Nothing comes back
             ' when no department matches.
             cnCommon.Open()
-            deptName = cmdOrgLvl.ExecuteScalar
+            deptName = cmdDept.ExecuteScalar
 
         Catch e As SqlException
             Throw New BrarimexException("Unable to read Database in GetDepartmentName() in brarimexUserDb. Org Id in is " & deptIdIn & ". Sql Error in is " & e.Number & " - " & e.Message, Today.ToShortDateString, Now.ToShortTimeString)
         Finally
-            cmdOrgLvl = Nothing
+            cmdDept = Nothing
             cnCommon.Close()
         End Try
 
