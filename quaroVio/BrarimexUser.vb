@@ -346,8 +346,8 @@ Public Class brarimexUser
 
         subDs = userDbIn.GetSubordinateList(CInt(Me.AssocId))
         While subIdx < subDs.Tables(0).Rows.Count
-            Dim userIn As New brarimexUser(CStr(subDs.Tables(0).Rows(subIdx).Item("associateID")))
-            mSubordinateList.Add(userIn)
+            Dim subordinate As New brarimexUser(CStr(subDs.Tables(0).Rows(subIdx).Item("associateID")))
+            mSubordinateList.Add(subordinate)
             subIdx += 1
         End While
     End Sub

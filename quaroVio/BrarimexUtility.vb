@@ -94,18 +94,18 @@ Public Class BrarimexUtility
 
     Public Function GetAllRoles() As BrarimexRoleCollection
         Dim roleDb As New BrarimexRoleDb
-        Dim appIdx As Integer
+        Dim rowIdx As Integer
         Dim roleDs As DataSet
         Dim roles As New BrarimexRoleCollection
 
         roleDs = roleDb.GetAllRoles
-        appIdx = 0
-        While appIdx < roleDs.Tables(0).Rows.Count
-            Dim role As New brarimexRole(CInt(roleDs.Tables(0).Rows(appIdx).Item("roleId")))
+        rowIdx = 0
+        While rowIdx < roleDs.Tables(0).Rows.Count
+            Dim role As New brarimexRole(CInt(roleDs.Tables(0).Rows(rowIdx).Item("roleId")))
             If Not role Is Nothing Then
                 roles.Add(role)
             End If
-            appIdx += 1
+            rowIdx += 1
         End While
 
         Return roles
