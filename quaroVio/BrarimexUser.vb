@@ -328,11 +328,7 @@ Public Class brarimexUser
 
 #Region "  Methods  "
     Public Overrides Function ToString() As String
-        Dim aString As String = ""
-
-        aString += "BrarimexUser: " & AssocId & " - " & UserFullName
-
-        Return aString
+        Return "BrarimexUser: " & AssocId & " - " & UserFullName
     End Function
 
     ''' <summary>

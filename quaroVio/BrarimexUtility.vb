@@ -134,15 +134,11 @@ Public Class BrarimexUtility
     End Function
 
     Public Function GetUser(ByVal assocId As Integer) As brarimexUser
-        Dim user As New brarimexUser(CStr(assocId))
-
-        Return user
+        Return New brarimexUser(CStr(assocId))
     End Function
 
     Public Function GetUser(ByVal userIdIn As String) As brarimexUser
-        Dim user As New brarimexUser(userIdIn)
-
-        Return user
+        Return New brarimexUser(userIdIn)
     End Function
 #End Region '  Class methods  '
 End Class

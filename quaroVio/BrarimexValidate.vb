@@ -125,11 +125,9 @@ Public Class BrarimexValidate
 
     Public ReadOnly Property ErrorString() As String
         Get
-            Dim strError As String
             ' Same layout as ToString but with no check on the code, so a zero code is printed as
             ' is.
-            strError = mErrorCode & " " & mErrorDate & " - " & mErrorTime & " " & mErrorDescription
-            Return strError
+            Return mErrorCode & " " & mErrorDate & " - " & mErrorTime & " " & mErrorDescription
         End Get
     End Property
 
