@@ -135,8 +135,7 @@ Public Class BrarimexDbXfer
 
   Public Function GetXml()
 
-    Dim myXml = Nothing
-    GetXml = myXml
+    GetXml = Nothing
 
   End Function
 
@@ -437,18 +436,13 @@ Public Class BrarimexDbParm
 
   Public Function GetXml()
 
-    Dim myXml = Nothing
-    GetXml = myXml
+    GetXml = Nothing
 
   End Function
 
   Public Overrides Function ToString() As String
 
-    Dim sXml As String
-
-    sXml = "BrarimexDbParm - " & ParmName
-
-    ToString = sXml
+    ToString = "BrarimexDbParm - " & ParmName
 
   End Function
 
