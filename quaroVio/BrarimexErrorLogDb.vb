@@ -258,7 +258,7 @@ Friend Class BrarimexErrorLogDb
     ''' </summary>
     Public Function InsertError(ByVal errorIn As BrarimexError) as Boolean
         'Instantiate Return Value
-        Dim Success As Boolean = False
+        Dim success As Boolean = False
 
         Dim cmdInsert As New SqlCommand("spInsertError", cnCommon)
         cmdInsert.CommandType = System.Data.CommandType.StoredProcedure
@@ -302,7 +302,7 @@ Friend Class BrarimexErrorLogDb
 
     Public Function InsertException(ByVal exceptionIn As BrarimexException) as Boolean
         'Instantiate Return Value
-        Dim Success As Boolean = False
+        Dim success As Boolean = False
 
         Dim cmdInsert As New SqlCommand("spInsertException", cnCommon)
         cmdInsert.CommandType = System.Data.CommandType.StoredProcedure
@@ -360,7 +360,7 @@ Friend Class BrarimexErrorLogDb
 
     Public Function DeleteError(ByVal errorKey As Integer) as Boolean
         'Instantiate Return Value
-        Dim Success As Boolean = False
+        Dim success As Boolean = False
 
         Dim cmdDelete As New SqlCommand("spDeleteError", cnCommon)
         cmdDelete.CommandType = System.Data.CommandType.StoredProcedure
@@ -392,7 +392,7 @@ Friend Class BrarimexErrorLogDb
 
     Public Function DeleteException(ByVal exceptionKey As Integer) as Boolean
         'Instantiate Return Value
-        Dim Success As Boolean = False
+        Dim success As Boolean = False
 
         Dim cmdDelete As New SqlCommand("spDeleteException", cnCommon)
         cmdDelete.CommandType = System.Data.CommandType.StoredProcedure
