@@ -12,7 +12,7 @@ Partial Class frmBuildXmlFiles
         End If
         MyBase.Dispose(disposing)
     End Sub
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnBuild As System.Windows.Forms.Button
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -22,21 +22,21 @@ Partial Class frmBuildXmlFiles
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnBuild = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
-        'Button1
+        'btnBuild
         '
-        Me.Button1.Location = New System.Drawing.Point(104, 104)
-        Me.Button1.Name = "Button1"
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "Go"
+        Me.btnBuild.Location = New System.Drawing.Point(104, 104)
+        Me.btnBuild.Name = "btnBuild"
+        Me.btnBuild.TabIndex = 0
+        Me.btnBuild.Text = "Go"
         '
         'frmBuildXmlFiles
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(292, 273)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnBuild)
         Me.Name = "frmBuildXmlFiles"
         Me.Text = "frmBuildXmlFiles"
         Me.ResumeLayout(False)

@@ -6,7 +6,7 @@ Public Class frmBuildXmlFiles
     Private mPcList As ObmeVex.passCacheList
     Private mPcMgr As ObmeVex.passCacheMgr
     Private dataPath As String
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnBuild_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuild.Click
         Dim ds As DataSet
         ' The Data folder must already exist; the writes below do not create it.
         dataPath = System.Windows.Forms.Application.StartupPath & "/Data"
@@ -16,7 +16,7 @@ Public Class frmBuildXmlFiles
         ds.WriteXmlSchema(dataPath & "/tblPassCacheBinary.xmlschema")
         ds.WriteXml(dataPath & "/tblPassCacheBinary.xml")
 
-        Button1.Text = "DONE!"
+        btnBuild.Text = "DONE!"
     End Sub
 
     Private Sub frmBuildXmlFiles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

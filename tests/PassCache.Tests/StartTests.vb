@@ -276,8 +276,8 @@ Public Class StartTests
         Dim data As String = Application.StartupPath & "/Data/tblPassCacheBinary.xml"
         Using form As New frmBuildXmlFiles
             Run(form, "frmBuildXmlFiles_Load")
-            Run(form, "Button1_Click")
-            Assert.Equal("DONE!", TextOf(form, "Button1"))
+            Run(form, "btnBuild_Click")
+            Assert.Equal("DONE!", TextOf(form, "btnBuild"))
         End Using
         Dim written As New DataSet
         written.ReadXmlSchema(data & "schema")
