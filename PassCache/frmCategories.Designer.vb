@@ -18,17 +18,17 @@ Partial Class frmCategories
     Friend WithEvents pnlBarUser As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlBarToday As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlBar As System.Windows.Forms.StatusBar
-    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lbCategories As System.Windows.Forms.ListBox
+    Friend WithEvents lblCategory As System.Windows.Forms.Label
+    Friend WithEvents lblCategoryId As System.Windows.Forms.Label
+    Friend WithEvents pnlListCategories As System.Windows.Forms.Panel
+    Friend WithEvents splCategories As System.Windows.Forms.Splitter
+    Friend WithEvents pnlEditCategory As System.Windows.Forms.Panel
     Friend WithEvents btnNew As System.Windows.Forms.Button
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pbBrarimex As System.Windows.Forms.PictureBox
     Friend WithEvents txtCategory As System.Windows.Forms.TextBox
     Friend WithEvents txtCategoryId As System.Windows.Forms.TextBox
     Friend WithEvents hpCatEdit As System.Windows.Forms.HelpProvider
@@ -39,15 +39,15 @@ Partial Class frmCategories
         Me.pnlBarLeft = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarUser = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
-        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.lbCategories = New System.Windows.Forms.ListBox
         Me.txtCategory = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblCategory = New System.Windows.Forms.Label
+        Me.lblCategoryId = New System.Windows.Forms.Label
         Me.txtCategoryId = New System.Windows.Forms.TextBox
-        Me.Panel1 = New System.Windows.Forms.Panel
-        Me.Splitter1 = New System.Windows.Forms.Splitter
-        Me.Panel2 = New System.Windows.Forms.Panel
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.pnlListCategories = New System.Windows.Forms.Panel
+        Me.splCategories = New System.Windows.Forms.Splitter
+        Me.pnlEditCategory = New System.Windows.Forms.Panel
+        Me.pbBrarimex = New System.Windows.Forms.PictureBox
         Me.btnCancel = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
         Me.btnSave = New System.Windows.Forms.Button
@@ -57,8 +57,8 @@ Partial Class frmCategories
         CType(Me.pnlBarLeft, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Panel1.SuspendLayout()
-        Me.Panel2.SuspendLayout()
+        Me.pnlListCategories.SuspendLayout()
+        Me.pnlEditCategory.SuspendLayout()
         Me.SuspendLayout()
         '
         'pnlBar
@@ -87,14 +87,14 @@ Partial Class frmCategories
         Me.pnlBarToday.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Contents
         Me.pnlBarToday.Width = 10
         '
-        'ListBox1
+        'lbCategories
         '
-        Me.ListBox1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListBox1.Location = New System.Drawing.Point(2, 2)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(140, 251)
-        Me.ListBox1.TabIndex = 4
-        Me.ListBox1.TabStop = False
+        Me.lbCategories.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lbCategories.Location = New System.Drawing.Point(2, 2)
+        Me.lbCategories.Name = "lbCategories"
+        Me.lbCategories.Size = New System.Drawing.Size(140, 251)
+        Me.lbCategories.TabIndex = 4
+        Me.lbCategories.TabStop = False
         '
         'txtCategory
         '
@@ -104,23 +104,23 @@ Partial Class frmCategories
         Me.txtCategory.TabIndex = 0
         Me.txtCategory.Text = "TextBox1"
         '
-        'Label1
+        'lblCategory
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(8, 32)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(80, 23)
-        Me.Label1.TabIndex = 6
-        Me.Label1.Text = "Category:"
+        Me.lblCategory.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblCategory.Location = New System.Drawing.Point(8, 32)
+        Me.lblCategory.Name = "lblCategory"
+        Me.lblCategory.Size = New System.Drawing.Size(80, 23)
+        Me.lblCategory.TabIndex = 6
+        Me.lblCategory.Text = "Category:"
         '
-        'Label2
+        'lblCategoryId
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(8, 8)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(80, 23)
-        Me.Label2.TabIndex = 8
-        Me.Label2.Text = "Category Id:"
+        Me.lblCategoryId.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblCategoryId.Location = New System.Drawing.Point(8, 8)
+        Me.lblCategoryId.Name = "lblCategoryId"
+        Me.lblCategoryId.Size = New System.Drawing.Size(80, 23)
+        Me.lblCategoryId.TabIndex = 8
+        Me.lblCategoryId.Text = "Category Id:"
         '
         'txtCategoryId
         '
@@ -131,51 +131,51 @@ Partial Class frmCategories
         Me.txtCategoryId.TabStop = False
         Me.txtCategoryId.Text = "TextBox1"
         '
-        'Panel1
+        'pnlListCategories
         '
-        Me.Panel1.Controls.Add(Me.ListBox1)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
-        Me.Panel1.DockPadding.All = 2
-        Me.Panel1.Location = New System.Drawing.Point(0, 0)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(144, 255)
-        Me.Panel1.TabIndex = 21
+        Me.pnlListCategories.Controls.Add(Me.lbCategories)
+        Me.pnlListCategories.Dock = System.Windows.Forms.DockStyle.Left
+        Me.pnlListCategories.DockPadding.All = 2
+        Me.pnlListCategories.Location = New System.Drawing.Point(0, 0)
+        Me.pnlListCategories.Name = "pnlListCategories"
+        Me.pnlListCategories.Size = New System.Drawing.Size(144, 255)
+        Me.pnlListCategories.TabIndex = 21
         '
-        'Splitter1
+        'splCategories
         '
-        Me.Splitter1.Location = New System.Drawing.Point(144, 0)
-        Me.Splitter1.Name = "Splitter1"
-        Me.Splitter1.Size = New System.Drawing.Size(3, 255)
-        Me.Splitter1.TabIndex = 22
-        Me.Splitter1.TabStop = False
+        Me.splCategories.Location = New System.Drawing.Point(144, 0)
+        Me.splCategories.Name = "splCategories"
+        Me.splCategories.Size = New System.Drawing.Size(3, 255)
+        Me.splCategories.TabIndex = 22
+        Me.splCategories.TabStop = False
         '
-        'Panel2
+        'pnlEditCategory
         '
-        Me.Panel2.Controls.Add(Me.btnClose)
-        Me.Panel2.Controls.Add(Me.PictureBox1)
-        Me.Panel2.Controls.Add(Me.btnCancel)
-        Me.Panel2.Controls.Add(Me.btnDelete)
-        Me.Panel2.Controls.Add(Me.btnSave)
-        Me.Panel2.Controls.Add(Me.btnNew)
-        Me.Panel2.Controls.Add(Me.Label1)
-        Me.Panel2.Controls.Add(Me.Label2)
-        Me.Panel2.Controls.Add(Me.txtCategoryId)
-        Me.Panel2.Controls.Add(Me.txtCategory)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel2.Location = New System.Drawing.Point(147, 0)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(429, 255)
-        Me.Panel2.TabIndex = 23
+        Me.pnlEditCategory.Controls.Add(Me.btnClose)
+        Me.pnlEditCategory.Controls.Add(Me.pbBrarimex)
+        Me.pnlEditCategory.Controls.Add(Me.btnCancel)
+        Me.pnlEditCategory.Controls.Add(Me.btnDelete)
+        Me.pnlEditCategory.Controls.Add(Me.btnSave)
+        Me.pnlEditCategory.Controls.Add(Me.btnNew)
+        Me.pnlEditCategory.Controls.Add(Me.lblCategory)
+        Me.pnlEditCategory.Controls.Add(Me.lblCategoryId)
+        Me.pnlEditCategory.Controls.Add(Me.txtCategoryId)
+        Me.pnlEditCategory.Controls.Add(Me.txtCategory)
+        Me.pnlEditCategory.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlEditCategory.Location = New System.Drawing.Point(147, 0)
+        Me.pnlEditCategory.Name = "pnlEditCategory"
+        Me.pnlEditCategory.Size = New System.Drawing.Size(429, 255)
+        Me.pnlEditCategory.TabIndex = 23
         '
-        'PictureBox1
+        'pbBrarimex
         '
-        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
-        Me.PictureBox1.Location = New System.Drawing.Point(352, 328)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(48, 40)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox1.TabIndex = 25
-        Me.PictureBox1.TabStop = False
+        Me.pbBrarimex.Image = CType(resources.GetObject("pbBrarimex.Image"), System.Drawing.Image)
+        Me.pbBrarimex.Location = New System.Drawing.Point(352, 328)
+        Me.pbBrarimex.Name = "pbBrarimex"
+        Me.pbBrarimex.Size = New System.Drawing.Size(48, 40)
+        Me.pbBrarimex.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.pbBrarimex.TabIndex = 25
+        Me.pbBrarimex.TabStop = False
         '
         'btnCancel
         '
@@ -221,9 +221,9 @@ Partial Class frmCategories
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(576, 277)
-        Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.Splitter1)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlEditCategory)
+        Me.Controls.Add(Me.splCategories)
+        Me.Controls.Add(Me.pnlListCategories)
         Me.Controls.Add(Me.pnlBar)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmCategories"
@@ -232,8 +232,8 @@ Partial Class frmCategories
         CType(Me.pnlBarLeft, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Panel1.ResumeLayout(False)
-        Me.Panel2.ResumeLayout(False)
+        Me.pnlListCategories.ResumeLayout(False)
+        Me.pnlEditCategory.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub

@@ -27,7 +27,7 @@ Public Class frmCategories
     ''' <summary>
     ''' Initialize must run first, because the status bar lines below read theGlobal.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCategories_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Initialize()
         LoadHelpStrings()
         pnlBarLeft.Text = theGlobal.BrarimexSystemName & " - " & theGlobal.BrarimexSystemVersion & " - " & theGlobal.BrarimexSystemRelease
@@ -45,8 +45,8 @@ Public Class frmCategories
         hpCatEdit.SetShowHelp(txtCategoryId, True)
         hpCatEdit.SetHelpString(txtCategory, "Description of the category.")
         hpCatEdit.SetShowHelp(txtCategory, True)
-        hpCatEdit.SetHelpString(ListBox1, "Select a category to display and edit.")
-        hpCatEdit.SetShowHelp(ListBox1, True)
+        hpCatEdit.SetHelpString(lbCategories, "Select a category to display and edit.")
+        hpCatEdit.SetShowHelp(lbCategories, True)
     End Sub
 
     ''' <summary>
@@ -80,13 +80,13 @@ Public Class frmCategories
         ' These strings must match property names on passCacheCategory, or the list shows and
         ' returns the wrong values. They are set before the data source, since setting them after it
         ' rebinds the items and drops the selection.
-        ListBox1.DisplayMember = "Category"
-        ListBox1.ValueMember = "CategoryId"
+        lbCategories.DisplayMember = "Category"
+        lbCategories.ValueMember = "CategoryId"
         'Loads ListBox with the categories
-        ListBox1.DataSource = mCatList
+        lbCategories.DataSource = mCatList
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+    Private Sub lbCategories_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbCategories.SelectedIndexChanged
         ' A category picked in the list is edited, so a pending new record is left.
         mNewRecord = False
         LoadScreenFields()
@@ -95,9 +95,9 @@ Public Class frmCategories
     Private Sub LoadScreenFields()
         'Loads/Refreshes the fields on the screen
         ' An empty list has no item to load.
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        txtCategoryId.Text = CType(ListBox1.SelectedItem, passCacheCategory).CategoryId
-        txtCategory.Text = CType(ListBox1.SelectedItem, passCacheCategory).Category
+        If lbCategories.SelectedItem Is Nothing Then Exit Sub
+        txtCategoryId.Text = CType(lbCategories.SelectedItem, passCacheCategory).CategoryId
+        txtCategory.Text = CType(lbCategories.SelectedItem, passCacheCategory).Category
         pnlBarLeft.Text = "Record Loaded..."
     End Sub
 
@@ -122,7 +122,7 @@ Public Class frmCategories
                 'save any changes
                 ' The text goes into a copy of the selected item, so a failed save leaves the item
                 ' as stored and the screen still counts as changed.
-                Dim catitem As New passCacheCategory(CInt(CType(ListBox1.SelectedItem, passCacheCategory).CategoryId))
+                Dim catitem As New passCacheCategory(CInt(CType(lbCategories.SelectedItem, passCacheCategory).CategoryId))
                 UnloadScreen(catitem)
                 SavePassCacheCatRecord(catitem)
             Else
@@ -137,9 +137,9 @@ Public Class frmCategories
     Private Function ScreenHasChanges() As Boolean
         Dim result As Boolean = False
 
-        If Not ListBox1.SelectedItem Is Nothing Then
+        If Not lbCategories.SelectedItem Is Nothing Then
             ' Only the description is compared, since the id box is read-only.
-            If Not txtCategory.Text = CType(ListBox1.SelectedItem, passCacheCategory).Category Then result = True
+            If Not txtCategory.Text = CType(lbCategories.SelectedItem, passCacheCategory).Category Then result = True
         End If
 
         Return result
@@ -224,7 +224,7 @@ Public Class frmCategories
             '1. empty fields
             EmptyScreenFields()
             '2. Reset listbox item, when there is one
-            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
+            If lbCategories.Items.Count > 0 Then lbCategories.SelectedIndex = 0
             ' 3.Load current record info
             LoadScreenFields()
             ' Back to editing an existing record, so the next Save only writes when there are
@@ -237,12 +237,12 @@ Public Class frmCategories
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         'deletes current record, when one is selected
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
+        If lbCategories.SelectedItem Is Nothing Then Exit Sub
         Select Case MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             Case DialogResult.Yes
                 ' Delete returns 0 when deleted, 1 when the category is in use and 2 on a database
                 ' error. Any other value shows nothing.
-                Select Case CType(ListBox1.SelectedItem, passCacheCategory).Delete()
+                Select Case CType(lbCategories.SelectedItem, passCacheCategory).Delete()
                     Case 0
                         pnlBarLeft.Text = "Record deleted..."
                         EmptyScreenFields()
@@ -259,7 +259,7 @@ Public Class frmCategories
         End Select
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+    Private Sub pbBrarimex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbBrarimex.Click
         Dim fc As New frmBrarimexAbout
         fc.ShowDialog()
         fc = Nothing

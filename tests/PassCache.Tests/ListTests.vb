@@ -72,7 +72,7 @@ Public Class ListTests
                 FormHarness.Invoke(form, "btnSave_Click")
                 Assert.Equal({"Bank", "Email"}, Categories())
 
-                SelectItem(FormHarness.Field(Of ListBox)(form, "ListBox1"), Function(c) CStr(CType(c, passCacheCategory).Category) = "Email")
+                SelectItem(FormHarness.Field(Of ListBox)(form, "lbCategories"), Function(c) CStr(CType(c, passCacheCategory).Category) = "Email")
                 FormHarness.Invoke(form, "btnDelete_Click")
                 Assert.Equal({"Bank"}, Categories())
                 Assert.Single(harness.Messages)
@@ -177,7 +177,7 @@ Public Class ListTests
         NewRecord(user, CInt(used.CategoryId), Unique("rec"))
         Using harness As New FormHarness(DialogResult.Yes, DialogResult.OK, DialogResult.Yes, DialogResult.OK), catForm As New frmCategories, userForm As New frmUsers
             catForm.Show()
-            SelectItem(FormHarness.Field(Of ListBox)(catForm, "ListBox1"), Function(c) CInt(CType(c, passCacheCategory).CategoryId) = CInt(used.CategoryId))
+            SelectItem(FormHarness.Field(Of ListBox)(catForm, "lbCategories"), Function(c) CInt(CType(c, passCacheCategory).CategoryId) = CInt(used.CategoryId))
             FormHarness.Invoke(catForm, "btnDelete_Click")
             Assert.Contains(CStr(used.Category), Categories())
 
