@@ -243,15 +243,15 @@ Public Class frmCategories
                 ' Delete returns 0 when deleted, 1 when the category is in use and 2 on a database
                 ' error. Any other value shows nothing.
                 Select Case CType(lbCategories.SelectedItem, passCacheCategory).Delete()
-                    Case 0
+                    Case passCacheMgr.DeleteResults.Deleted
                         pnlBarLeft.Text = "Record deleted..."
                         EmptyScreenFields()
                         'Refresh List
                         LoadListBox()
                         mNewRecord = False
-                    Case 1
+                    Case passCacheMgr.DeleteResults.NotDeletedForeignKey
                         MessageBox.Show("Cannot Delete a category that is bing used in a Pass Cache record.", "Category In Use", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Case 2
+                    Case passCacheMgr.DeleteResults.NotDeletedDbError
                         MessageBox.Show("Category deletion caused a database error.  Contact System Support.", "Category Deletion Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End Select
             Case DialogResult.No
