@@ -17,14 +17,14 @@ Partial Class frmDialogFind
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lblFindWhat As System.Windows.Forms.Label
+    Friend WithEvents pnlSearch As System.Windows.Forms.Panel
+    Friend WithEvents pnlResults As System.Windows.Forms.Panel
     Friend WithEvents dgFind As System.Windows.Forms.DataGrid
     Friend WithEvents btnClose As System.Windows.Forms.Button
     Friend WithEvents btnFilter As System.Windows.Forms.Button
     Friend WithEvents rbDescription As System.Windows.Forms.RadioButton
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents gbSearchField As System.Windows.Forms.GroupBox
     Friend WithEvents rbLogin As System.Windows.Forms.RadioButton
     Friend WithEvents rbEmail As System.Windows.Forms.RadioButton
     Friend WithEvents rbUserName As System.Windows.Forms.RadioButton
@@ -37,11 +37,11 @@ Partial Class frmDialogFind
     Friend WithEvents rbFtp As System.Windows.Forms.RadioButton
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmDialogFind))
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblFindWhat = New System.Windows.Forms.Label
         Me.btnFilter = New System.Windows.Forms.Button
         Me.dgFind = New System.Windows.Forms.DataGrid
-        Me.Panel1 = New System.Windows.Forms.Panel
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.pnlSearch = New System.Windows.Forms.Panel
+        Me.gbSearchField = New System.Windows.Forms.GroupBox
         Me.rbFtp = New System.Windows.Forms.RadioButton
         Me.rbAnswer = New System.Windows.Forms.RadioButton
         Me.rbComments = New System.Windows.Forms.RadioButton
@@ -52,24 +52,24 @@ Partial Class frmDialogFind
         Me.rbDescription = New System.Windows.Forms.RadioButton
         Me.txtFindValue = New System.Windows.Forms.TextBox
         Me.btnClose = New System.Windows.Forms.Button
-        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.pnlResults = New System.Windows.Forms.Panel
         Me.sbFindStatus = New System.Windows.Forms.StatusBar
         Me.sbFindMessage = New System.Windows.Forms.StatusBarPanel
         CType(Me.dgFind, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Panel1.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
-        Me.Panel2.SuspendLayout()
+        Me.pnlSearch.SuspendLayout()
+        Me.gbSearchField.SuspendLayout()
+        Me.pnlResults.SuspendLayout()
         CType(Me.sbFindMessage, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'Label1
+        'lblFindWhat
         '
-        Me.Label1.Location = New System.Drawing.Point(16, 14)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(64, 24)
-        Me.Label1.TabIndex = 1
-        Me.Label1.Text = "Find What:"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblFindWhat.Location = New System.Drawing.Point(16, 14)
+        Me.lblFindWhat.Name = "lblFindWhat"
+        Me.lblFindWhat.Size = New System.Drawing.Size(64, 24)
+        Me.lblFindWhat.TabIndex = 1
+        Me.lblFindWhat.Text = "Find What:"
+        Me.lblFindWhat.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'btnFilter
         '
@@ -88,35 +88,35 @@ Partial Class frmDialogFind
         Me.dgFind.Size = New System.Drawing.Size(548, 281)
         Me.dgFind.TabIndex = 3
         '
-        'Panel1
+        'pnlSearch
         '
-        Me.Panel1.Controls.Add(Me.GroupBox1)
-        Me.Panel1.Controls.Add(Me.txtFindValue)
-        Me.Panel1.Controls.Add(Me.btnClose)
-        Me.Panel1.Controls.Add(Me.Label1)
-        Me.Panel1.Controls.Add(Me.btnFilter)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Panel1.Location = New System.Drawing.Point(0, 0)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(552, 120)
-        Me.Panel1.TabIndex = 4
+        Me.pnlSearch.Controls.Add(Me.gbSearchField)
+        Me.pnlSearch.Controls.Add(Me.txtFindValue)
+        Me.pnlSearch.Controls.Add(Me.btnClose)
+        Me.pnlSearch.Controls.Add(Me.lblFindWhat)
+        Me.pnlSearch.Controls.Add(Me.btnFilter)
+        Me.pnlSearch.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlSearch.Location = New System.Drawing.Point(0, 0)
+        Me.pnlSearch.Name = "pnlSearch"
+        Me.pnlSearch.Size = New System.Drawing.Size(552, 120)
+        Me.pnlSearch.TabIndex = 4
         '
-        'GroupBox1
+        'gbSearchField
         '
-        Me.GroupBox1.Controls.Add(Me.rbFtp)
-        Me.GroupBox1.Controls.Add(Me.rbAnswer)
-        Me.GroupBox1.Controls.Add(Me.rbComments)
-        Me.GroupBox1.Controls.Add(Me.rbWebSite)
-        Me.GroupBox1.Controls.Add(Me.rbUserName)
-        Me.GroupBox1.Controls.Add(Me.rbEmail)
-        Me.GroupBox1.Controls.Add(Me.rbLogin)
-        Me.GroupBox1.Controls.Add(Me.rbDescription)
-        Me.GroupBox1.Location = New System.Drawing.Point(16, 40)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(440, 72)
-        Me.GroupBox1.TabIndex = 7
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Search "
+        Me.gbSearchField.Controls.Add(Me.rbFtp)
+        Me.gbSearchField.Controls.Add(Me.rbAnswer)
+        Me.gbSearchField.Controls.Add(Me.rbComments)
+        Me.gbSearchField.Controls.Add(Me.rbWebSite)
+        Me.gbSearchField.Controls.Add(Me.rbUserName)
+        Me.gbSearchField.Controls.Add(Me.rbEmail)
+        Me.gbSearchField.Controls.Add(Me.rbLogin)
+        Me.gbSearchField.Controls.Add(Me.rbDescription)
+        Me.gbSearchField.Location = New System.Drawing.Point(16, 40)
+        Me.gbSearchField.Name = "gbSearchField"
+        Me.gbSearchField.Size = New System.Drawing.Size(440, 72)
+        Me.gbSearchField.TabIndex = 7
+        Me.gbSearchField.TabStop = False
+        Me.gbSearchField.Text = "Search "
         '
         'rbFtp
         '
@@ -192,16 +192,16 @@ Partial Class frmDialogFind
         Me.btnClose.TabIndex = 2
         Me.btnClose.Text = "Close"
         '
-        'Panel2
+        'pnlResults
         '
-        Me.Panel2.Controls.Add(Me.sbFindStatus)
-        Me.Panel2.Controls.Add(Me.dgFind)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel2.DockPadding.All = 2
-        Me.Panel2.Location = New System.Drawing.Point(0, 120)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(552, 285)
-        Me.Panel2.TabIndex = 5
+        Me.pnlResults.Controls.Add(Me.sbFindStatus)
+        Me.pnlResults.Controls.Add(Me.dgFind)
+        Me.pnlResults.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlResults.DockPadding.All = 2
+        Me.pnlResults.Location = New System.Drawing.Point(0, 120)
+        Me.pnlResults.Name = "pnlResults"
+        Me.pnlResults.Size = New System.Drawing.Size(552, 285)
+        Me.pnlResults.TabIndex = 5
         '
         'sbFindStatus
         '
@@ -221,16 +221,16 @@ Partial Class frmDialogFind
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(552, 405)
-        Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlResults)
+        Me.Controls.Add(Me.pnlSearch)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmDialogFind"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Find"
         CType(Me.dgFind, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Panel1.ResumeLayout(False)
-        Me.GroupBox1.ResumeLayout(False)
-        Me.Panel2.ResumeLayout(False)
+        Me.pnlSearch.ResumeLayout(False)
+        Me.gbSearchField.ResumeLayout(False)
+        Me.pnlResults.ResumeLayout(False)
         CType(Me.sbFindMessage, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -98,7 +98,7 @@ Public Class frmDialogFind
         Return Cancel
     End Function
 
-    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
+    Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         ' For a String, > "" is True for any non-empty text.
         If txtFindValue.Text > "" Then
             If mSearchProperty > "" Then

@@ -53,7 +53,7 @@ Public Class RecordTests
             Sub(find)
                 Box(find, "txtFindValue").Text = "charlie"
                 FormHarness.Field(Of RadioButton)(find, "rbDescription").Checked = True
-                FormHarness.Invoke(find, "btnFind_Click")
+                FormHarness.Invoke(find, "btnFilter_Click")
                 PickFirstRow(find)
             End Sub
         Dim quick As New frmPassCacheQuick
@@ -325,12 +325,12 @@ Public Class RecordTests
         Dim filterEach As Action(Of Form) =
             Sub(find)
                 Dim bar = FormHarness.Field(Of StatusBarPanel)(find, "sbFindMessage")
-                FormHarness.Invoke(find, "btnFind_Click")
+                FormHarness.Invoke(find, "btnFilter_Click")
                 status.Add(bar.Text)
                 For Each field In {"Description Target ", "Login login", "UserName name", "Email mail", "WebSite www.site", "Comments note ", "Answer answer ", "Ftp ftp.f"}
                     FormHarness.Field(Of RadioButton)(find, "rb" & field.Split(" "c)(0)).Checked = True
                     Box(find, "txtFindValue").Text = (field.Substring(field.IndexOf(" "c) + 1) & mTag).ToUpper()
-                    FormHarness.Invoke(find, "btnFind_Click")
+                    FormHarness.Invoke(find, "btnFilter_Click")
                     status.Add(bar.Text)
                 Next
                 PickFirstRow(find)
