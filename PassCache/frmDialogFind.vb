@@ -81,21 +81,21 @@ Public Class frmDialogFind
     ''' treats False as failure and throws.
     ''' </summary>
     Private Function LoadGlobal() As Boolean
-        Dim Cancel As Boolean = False
+        Dim globalLoaded As Boolean = False
         If theGlobal Is Nothing Then
             theGlobal = BrarimexPassCacheGlobal.GetBrarimexGlobal()
             If theGlobal.BrarimexUserId > 0 Then
-                Cancel = True
+                globalLoaded = True
                 mPcMgr = New passCacheMgr
                 mPcList = New passCacheList
             Else
-                Cancel = False
+                globalLoaded = False
             End If
         Else
             mPcMgr = New passCacheMgr
             mPcList = New passCacheList
         End If
-        Return Cancel
+        Return globalLoaded
     End Function
 
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
