@@ -47,8 +47,7 @@ Public Class frmDialogFind
 
     Private Sub Initialize()
         If Not LoadGlobal() Then
-            Dim PcEx As New BrarimexException("Error loading global within frmDialogFind.  Contact The Quavatix Group for assistance.")
-            Throw (PcEx)
+            Throw New BrarimexException("Error loading global within frmDialogFind.  Contact The Quavatix Group for assistance.")
         End If
         sbFindMessage.Text = statusString
         txtFindValue.Focus()
