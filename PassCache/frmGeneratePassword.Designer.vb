@@ -23,7 +23,7 @@ Partial Class frmGeneratePassword
         Me.txtCharSet = New System.Windows.Forms.TextBox
         Me.lblExplanation = New System.Windows.Forms.Label
         Me.txtPasswordLen = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblPasswordLen = New System.Windows.Forms.Label
         Me.btnGenerate = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.ttPassGen = New System.Windows.Forms.ToolTip(Me.components)
@@ -58,13 +58,13 @@ Partial Class frmGeneratePassword
         Me.txtPasswordLen.Text = ""
         Me.ttPassGen.SetToolTip(Me.txtPasswordLen, "Length of the generated password.")
         '
-        'Label1
+        'lblPasswordLen
         '
-        Me.Label1.Location = New System.Drawing.Point(32, 168)
-        Me.Label1.Name = "Label1"
-        Me.Label1.TabIndex = 22
-        Me.Label1.Text = "Password Length:"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblPasswordLen.Location = New System.Drawing.Point(32, 168)
+        Me.lblPasswordLen.Name = "lblPasswordLen"
+        Me.lblPasswordLen.TabIndex = 22
+        Me.lblPasswordLen.Text = "Password Length:"
+        Me.lblPasswordLen.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'btnGenerate
         '
@@ -88,7 +88,7 @@ Partial Class frmGeneratePassword
         Me.ClientSize = New System.Drawing.Size(416, 266)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnGenerate)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblPasswordLen)
         Me.Controls.Add(Me.txtPasswordLen)
         Me.Controls.Add(Me.lblExplanation)
         Me.Controls.Add(Me.txtCharSet)
@@ -105,7 +105,7 @@ Partial Class frmGeneratePassword
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents lblExplanation As System.Windows.Forms.Label
     Friend WithEvents txtPasswordLen As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblPasswordLen As System.Windows.Forms.Label
     Friend WithEvents btnGenerate As System.Windows.Forms.Button
 
 End Class
