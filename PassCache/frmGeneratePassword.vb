@@ -58,12 +58,12 @@ Public Class frmGeneratePassword
 
         ' IsNumeric accepts decimals, which this conversion rounds, so 6.7 becomes 7.
         If CType(txtPasswordLen.Text, Integer) <= 5 Then
-            Dim i As Integer = MessageBox.Show("This is a very short password length.  Unless it is required by the using system, the " & _
+            Dim response As Integer = MessageBox.Show("This is a very short password length.  Unless it is required by the using system, the " & _
             "password length should be increased.", _
             "Password Generation Warning", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning)
-            ' 2 is DialogResult.Cancel, which returns focus to the length field. Retry keeps a
+            ' Cancel returns focus to the length field. Retry keeps a
             ' short length of 1 to 5, as a using system may require, and generates below.
-            If i = 2 OrElse CType(txtPasswordLen.Text, Integer) < 1 Then
+            If response = DialogResult.Cancel OrElse CType(txtPasswordLen.Text, Integer) < 1 Then
                 txtPasswordLen.Focus()
                 Exit Sub
             End If
