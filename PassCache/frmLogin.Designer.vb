@@ -21,12 +21,12 @@ Partial Class frmLogin
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmLogin))
         Me.txtUserName = New System.Windows.Forms.TextBox
         Me.txtPassword = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblUserName = New System.Windows.Forms.Label
+        Me.lblPassword = New System.Windows.Forms.Label
         Me.btnLogin = New System.Windows.Forms.Button
-        Me.Panel1 = New System.Windows.Forms.Panel
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
-        Me.Panel1.SuspendLayout()
+        Me.pnlLogo = New System.Windows.Forms.Panel
+        Me.pbLogo = New System.Windows.Forms.PictureBox
+        Me.pnlLogo.SuspendLayout()
         Me.SuspendLayout()
         '
         'txtUserName
@@ -44,23 +44,23 @@ Partial Class frmLogin
         Me.txtPassword.TabIndex = 1
         Me.txtPassword.Text = ""
         '
-        'Label1
+        'lblUserName
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(128, 24)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(72, 23)
-        Me.Label1.TabIndex = 2
-        Me.Label1.Text = "User Name:"
+        Me.lblUserName.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblUserName.Location = New System.Drawing.Point(128, 24)
+        Me.lblUserName.Name = "lblUserName"
+        Me.lblUserName.Size = New System.Drawing.Size(72, 23)
+        Me.lblUserName.TabIndex = 2
+        Me.lblUserName.Text = "User Name:"
         '
-        'Label2
+        'lblPassword
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(128, 48)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(72, 23)
-        Me.Label2.TabIndex = 3
-        Me.Label2.Text = "Password:"
+        Me.lblPassword.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblPassword.Location = New System.Drawing.Point(128, 48)
+        Me.lblPassword.Name = "lblPassword"
+        Me.lblPassword.Size = New System.Drawing.Size(72, 23)
+        Me.lblPassword.TabIndex = 3
+        Me.lblPassword.Text = "Password:"
         '
         'btnLogin
         '
@@ -71,51 +71,51 @@ Partial Class frmLogin
         Me.btnLogin.TabIndex = 2
         Me.btnLogin.Text = "Login"
         '
-        'Panel1
+        'pnlLogo
         '
-        Me.Panel1.Controls.Add(Me.PictureBox1)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
-        Me.Panel1.Location = New System.Drawing.Point(0, 0)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(120, 125)
-        Me.Panel1.TabIndex = 4
+        Me.pnlLogo.Controls.Add(Me.pbLogo)
+        Me.pnlLogo.Dock = System.Windows.Forms.DockStyle.Left
+        Me.pnlLogo.Location = New System.Drawing.Point(0, 0)
+        Me.pnlLogo.Name = "pnlLogo"
+        Me.pnlLogo.Size = New System.Drawing.Size(120, 125)
+        Me.pnlLogo.TabIndex = 4
         '
-        'PictureBox1
+        'pbLogo
         '
-        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
-        Me.PictureBox1.Location = New System.Drawing.Point(8, 8)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(100, 104)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox1.TabIndex = 0
-        Me.PictureBox1.TabStop = False
+        Me.pbLogo.Image = CType(resources.GetObject("pbLogo.Image"), System.Drawing.Image)
+        Me.pbLogo.Location = New System.Drawing.Point(8, 8)
+        Me.pbLogo.Name = "pbLogo"
+        Me.pbLogo.Size = New System.Drawing.Size(100, 104)
+        Me.pbLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.pbLogo.TabIndex = 0
+        Me.pbLogo.TabStop = False
         '
         'frmLogin
         '
         Me.AcceptButton = Me.btnLogin
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(336, 125)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlLogo)
         Me.Controls.Add(Me.btnLogin)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblPassword)
+        Me.Controls.Add(Me.lblUserName)
         Me.Controls.Add(Me.txtPassword)
         Me.Controls.Add(Me.txtUserName)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmLogin"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Pass Cache Login"
-        Me.Panel1.ResumeLayout(False)
+        Me.pnlLogo.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
 
     Friend WithEvents txtUserName As System.Windows.Forms.TextBox
     Friend WithEvents txtPassword As System.Windows.Forms.TextBox
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents pbLogo As System.Windows.Forms.PictureBox
+    Friend WithEvents lblUserName As System.Windows.Forms.Label
     Friend WithEvents btnLogin As System.Windows.Forms.Button
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblPassword As System.Windows.Forms.Label
+    Friend WithEvents pnlLogo As System.Windows.Forms.Panel
 
 End Class
