@@ -58,7 +58,6 @@ Public Class frmLogin
     End Sub
 
     Private Sub btnLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogin.Click
-        Dim theCrypto As quaroVio.brarimexCryptoSimple = New quaroVio.brarimexCryptoSimple
         Dim theReg As passCacheRegistryHelper = New passCacheRegistryHelper
         ' Only an empty string is <= "", so a name made of spaces passes this check.
         If txtUserName.Text <= "" Then
