@@ -68,11 +68,11 @@ Public Class frmLogin
             MessageBox.Show("Password is required.", "Login Error")
             Exit Sub
         End If
-        If mPcMgr.CheckUserAndPassword(CStr(txtUserName.Text), CStr(txtPassword.Text)) Then
+        If mPcMgr.CheckUserAndPassword(txtUserName.Text, txtPassword.Text) Then
             mValidUser = True
             ' A user that passed the check must have a row in the first table with a userId
             ' column.
-            Dim ds As DataSet = mPcMgr.GetPassCacheUser(CStr(txtUserName.Text))
+            Dim ds As DataSet = mPcMgr.GetPassCacheUser(txtUserName.Text)
             Dim user As New passCacheUser(CType(ds.Tables(0).Rows(0).Item("userId"), Integer))
             theGlobal.BrarimexUser = user
             Dim theApp As quaroVio.BrarimexApplication = New quaroVio.BrarimexApplication
