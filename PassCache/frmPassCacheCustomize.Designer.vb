@@ -13,14 +13,14 @@ Partial Class frmPassCacheCustomize
 	Friend WithEvents btnSave As System.Windows.Forms.Button
 	Friend WithEvents btnCancel As System.Windows.Forms.Button
 	Friend WithEvents cbShowPassword As System.Windows.Forms.CheckBox
-	Friend WithEvents Label1 As System.Windows.Forms.Label
-	Friend WithEvents Label2 As System.Windows.Forms.Label
-	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents lblDefaultLogin As System.Windows.Forms.Label
+	Friend WithEvents lblDefaultName As System.Windows.Forms.Label
+	Friend WithEvents lblDefaultEmail As System.Windows.Forms.Label
 	Friend WithEvents txtDefaultLogin As System.Windows.Forms.TextBox
 	Friend WithEvents txtDefaultEmail As System.Windows.Forms.TextBox
 	Friend WithEvents txtDefaultName As System.Windows.Forms.TextBox
 	Friend WithEvents statBar As System.Windows.Forms.StatusBar
-	Friend WithEvents sbPanel1 As System.Windows.Forms.StatusBarPanel
+	Friend WithEvents sbMessage As System.Windows.Forms.StatusBarPanel
 	Friend WithEvents btnClose As System.Windows.Forms.Button
 	Friend WithEvents hpCategory As System.Windows.Forms.HelpProvider
 	'NOTE: The following placeholder declaration is required by the Windows Form Designer
@@ -36,16 +36,16 @@ Partial Class frmPassCacheCustomize
 		Me.btnCancel = New System.Windows.Forms.Button()
 		Me.cbShowPassword = New System.Windows.Forms.CheckBox()
 		Me.txtDefaultLogin = New System.Windows.Forms.TextBox()
-		Me.Label1 = New System.Windows.Forms.Label()
-		Me.Label2 = New System.Windows.Forms.Label()
-		Me.Label3 = New System.Windows.Forms.Label()
+		Me.lblDefaultLogin = New System.Windows.Forms.Label()
+		Me.lblDefaultName = New System.Windows.Forms.Label()
+		Me.lblDefaultEmail = New System.Windows.Forms.Label()
 		Me.txtDefaultName = New System.Windows.Forms.TextBox()
 		Me.txtDefaultEmail = New System.Windows.Forms.TextBox()
 		Me.statBar = New System.Windows.Forms.StatusBar()
-		Me.sbPanel1 = New System.Windows.Forms.StatusBarPanel()
+		Me.sbMessage = New System.Windows.Forms.StatusBarPanel()
 		Me.btnClose = New System.Windows.Forms.Button()
 		Me.hpCategory = New System.Windows.Forms.HelpProvider()
-		CType(Me.sbPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.sbMessage, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.SuspendLayout()
 		'
 		'btnSave
@@ -81,32 +81,32 @@ Partial Class frmPassCacheCustomize
 		Me.txtDefaultLogin.TabIndex = 3
 		Me.txtDefaultLogin.Text = "TextBox1"
 		'
-		'Label1
+		'lblDefaultLogin
 		'
-		Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-		Me.Label1.Location = New System.Drawing.Point(16, 24)
-		Me.Label1.Name = "Label1"
-		Me.Label1.Size = New System.Drawing.Size(112, 23)
-		Me.Label1.TabIndex = 4
-		Me.Label1.Text = "Default User Login:"
+		Me.lblDefaultLogin.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.lblDefaultLogin.Location = New System.Drawing.Point(16, 24)
+		Me.lblDefaultLogin.Name = "lblDefaultLogin"
+		Me.lblDefaultLogin.Size = New System.Drawing.Size(112, 23)
+		Me.lblDefaultLogin.TabIndex = 4
+		Me.lblDefaultLogin.Text = "Default User Login:"
 		'
-		'Label2
+		'lblDefaultName
 		'
-		Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-		Me.Label2.Location = New System.Drawing.Point(16, 48)
-		Me.Label2.Name = "Label2"
-		Me.Label2.Size = New System.Drawing.Size(112, 23)
-		Me.Label2.TabIndex = 5
-		Me.Label2.Text = "Default User Name:"
+		Me.lblDefaultName.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.lblDefaultName.Location = New System.Drawing.Point(16, 48)
+		Me.lblDefaultName.Name = "lblDefaultName"
+		Me.lblDefaultName.Size = New System.Drawing.Size(112, 23)
+		Me.lblDefaultName.TabIndex = 5
+		Me.lblDefaultName.Text = "Default User Name:"
 		'
-		'Label3
+		'lblDefaultEmail
 		'
-		Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.System
-		Me.Label3.Location = New System.Drawing.Point(16, 72)
-		Me.Label3.Name = "Label3"
-		Me.Label3.Size = New System.Drawing.Size(112, 23)
-		Me.Label3.TabIndex = 6
-		Me.Label3.Text = "Default User Email:"
+		Me.lblDefaultEmail.FlatStyle = System.Windows.Forms.FlatStyle.System
+		Me.lblDefaultEmail.Location = New System.Drawing.Point(16, 72)
+		Me.lblDefaultEmail.Name = "lblDefaultEmail"
+		Me.lblDefaultEmail.Size = New System.Drawing.Size(112, 23)
+		Me.lblDefaultEmail.TabIndex = 6
+		Me.lblDefaultEmail.Text = "Default User Email:"
 		'
 		'txtDefaultName
 		'
@@ -128,15 +128,15 @@ Partial Class frmPassCacheCustomize
 		'
 		Me.statBar.Location = New System.Drawing.Point(0, 192)
 		Me.statBar.Name = "statBar"
-		Me.statBar.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.sbPanel1})
+		Me.statBar.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.sbMessage})
 		Me.statBar.ShowPanels = True
 		Me.statBar.Size = New System.Drawing.Size(456, 22)
 		Me.statBar.TabIndex = 10
 		'
-		'sbPanel1
+		'sbMessage
 		'
-		Me.sbPanel1.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
-		Me.sbPanel1.Width = 440
+		Me.sbMessage.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+		Me.sbMessage.Width = 440
 		'
 		'btnClose
 		'
@@ -154,9 +154,9 @@ Partial Class frmPassCacheCustomize
 		Me.Controls.Add(Me.statBar)
 		Me.Controls.Add(Me.txtDefaultEmail)
 		Me.Controls.Add(Me.txtDefaultName)
-		Me.Controls.Add(Me.Label3)
-		Me.Controls.Add(Me.Label2)
-		Me.Controls.Add(Me.Label1)
+		Me.Controls.Add(Me.lblDefaultEmail)
+		Me.Controls.Add(Me.lblDefaultName)
+		Me.Controls.Add(Me.lblDefaultLogin)
 		Me.Controls.Add(Me.txtDefaultLogin)
 		Me.Controls.Add(Me.cbShowPassword)
 		Me.Controls.Add(Me.btnCancel)
@@ -165,7 +165,7 @@ Partial Class frmPassCacheCustomize
 		Me.Name = "frmPassCacheCustomize"
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "Customize Pass Cache Settings"
-		CType(Me.sbPanel1, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.sbMessage, System.ComponentModel.ISupportInitialize).EndInit()
 		Me.ResumeLayout(False)
 
 	End Sub

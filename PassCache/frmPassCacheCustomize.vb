@@ -35,7 +35,7 @@ Public Class frmPassCacheCustomize
 			' columns.
 			dsParms.ReadXml(parmPath)
 			LoadScreenFields()
-			sbPanel1.Text = "Configuration file loaded..."
+			sbMessage.Text = "Configuration file loaded..."
 			' LoadScreenFields sets Text and Checked, which fires the change handlers and sets
 			' mNeedsSave, so the flag is cleared only after the fields are filled.
 			mNeedsSave = False
@@ -92,7 +92,7 @@ Public Class frmPassCacheCustomize
 				Case DialogResult.No
 					' do nothing, close without saving
 				Case DialogResult.Cancel
-					sbPanel1.Text = "Window closing action cancelled..."
+					sbMessage.Text = "Window closing action cancelled..."
 					' Cancelling the event keeps the window open with the unsaved edits.
 					e.Cancel = True
 			End Select
@@ -133,11 +133,11 @@ Public Class frmPassCacheCustomize
 			dsParms.WriteXml(parmPath)
 			mNeedsSave = False
 			retBool = True
-			sbPanel1.Text = "Configuration file saved..."
+			sbMessage.Text = "Configuration file saved..."
 		Catch exp As Exception
 			' Reported in the status bar; the False return makes the caller show its error message.
 			Dim myBrarimexException As New BrarimexException("Exception saving Parm Values in frmCustomize. Message is: " & exp.Message)
-			sbPanel1.Text = myBrarimexException.Message
+			sbMessage.Text = myBrarimexException.Message
 		End Try
 
 		Return retBool
@@ -201,6 +201,6 @@ Public Class frmPassCacheCustomize
 		' Cleared after LoadScreenFields for the same reason: refilling the fields marks the
 		' form dirty.
 		mNeedsSave = False
-		sbPanel1.Text = "Changes have been cancelled and screen fields returned to original values..."
+		sbMessage.Text = "Changes have been cancelled and screen fields returned to original values..."
 	End Sub
 End Class
