@@ -22,7 +22,7 @@ Partial Class frmPassCacheCustomize
 	Friend WithEvents statBar As System.Windows.Forms.StatusBar
 	Friend WithEvents sbMessage As System.Windows.Forms.StatusBarPanel
 	Friend WithEvents btnClose As System.Windows.Forms.Button
-	Friend WithEvents hpCategory As System.Windows.Forms.HelpProvider
+	Friend WithEvents hpCustomize As System.Windows.Forms.HelpProvider
 	'NOTE: The following placeholder declaration is required by the Windows Form Designer
 	'Do not delete or move it.
 	Private components As System.ComponentModel.IContainer
@@ -44,7 +44,7 @@ Partial Class frmPassCacheCustomize
 		Me.statBar = New System.Windows.Forms.StatusBar()
 		Me.sbMessage = New System.Windows.Forms.StatusBarPanel()
 		Me.btnClose = New System.Windows.Forms.Button()
-		Me.hpCategory = New System.Windows.Forms.HelpProvider()
+		Me.hpCustomize = New System.Windows.Forms.HelpProvider()
 		CType(Me.sbMessage, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.SuspendLayout()
 		'

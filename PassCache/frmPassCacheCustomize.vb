@@ -46,17 +46,17 @@ Public Class frmPassCacheCustomize
 	End Sub
 
 	Private Sub LoadHelpStrings()
-		hpCategory.SetHelpString(txtDefaultLogin, "Enter the Default Login to be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultLogin, True)
+		hpCustomize.SetHelpString(txtDefaultLogin, "Enter the Default Login to be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultLogin, True)
 
-		hpCategory.SetHelpString(txtDefaultName, "Enter the Default Name to be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultName, True)
+		hpCustomize.SetHelpString(txtDefaultName, "Enter the Default Name to be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultName, True)
 
-		hpCategory.SetHelpString(txtDefaultEmail, "Enter the Default Email Address be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultEmail, True)
+		hpCustomize.SetHelpString(txtDefaultEmail, "Enter the Default Email Address be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultEmail, True)
 
-		hpCategory.SetHelpString(cbShowPassword, "Checking this box causes the edit screen to display the password on each record.  If it is not checked, the password does not display.")
-		hpCategory.SetShowHelp(cbShowPassword, True)
+		hpCustomize.SetHelpString(cbShowPassword, "Checking this box causes the edit screen to display the password on each record.  If it is not checked, the password does not display.")
+		hpCustomize.SetShowHelp(cbShowPassword, True)
 	End Sub
 
 	Private Sub LoadScreenFields()
