@@ -40,8 +40,7 @@ Public Class frmPassCacheCustomize
 			' mNeedsSave, so the flag is cleared only after the fields are filled.
 			mNeedsSave = False
 		Catch exp As Exception
-			Dim myBrarimexException As New BrarimexException("Exception getting Parm Values in frmCustomize. Message is: " & exp.Message)
-			Throw myBrarimexException
+			Throw New BrarimexException("Exception getting Parm Values in frmCustomize. Message is: " & exp.Message)
 		End Try
 	End Sub
 

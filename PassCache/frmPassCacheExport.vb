@@ -164,8 +164,7 @@ Public Class frmPassCacheExport
             End Using
         Catch ex As Exception
             ' Thrown on, so that the export is not reported as done.
-            Dim brarimexEx As New BrarimexException("Error Writing Export File: " & ex.Message)
-            Throw brarimexEx
+            Throw New BrarimexException("Error Writing Export File: " & ex.Message)
         End Try
     End Sub
 
