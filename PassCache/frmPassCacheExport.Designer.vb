@@ -19,7 +19,7 @@ Partial Class frmPassCacheExport
         MyBase.Dispose(disposing)
     End Sub
 
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblFolder As System.Windows.Forms.Label
     Friend WithEvents txtDirectory As System.Windows.Forms.TextBox
     Friend WithEvents btnSelectDir As System.Windows.Forms.Button
     Friend WithEvents btnWriteFile As System.Windows.Forms.Button
@@ -28,11 +28,11 @@ Partial Class frmPassCacheExport
     Friend WithEvents cbOutputCsd As System.Windows.Forms.CheckBox
     Friend WithEvents cbOutputOtherDelim As System.Windows.Forms.CheckBox
     Friend WithEvents txtDelimChar As System.Windows.Forms.TextBox
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents gbOutput As System.Windows.Forms.GroupBox
     Friend WithEvents lbDelim As System.Windows.Forms.Label
     Friend WithEvents progBar As System.Windows.Forms.ProgressBar
-    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents fbdDirectory As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents lblFileName As System.Windows.Forms.Label
     Friend WithEvents txtFileName As System.Windows.Forms.TextBox
     Friend WithEvents hpExport As System.Windows.Forms.HelpProvider
     'Required by the Windows Form Designer
@@ -44,7 +44,7 @@ Partial Class frmPassCacheExport
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmPassCacheExport))
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblFolder = New System.Windows.Forms.Label
         Me.txtDirectory = New System.Windows.Forms.TextBox
         Me.btnSelectDir = New System.Windows.Forms.Button
         Me.btnWriteFile = New System.Windows.Forms.Button
@@ -53,24 +53,24 @@ Partial Class frmPassCacheExport
         Me.cbOutputCsd = New System.Windows.Forms.CheckBox
         Me.cbOutputOtherDelim = New System.Windows.Forms.CheckBox
         Me.txtDelimChar = New System.Windows.Forms.TextBox
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.gbOutput = New System.Windows.Forms.GroupBox
         Me.lbDelim = New System.Windows.Forms.Label
         Me.progBar = New System.Windows.Forms.ProgressBar
-        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog
+        Me.fbdDirectory = New System.Windows.Forms.FolderBrowserDialog
         Me.txtFileName = New System.Windows.Forms.TextBox
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblFileName = New System.Windows.Forms.Label
         Me.hpExport = New System.Windows.Forms.HelpProvider
-        Me.GroupBox1.SuspendLayout()
+        Me.gbOutput.SuspendLayout()
         Me.SuspendLayout()
         '
-        'Label1
+        'lblFolder
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(8, 23)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(72, 16)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Folder:"
+        Me.lblFolder.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblFolder.Location = New System.Drawing.Point(8, 23)
+        Me.lblFolder.Name = "lblFolder"
+        Me.lblFolder.Size = New System.Drawing.Size(72, 16)
+        Me.lblFolder.TabIndex = 0
+        Me.lblFolder.Text = "Folder:"
         '
         'txtDirectory
         '
@@ -141,20 +141,20 @@ Partial Class frmPassCacheExport
         Me.txtDelimChar.Text = ""
         Me.txtDelimChar.Visible = False
         '
-        'GroupBox1
+        'gbOutput
         '
-        Me.GroupBox1.Controls.Add(Me.cbOutputXml)
-        Me.GroupBox1.Controls.Add(Me.cbOutputCsd)
-        Me.GroupBox1.Controls.Add(Me.cbOutputOtherDelim)
-        Me.GroupBox1.Controls.Add(Me.txtDelimChar)
-        Me.GroupBox1.Controls.Add(Me.lbDelim)
-        Me.GroupBox1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.GroupBox1.Location = New System.Drawing.Point(80, 80)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(336, 100)
-        Me.GroupBox1.TabIndex = 9
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Select Output"
+        Me.gbOutput.Controls.Add(Me.cbOutputXml)
+        Me.gbOutput.Controls.Add(Me.cbOutputCsd)
+        Me.gbOutput.Controls.Add(Me.cbOutputOtherDelim)
+        Me.gbOutput.Controls.Add(Me.txtDelimChar)
+        Me.gbOutput.Controls.Add(Me.lbDelim)
+        Me.gbOutput.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.gbOutput.Location = New System.Drawing.Point(80, 80)
+        Me.gbOutput.Name = "gbOutput"
+        Me.gbOutput.Size = New System.Drawing.Size(336, 100)
+        Me.gbOutput.TabIndex = 9
+        Me.gbOutput.TabStop = False
+        Me.gbOutput.Text = "Select Output"
         '
         'lbDelim
         '
@@ -182,33 +182,33 @@ Partial Class frmPassCacheExport
         Me.txtFileName.TabIndex = 2
         Me.txtFileName.Text = ""
         '
-        'Label2
+        'lblFileName
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(8, 48)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(64, 16)
-        Me.Label2.TabIndex = 12
-        Me.Label2.Text = "File Name:"
+        Me.lblFileName.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblFileName.Location = New System.Drawing.Point(8, 48)
+        Me.lblFileName.Name = "lblFileName"
+        Me.lblFileName.Size = New System.Drawing.Size(64, 16)
+        Me.lblFileName.TabIndex = 12
+        Me.lblFileName.Text = "File Name:"
         '
         'frmPassCacheExport
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(480, 261)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.lblFileName)
         Me.Controls.Add(Me.txtFileName)
         Me.Controls.Add(Me.progBar)
-        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.gbOutput)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnWriteFile)
         Me.Controls.Add(Me.btnSelectDir)
         Me.Controls.Add(Me.txtDirectory)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblFolder)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmPassCacheExport"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "frmPassCacheExport"
-        Me.GroupBox1.ResumeLayout(False)
+        Me.gbOutput.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub

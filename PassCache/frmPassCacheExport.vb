@@ -283,10 +283,10 @@ Public Class frmPassCacheExport
 #Region "Directory Code"
 
     Private Sub BrowseDirectories()
-        Dim result As DialogResult = FolderBrowserDialog1.ShowDialog()
+        Dim result As DialogResult = fbdDirectory.ShowDialog()
 
         If (result = DialogResult.OK) Then
-            txtDirectory.Text = FolderBrowserDialog1.SelectedPath
+            txtDirectory.Text = fbdDirectory.SelectedPath
         End If
     End Sub
 
