@@ -33,7 +33,6 @@ Public Class frmPassCacheExport
     ''' </summary>
     Private Sub btnWriteFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWriteFile.Click
         Dim returnVal As Integer
-        Dim msg As Integer
 
         If ValidateScreen() = True Then
             progBar.Step = 1
@@ -53,7 +52,7 @@ Public Class frmPassCacheExport
                     ' 50, 75 and then 100.
                     OutputXml(dsOut)
                     progBar.Value = 100
-                    msg = MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
+                    MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
                                          "Export Completed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
                 End If
@@ -66,7 +65,7 @@ Public Class frmPassCacheExport
                     progBar.Visible = True
                     OutputCsd(dsOut)
                     progBar.Value = 100
-                    msg = MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
+                    MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
                                           "Export Completed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
                 End If
@@ -79,7 +78,7 @@ Public Class frmPassCacheExport
                     progBar.Visible = True
                     OutputOtherDelim(dsOut, txtDelimChar.Text)
                     progBar.Value = 100
-                    msg = MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
+                    MessageBox.Show("PassCache data file exported to: " & txtDirectory.Text, _
                                             "Export Completed", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
                 End If
