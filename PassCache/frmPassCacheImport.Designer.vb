@@ -17,35 +17,35 @@ Partial Class frmPassCacheImport
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ofdImportFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblImportNote As System.Windows.Forms.Label
     Friend WithEvents btnImport As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblOverwriteWarning As System.Windows.Forms.Label
     Friend WithEvents txtRecordsIn As System.Windows.Forms.TextBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblRecordsIn As System.Windows.Forms.Label
     Friend WithEvents btnClose As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmPassCacheImport))
-        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.ofdImportFile = New System.Windows.Forms.OpenFileDialog
+        Me.lblImportNote = New System.Windows.Forms.Label
         Me.btnImport = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblOverwriteWarning = New System.Windows.Forms.Label
         Me.txtRecordsIn = New System.Windows.Forms.TextBox
-        Me.Label3 = New System.Windows.Forms.Label
+        Me.lblRecordsIn = New System.Windows.Forms.Label
         Me.btnClose = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
-        'Label1
+        'lblImportNote
         '
-        Me.Label1.Location = New System.Drawing.Point(8, 16)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(280, 32)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "The Import function will only work against an XML file  previously Exported from " & _
+        Me.lblImportNote.Location = New System.Drawing.Point(8, 16)
+        Me.lblImportNote.Name = "lblImportNote"
+        Me.lblImportNote.Size = New System.Drawing.Size(280, 32)
+        Me.lblImportNote.TabIndex = 0
+        Me.lblImportNote.Text = "The Import function will only work against an XML file  previously Exported from " & _
         "PassCache.  "
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblImportNote.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'btnImport
         '
@@ -61,15 +61,15 @@ Partial Class frmPassCacheImport
         Me.btnCancel.TabIndex = 2
         Me.btnCancel.Text = "Cancel"
         '
-        'Label2
+        'lblOverwriteWarning
         '
-        Me.Label2.ForeColor = System.Drawing.Color.Red
-        Me.Label2.Location = New System.Drawing.Point(8, 64)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(280, 32)
-        Me.Label2.TabIndex = 3
-        Me.Label2.Text = "This action will overwrite ALL EXISTING PASS CACHE records."
-        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.lblOverwriteWarning.ForeColor = System.Drawing.Color.Red
+        Me.lblOverwriteWarning.Location = New System.Drawing.Point(8, 64)
+        Me.lblOverwriteWarning.Name = "lblOverwriteWarning"
+        Me.lblOverwriteWarning.Size = New System.Drawing.Size(280, 32)
+        Me.lblOverwriteWarning.TabIndex = 3
+        Me.lblOverwriteWarning.Text = "This action will overwrite ALL EXISTING PASS CACHE records."
+        Me.lblOverwriteWarning.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'txtRecordsIn
         '
@@ -78,13 +78,13 @@ Partial Class frmPassCacheImport
         Me.txtRecordsIn.TabIndex = 4
         Me.txtRecordsIn.Text = ""
         '
-        'Label3
+        'lblRecordsIn
         '
-        Me.Label3.Location = New System.Drawing.Point(50, 112)
-        Me.Label3.Name = "Label3"
-        Me.Label3.TabIndex = 5
-        Me.Label3.Text = "Records Imported:"
-        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblRecordsIn.Location = New System.Drawing.Point(50, 112)
+        Me.lblRecordsIn.Name = "lblRecordsIn"
+        Me.lblRecordsIn.TabIndex = 5
+        Me.lblRecordsIn.Text = "Records Imported:"
+        Me.lblRecordsIn.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'btnClose
         '
@@ -98,12 +98,12 @@ Partial Class frmPassCacheImport
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(304, 206)
         Me.Controls.Add(Me.btnClose)
-        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.lblRecordsIn)
         Me.Controls.Add(Me.txtRecordsIn)
-        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.lblOverwriteWarning)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnImport)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblImportNote)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmPassCacheImport"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent

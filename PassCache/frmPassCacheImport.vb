@@ -81,8 +81,8 @@ Public Class frmPassCacheImport
     End Sub
 
     Private Function GetFile() As String
-        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Return ""
-        Return OpenFileDialog1.FileName
+        If ofdImportFile.ShowDialog() <> DialogResult.OK Then Return ""
+        Return ofdImportFile.FileName
     End Function
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click, btnCancel.Click

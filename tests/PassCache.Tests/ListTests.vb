@@ -251,7 +251,7 @@ Public Class ListTests
         Dim openFile As Action(Of Form) = Sub(f) f.BeginInvoke(New MethodInvoker(Sub() CType(f.AcceptButton, Button).PerformClick()))
         Using harness As New FormHarness(DialogResult.Yes, DialogResult.Cancel, DialogResult.Yes, openFile, DialogResult.OK), form As New frmPassCacheImport
             form.Show()
-            FormHarness.Field(Of OpenFileDialog)(form, "OpenFileDialog1").FileName = Path.Combine(folder, "all.xml")
+            FormHarness.Field(Of OpenFileDialog)(form, "ofdImportFile").FileName = Path.Combine(folder, "all.xml")
             ' Cancel in the file dialog imports nothing.
             FormHarness.Invoke(form, "btnImport_Click")
             Assert.Equal(2, harness.Messages.Count)
