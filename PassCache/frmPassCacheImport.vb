@@ -45,7 +45,7 @@ Public Class frmPassCacheImport
 #End Region
 
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
-        Dim responseDialog As Integer = 0 ' 6= yes; 7 = no; 2 = cancel
+        Dim responseDialog As Integer = 0
 
         ' Button2 makes No the default, so pressing Enter does not overwrite the existing records.
         responseDialog = MessageBox.Show("Are you sure you want to import and overwrite all existing records?", _
@@ -53,7 +53,7 @@ Public Class frmPassCacheImport
 
         ' Only Yes goes on. The dialog shows only Yes and No, so Cancel never comes back, and No
         ' leaves everything untouched.
-        If responseDialog = 6 Then
+        If responseDialog = DialogResult.Yes Then
             Dim ds As DataSet
             Dim fName As String = GetFile()
             ' Cancel in the file dialog ends the import with the records untouched.
