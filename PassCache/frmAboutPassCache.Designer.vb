@@ -18,26 +18,26 @@ Partial Class frmAboutPassCache
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pbLogo As System.Windows.Forms.PictureBox
     Friend WithEvents lblTitle As System.Windows.Forms.Label
     Friend WithEvents lblVersion As System.Windows.Forms.Label
     Friend WithEvents lblBrarimex As System.Windows.Forms.Label
     Friend WithEvents lblBrarimexAddress As System.Windows.Forms.Label
     Friend WithEvents pnlCopyright As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents StatusBar1 As System.Windows.Forms.StatusBar
+    Friend WithEvents sbCopyright As System.Windows.Forms.StatusBar
     Friend WithEvents lblUserMode As System.Windows.Forms.Label
     Friend WithEvents llWebSite As System.Windows.Forms.LinkLabel
     Friend WithEvents lblSerialNum As System.Windows.Forms.Label
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmAboutPassCache))
         Me.btnClose = New System.Windows.Forms.Button
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.pbLogo = New System.Windows.Forms.PictureBox
         Me.lblTitle = New System.Windows.Forms.Label
         Me.lblVersion = New System.Windows.Forms.Label
         Me.lblBrarimex = New System.Windows.Forms.Label
         Me.lblBrarimexAddress = New System.Windows.Forms.Label
         Me.llWebSite = New System.Windows.Forms.LinkLabel
-        Me.StatusBar1 = New System.Windows.Forms.StatusBar
+        Me.sbCopyright = New System.Windows.Forms.StatusBar
         Me.pnlCopyright = New System.Windows.Forms.StatusBarPanel
         Me.lblSerialNum = New System.Windows.Forms.Label
         Me.lblUserMode = New System.Windows.Forms.Label
@@ -52,15 +52,15 @@ Partial Class frmAboutPassCache
         Me.btnClose.TabIndex = 0
         Me.btnClose.Text = "Close"
         '
-        'PictureBox1
+        'pbLogo
         '
-        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
-        Me.PictureBox1.Location = New System.Drawing.Point(8, 8)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(100, 88)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox1.TabIndex = 1
-        Me.PictureBox1.TabStop = False
+        Me.pbLogo.Image = CType(resources.GetObject("pbLogo.Image"), System.Drawing.Image)
+        Me.pbLogo.Location = New System.Drawing.Point(8, 8)
+        Me.pbLogo.Name = "pbLogo"
+        Me.pbLogo.Size = New System.Drawing.Size(100, 88)
+        Me.pbLogo.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.pbLogo.TabIndex = 1
+        Me.pbLogo.TabStop = False
         '
         'lblTitle
         '
@@ -117,14 +117,14 @@ Partial Class frmAboutPassCache
         Me.llWebSite.Text = "LinkLabel1"
         Me.llWebSite.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'StatusBar1
+        'sbCopyright
         '
-        Me.StatusBar1.Location = New System.Drawing.Point(0, 251)
-        Me.StatusBar1.Name = "StatusBar1"
-        Me.StatusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.pnlCopyright})
-        Me.StatusBar1.ShowPanels = True
-        Me.StatusBar1.Size = New System.Drawing.Size(392, 22)
-        Me.StatusBar1.TabIndex = 11
+        Me.sbCopyright.Location = New System.Drawing.Point(0, 251)
+        Me.sbCopyright.Name = "sbCopyright"
+        Me.sbCopyright.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.pnlCopyright})
+        Me.sbCopyright.ShowPanels = True
+        Me.sbCopyright.Size = New System.Drawing.Size(392, 22)
+        Me.sbCopyright.TabIndex = 11
         '
         'pnlCopyright
         '
@@ -155,13 +155,13 @@ Partial Class frmAboutPassCache
         Me.ClientSize = New System.Drawing.Size(392, 273)
         Me.Controls.Add(Me.lblUserMode)
         Me.Controls.Add(Me.lblSerialNum)
-        Me.Controls.Add(Me.StatusBar1)
+        Me.Controls.Add(Me.sbCopyright)
         Me.Controls.Add(Me.llWebSite)
         Me.Controls.Add(Me.lblBrarimexAddress)
         Me.Controls.Add(Me.lblBrarimex)
         Me.Controls.Add(Me.lblVersion)
         Me.Controls.Add(Me.lblTitle)
-        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.pbLogo)
         Me.Controls.Add(Me.btnClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
