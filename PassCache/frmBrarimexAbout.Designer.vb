@@ -22,9 +22,9 @@ Partial Public Class frmBrarimexAbout
     Friend WithEvents lblBrarimexAddress As System.Windows.Forms.Label
     Friend WithEvents lblBrarimex As System.Windows.Forms.Label
     Friend WithEvents lblDescrip As System.Windows.Forms.Label
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents pnlTop As System.Windows.Forms.Panel
+    Friend WithEvents pnlDescrip As System.Windows.Forms.Panel
+    Friend WithEvents pnlBottom As System.Windows.Forms.Panel
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmBrarimexAbout))
         Me.btnClose = New System.Windows.Forms.Button
@@ -32,12 +32,12 @@ Partial Public Class frmBrarimexAbout
         Me.lblBrarimexAddress = New System.Windows.Forms.Label
         Me.lblBrarimex = New System.Windows.Forms.Label
         Me.lblDescrip = New System.Windows.Forms.Label
-        Me.Panel1 = New System.Windows.Forms.Panel
-        Me.Panel2 = New System.Windows.Forms.Panel
-        Me.Panel3 = New System.Windows.Forms.Panel
-        Me.Panel1.SuspendLayout()
-        Me.Panel2.SuspendLayout()
-        Me.Panel3.SuspendLayout()
+        Me.pnlTop = New System.Windows.Forms.Panel
+        Me.pnlDescrip = New System.Windows.Forms.Panel
+        Me.pnlBottom = New System.Windows.Forms.Panel
+        Me.pnlTop.SuspendLayout()
+        Me.pnlDescrip.SuspendLayout()
+        Me.pnlBottom.SuspendLayout()
         Me.SuspendLayout()
         '
         'btnClose
@@ -99,51 +99,51 @@ Partial Public Class frmBrarimexAbout
         Me.lblDescrip.Text = "Label1"
         Me.lblDescrip.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
-        'Panel1
+        'pnlTop
         '
-        Me.Panel1.Controls.Add(Me.llWebSite)
-        Me.Panel1.Controls.Add(Me.lblBrarimexAddress)
-        Me.Panel1.Controls.Add(Me.lblBrarimex)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.Panel1.Location = New System.Drawing.Point(0, 0)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(264, 96)
-        Me.Panel1.TabIndex = 15
+        Me.pnlTop.Controls.Add(Me.llWebSite)
+        Me.pnlTop.Controls.Add(Me.lblBrarimexAddress)
+        Me.pnlTop.Controls.Add(Me.lblBrarimex)
+        Me.pnlTop.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlTop.Location = New System.Drawing.Point(0, 0)
+        Me.pnlTop.Name = "pnlTop"
+        Me.pnlTop.Size = New System.Drawing.Size(264, 96)
+        Me.pnlTop.TabIndex = 15
         '
-        'Panel2
+        'pnlDescrip
         '
-        Me.Panel2.Controls.Add(Me.lblDescrip)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel2.DockPadding.All = 2
-        Me.Panel2.Location = New System.Drawing.Point(0, 96)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(264, 189)
-        Me.Panel2.TabIndex = 16
+        Me.pnlDescrip.Controls.Add(Me.lblDescrip)
+        Me.pnlDescrip.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlDescrip.DockPadding.All = 2
+        Me.pnlDescrip.Location = New System.Drawing.Point(0, 96)
+        Me.pnlDescrip.Name = "pnlDescrip"
+        Me.pnlDescrip.Size = New System.Drawing.Size(264, 189)
+        Me.pnlDescrip.TabIndex = 16
         '
-        'Panel3
+        'pnlBottom
         '
-        Me.Panel3.Controls.Add(Me.btnClose)
-        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.Panel3.Location = New System.Drawing.Point(0, 229)
-        Me.Panel3.Name = "Panel3"
-        Me.Panel3.Size = New System.Drawing.Size(264, 56)
-        Me.Panel3.TabIndex = 17
+        Me.pnlBottom.Controls.Add(Me.btnClose)
+        Me.pnlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlBottom.Location = New System.Drawing.Point(0, 229)
+        Me.pnlBottom.Name = "pnlBottom"
+        Me.pnlBottom.Size = New System.Drawing.Size(264, 56)
+        Me.pnlBottom.TabIndex = 17
         '
         'frmBrarimexAbout
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(264, 285)
-        Me.Controls.Add(Me.Panel3)
-        Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlBottom)
+        Me.Controls.Add(Me.pnlDescrip)
+        Me.Controls.Add(Me.pnlTop)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmBrarimexAbout"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "About The Brightfield Group"
         Me.TopMost = True
-        Me.Panel1.ResumeLayout(False)
-        Me.Panel2.ResumeLayout(False)
-        Me.Panel3.ResumeLayout(False)
+        Me.pnlTop.ResumeLayout(False)
+        Me.pnlDescrip.ResumeLayout(False)
+        Me.pnlBottom.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
