@@ -47,8 +47,7 @@ Public Class frmDialogFind
 
     Private Sub Initialize()
         If Not LoadGlobal() Then
-            Dim PcEx As New BrarimexException("Error loading global within frmDialogFind.  Contact The Quavatix Group for assistance.")
-            Throw (PcEx)
+            Throw New BrarimexException("Error loading global within frmDialogFind.  Contact The Quavatix Group for assistance.")
         End If
         sbFindMessage.Text = statusString
         txtFindValue.Focus()
@@ -81,24 +80,24 @@ Public Class frmDialogFind
     ''' treats False as failure and throws.
     ''' </summary>
     Private Function LoadGlobal() As Boolean
-        Dim Cancel As Boolean = False
+        Dim globalLoaded As Boolean = False
         If theGlobal Is Nothing Then
             theGlobal = BrarimexPassCacheGlobal.GetBrarimexGlobal()
             If theGlobal.BrarimexUserId > 0 Then
-                Cancel = True
+                globalLoaded = True
                 mPcMgr = New passCacheMgr
                 mPcList = New passCacheList
             Else
-                Cancel = False
+                globalLoaded = False
             End If
         Else
             mPcMgr = New passCacheMgr
             mPcList = New passCacheList
         End If
-        Return Cancel
+        Return globalLoaded
     End Function
 
-    Private Sub btnFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
+    Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         ' For a String, > "" is True for any non-empty text.
         If txtFindValue.Text > "" Then
             If mSearchProperty > "" Then

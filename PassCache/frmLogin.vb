@@ -58,7 +58,6 @@ Public Class frmLogin
     End Sub
 
     Private Sub btnLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogin.Click
-        Dim theCrypto As quaroVio.brarimexCryptoSimple = New quaroVio.brarimexCryptoSimple
         Dim theReg As passCacheRegistryHelper = New passCacheRegistryHelper
         ' Only an empty string is <= "", so a name made of spaces passes this check.
         If txtUserName.Text <= "" Then
@@ -69,11 +68,11 @@ Public Class frmLogin
             MessageBox.Show("Password is required.", "Login Error")
             Exit Sub
         End If
-        If mPcMgr.CheckUserAndPassword(CStr(txtUserName.Text), CStr(txtPassword.Text)) Then
+        If mPcMgr.CheckUserAndPassword(txtUserName.Text, txtPassword.Text) Then
             mValidUser = True
             ' A user that passed the check must have a row in the first table with a userId
             ' column.
-            Dim ds As DataSet = mPcMgr.GetPassCacheUser(CStr(txtUserName.Text))
+            Dim ds As DataSet = mPcMgr.GetPassCacheUser(txtUserName.Text)
             Dim user As New passCacheUser(CType(ds.Tables(0).Rows(0).Item("userId"), Integer))
             theGlobal.BrarimexUser = user
             Dim theApp As quaroVio.BrarimexApplication = New quaroVio.BrarimexApplication

@@ -35,28 +35,27 @@ Public Class frmPassCacheCustomize
 			' columns.
 			dsParms.ReadXml(parmPath)
 			LoadScreenFields()
-			sbPanel1.Text = "Configuration file loaded..."
+			sbMessage.Text = "Configuration file loaded..."
 			' LoadScreenFields sets Text and Checked, which fires the change handlers and sets
 			' mNeedsSave, so the flag is cleared only after the fields are filled.
 			mNeedsSave = False
 		Catch exp As Exception
-			Dim myBrarimexException As New BrarimexException("Exception getting Parm Values in frmCustomize. Message is: " & exp.Message)
-			Throw myBrarimexException
+			Throw New BrarimexException("Exception getting Parm Values in frmCustomize. Message is: " & exp.Message)
 		End Try
 	End Sub
 
 	Private Sub LoadHelpStrings()
-		hpCategory.SetHelpString(txtDefaultLogin, "Enter the Default Login to be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultLogin, True)
+		hpCustomize.SetHelpString(txtDefaultLogin, "Enter the Default Login to be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultLogin, True)
 
-		hpCategory.SetHelpString(txtDefaultName, "Enter the Default Name to be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultName, True)
+		hpCustomize.SetHelpString(txtDefaultName, "Enter the Default Name to be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultName, True)
 
-		hpCategory.SetHelpString(txtDefaultEmail, "Enter the Default Email Address be used when creating new records.")
-		hpCategory.SetShowHelp(txtDefaultEmail, True)
+		hpCustomize.SetHelpString(txtDefaultEmail, "Enter the Default Email Address be used when creating new records.")
+		hpCustomize.SetShowHelp(txtDefaultEmail, True)
 
-		hpCategory.SetHelpString(cbShowPassword, "Checking this box causes the edit screen to display the password on each record.  If it is not checked, the password does not display.")
-		hpCategory.SetShowHelp(cbShowPassword, True)
+		hpCustomize.SetHelpString(cbShowPassword, "Checking this box causes the edit screen to display the password on each record.  If it is not checked, the password does not display.")
+		hpCustomize.SetShowHelp(cbShowPassword, True)
 	End Sub
 
 	Private Sub LoadScreenFields()
@@ -92,7 +91,7 @@ Public Class frmPassCacheCustomize
 				Case DialogResult.No
 					' do nothing, close without saving
 				Case DialogResult.Cancel
-					sbPanel1.Text = "Window closing action cancelled..."
+					sbMessage.Text = "Window closing action cancelled..."
 					' Cancelling the event keeps the window open with the unsaved edits.
 					e.Cancel = True
 			End Select
@@ -133,11 +132,11 @@ Public Class frmPassCacheCustomize
 			dsParms.WriteXml(parmPath)
 			mNeedsSave = False
 			retBool = True
-			sbPanel1.Text = "Configuration file saved..."
+			sbMessage.Text = "Configuration file saved..."
 		Catch exp As Exception
 			' Reported in the status bar; the False return makes the caller show its error message.
 			Dim myBrarimexException As New BrarimexException("Exception saving Parm Values in frmCustomize. Message is: " & exp.Message)
-			sbPanel1.Text = myBrarimexException.Message
+			sbMessage.Text = myBrarimexException.Message
 		End Try
 
 		Return retBool
@@ -201,6 +200,6 @@ Public Class frmPassCacheCustomize
 		' Cleared after LoadScreenFields for the same reason: refilling the fields marks the
 		' form dirty.
 		mNeedsSave = False
-		sbPanel1.Text = "Changes have been cancelled and screen fields returned to original values..."
+		sbMessage.Text = "Changes have been cancelled and screen fields returned to original values..."
 	End Sub
 End Class
