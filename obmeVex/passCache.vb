@@ -170,7 +170,6 @@ Public Class passCache
     Public Function Validate() As BrarimexValidationList
         Dim validateList As New BrarimexValidationList
         ' Check User Id is Valid Number Data
-        Dim util As New BrarimexUtility
         If Not IsNumeric(mUserId) Then
             Dim validateItem As New BrarimexValidate
             validateItem.ErrorCode = 1000
@@ -283,13 +282,13 @@ Public Class passCache
     End Function
 
     Private Sub LoadDataFromDataset(ByVal ds As DataSet)
-        Dim util As New brarimexCryptoSimple
+        Dim crypto As New brarimexCryptoSimple
         ' Load the properties from the dataset
         mRecordId = CInt(ds.Tables(0).Rows(0).Item("recKey"))
         mUserId = CInt(ds.Tables(0).Rows(0).Item("userId"))
         mTargetCategory = CInt(ds.Tables(0).Rows(0).Item("targetCategory"))
         ' And convert the db values to the class properties and decrypt them
-        Dim bargetDescription() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetDescription")))
+        Dim bTargetDescription() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetDescription")))
         Dim bTargetEmail() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetEmail")))
         Dim bTargetFtp() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetFtp")))
         Dim bTargetLogIn() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetLogin")))
@@ -298,15 +297,15 @@ Public Class passCache
         Dim bTargetPasswordAnswer() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetPasswordAnswer")))
         Dim bTargetUserName() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetUserName")))
         Dim bTargetWebSite() As Byte = Convert.FromBase64String(BrarimexBusinessFunctions.CheckForNull(ds.Tables(0).Rows(0).Item("targetWebSite")))
-        mTargetDescription = util.Decrypt(bargetDescription)
-        mTargetLogIn = util.Decrypt(bTargetLogIn)
-        mTargetPassword = util.Decrypt(bTargetPassword)
-        mTargetUserName = util.Decrypt(bTargetUserName)
-        mTargetEmail = util.Decrypt(bTargetEmail)
-        mTargetWebSite = util.Decrypt(bTargetWebSite)
-        mTargetFtp = util.Decrypt(bTargetFtp)
-        mTargetNotes = util.Decrypt(bTargetNotes)
-        mTargetPasswordAnswer = util.Decrypt(bTargetPasswordAnswer)
+        mTargetDescription = crypto.Decrypt(bTargetDescription)
+        mTargetLogIn = crypto.Decrypt(bTargetLogIn)
+        mTargetPassword = crypto.Decrypt(bTargetPassword)
+        mTargetUserName = crypto.Decrypt(bTargetUserName)
+        mTargetEmail = crypto.Decrypt(bTargetEmail)
+        mTargetWebSite = crypto.Decrypt(bTargetWebSite)
+        mTargetFtp = crypto.Decrypt(bTargetFtp)
+        mTargetNotes = crypto.Decrypt(bTargetNotes)
+        mTargetPasswordAnswer = crypto.Decrypt(bTargetPasswordAnswer)
     End Sub
 
 End Class
