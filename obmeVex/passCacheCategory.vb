@@ -7,8 +7,8 @@ Imports quaroVio
 Public Class passCacheCategoryList
     Inherits CollectionBase
 
-    Public Sub Add(ByVal roleIn As passCacheCategory)
-        Me.List.Add(roleIn)
+    Public Sub Add(ByVal catIn As passCacheCategory)
+        Me.List.Add(catIn)
     End Sub
 
     Public Sub Remove(ByVal index As Integer)

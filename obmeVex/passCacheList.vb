@@ -7,8 +7,8 @@ Imports quaroVio
 Public Class passCacheList
     Inherits CollectionBase
 
-    Public Sub Add(ByVal roleIn As passCache)
-        Me.List.Add(roleIn)
+    Public Sub Add(ByVal passItemIn As passCache)
+        Me.List.Add(passItemIn)
     End Sub
 
     Public Sub AddAt(ByVal pcIn As passCache, ByVal indexIn As Integer)

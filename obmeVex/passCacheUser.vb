@@ -8,8 +8,8 @@ Imports quaroVio
 Public Class passCacheUserList
     Inherits CollectionBase
 
-    Public Sub Add(ByVal roleIn As passCacheUser)
-        Me.List.Add(roleIn)
+    Public Sub Add(ByVal userIn As passCacheUser)
+        Me.List.Add(userIn)
     End Sub
 
     Public Sub Remove(ByVal index As Integer)
