@@ -6,16 +6,14 @@ Imports quaroVio
 Public Class passCacheListSort
 
     Public Sub SortPassCacheCollection(ByVal List As passCacheList, ByVal propName As String)
-        Dim i, k As Integer
+        Dim i As Integer
         Dim temp As Object
         Dim changed As Boolean = True
-        Dim topBound As Integer = 0
-        k = List.Count
         Do While changed
             changed = False
             i = 0
             Do While i < List.Count - 1
-                If CStr(CallByName(CType(List(i), Object), propName, CallType.Get)).ToLower > CStr(CallByName(CType(List(i + 1), Object), propName, CallType.Get)).ToLower Then
+                If CStr(CallByName(List(i), propName, CallType.Get)).ToLower > CStr(CallByName(List(i + 1), propName, CallType.Get)).ToLower Then
                     temp = List(i)
                     List.Remove(i)
                     List.Add(CType(temp, passCache))
@@ -27,16 +25,14 @@ Public Class passCacheListSort
     End Sub
 
     Public Sub SortCategoryCollection(ByVal List As passCacheCategoryList, ByVal propName As String)
-        Dim i, k As Integer
+        Dim i As Integer
         Dim temp As Object
         Dim changed As Boolean = True
-        Dim topBound As Integer = 0
-        k = List.Count
         Do While changed
             changed = False
             i = 0
             Do While i < List.Count - 1
-                If CallByName(CType(List(i), Object), propName, CallType.Get) > CallByName(CType(List(i + 1), Object), propName, CallType.Get) Then
+                If CallByName(List(i), propName, CallType.Get) > CallByName(List(i + 1), propName, CallType.Get) Then
                     temp = List(i)
                     List.Remove(i)
                     List.Add(CType(temp, passCacheCategory))
@@ -48,16 +44,14 @@ Public Class passCacheListSort
     End Sub
 
     Public Sub SortUserCollection(ByVal List As passCacheUserList, ByVal propName As String)
-        Dim i, k As Integer
+        Dim i As Integer
         Dim temp As Object
         Dim changed As Boolean = True
-        Dim topBound As Integer = 0
-        k = List.Count
         Do While changed
             changed = False
             i = 0
             Do While i < List.Count - 1
-                If CallByName(CType(List(i), Object), propName, CallType.Get) > CallByName(CType(List(i + 1), Object), propName, CallType.Get) Then
+                If CallByName(List(i), propName, CallType.Get) > CallByName(List(i + 1), propName, CallType.Get) Then
                     temp = List(i)
                     List.Remove(i)
                     List.Add(CType(temp, passCacheUser))
