@@ -356,7 +356,6 @@ Public Class passCacheXmlMgr
     End Function
     Public Function DeletePassCacheCategory(ByVal catIn As passCacheCategory) As passCacheMgr.DeleteResults Implements IPassCacheDAL.DeletePassCacheCategory
         Dim isDeleted As Boolean = False
-        Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
         If CategoryIdExistsInPassCacheTable(catIn.CategoryId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
@@ -449,7 +448,6 @@ Public Class passCacheXmlMgr
     End Function
     Public Function DeletePassCacheUser(ByVal userIn As passCacheUser) As passCacheMgr.DeleteResults Implements IPassCacheDAL.DeletePassCacheUser
         Dim isDeleted As Boolean = False
-        Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
         If UserIdExistsInPassCacheTable(userIn.UserId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
