@@ -591,10 +591,8 @@ Public Class passCacheXmlMgr
 
         ds = LoadDatasetFromXML(XML_FILE.PASSCACHE)
 
-        Dim Max_Key As Integer = 0
         For record = 0 To ds.Tables(0).Rows.Count - 1
-            If ds.Tables(0).Rows(record)("recKey") > Max And ds.Tables(0).Rows(record)("recKey") > Max_Key Then
-                Max_Key = ds.Tables(0).Rows(record)("recKey")
+            If ds.Tables(0).Rows(record)("recKey") > Max Then
                 Max = ds.Tables(0).Rows(record)("recKey")
             End If
         Next record
