@@ -649,8 +649,7 @@ Public Class passCacheXmlMgr
                 Case XML_FILE.CATEGORY
                     dsReturn.ReadXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"))
                 Case XML_FILE.USER
-                    Dim XMLFilename As String = CType(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"), String)
-                    dsReturn.ReadXml(XMLFilename)
+                    dsReturn.ReadXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"))
             End Select
             Return dsReturn
         Catch ex As Exception
