@@ -492,8 +492,8 @@ Public Class passCacheXmlMgr
 
         dsPC = LoadDatasetFromXML(XML_FILE.USER)
         For i = 0 To dsPC.Tables(0).Rows.Count - 1
-            Dim cat As New passCacheUser(dsPC.Tables(0).Rows(i)("userId"))
-            ColReturn.Add(cat)
+            Dim user As New passCacheUser(dsPC.Tables(0).Rows(i)("userId"))
+            ColReturn.Add(user)
         Next i
 
         Return ColReturn
