@@ -254,10 +254,8 @@ Public Class passCache
     End Function
 
     Public Function Delete() As Boolean
-        Dim result As Boolean = False
         Dim mgr As New passCacheMgr
-        result = mgr.DeletePassCacheRecord(Me)
-        Return result
+        Return mgr.DeletePassCacheRecord(Me)
     End Function
 
     Public Function Load() As Boolean

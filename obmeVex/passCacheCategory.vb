@@ -117,8 +117,7 @@ Public Class passCacheCategory
         ' If the category is in use, then the return value is 1
         ' If it was deleted, then the return value is zero.
         Dim mgr As New passCacheMgr
-        Dim result As Integer = CInt(mgr.DeletePassCacheCategory(Me))
-        Return result
+        Return CInt(mgr.DeletePassCacheCategory(Me))
     End Function
 
 End Class

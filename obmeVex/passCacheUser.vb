@@ -142,8 +142,7 @@ Public Class passCacheUser
         ' If the user is in use, then the return value is 1
         ' If it was deleted, then the return value is zero.
         Dim mgr As New passCacheMgr
-        Dim result As Integer = CInt(mgr.DeletePassCacheUser(Me))
-        Return result
+        Return CInt(mgr.DeletePassCacheUser(Me))
     End Function
 
 End Class
