@@ -7,8 +7,8 @@ Imports quaroVio
 Public Class passCacheCategoryList
     Inherits CollectionBase
 
-    Public Sub Add(ByVal roleIn As passCacheCategory)
-        Me.List.Add(roleIn)
+    Public Sub Add(ByVal catIn As passCacheCategory)
+        Me.List.Add(catIn)
     End Sub
 
     Public Sub Remove(ByVal index As Integer)
@@ -117,8 +117,7 @@ Public Class passCacheCategory
         ' If the category is in use, then the return value is 1
         ' If it was deleted, then the return value is zero.
         Dim mgr As New passCacheMgr
-        Dim result As Integer = CInt(mgr.DeletePassCacheCategory(Me))
-        Return result
+        Return CInt(mgr.DeletePassCacheCategory(Me))
     End Function
 
 End Class

@@ -356,7 +356,6 @@ Public Class passCacheXmlMgr
     End Function
     Public Function DeletePassCacheCategory(ByVal catIn As passCacheCategory) As passCacheMgr.DeleteResults Implements IPassCacheDAL.DeletePassCacheCategory
         Dim isDeleted As Boolean = False
-        Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
         If CategoryIdExistsInPassCacheTable(catIn.CategoryId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
@@ -449,7 +448,6 @@ Public Class passCacheXmlMgr
     End Function
     Public Function DeletePassCacheUser(ByVal userIn As passCacheUser) As passCacheMgr.DeleteResults Implements IPassCacheDAL.DeletePassCacheUser
         Dim isDeleted As Boolean = False
-        Dim dsSchema As New DataSet
         Dim i As Integer = 0
 
         If UserIdExistsInPassCacheTable(userIn.UserId) Then Return passCacheMgr.DeleteResults.NotDeletedForeignKey
@@ -494,8 +492,8 @@ Public Class passCacheXmlMgr
 
         dsPC = LoadDatasetFromXML(XML_FILE.USER)
         For i = 0 To dsPC.Tables(0).Rows.Count - 1
-            Dim cat As New passCacheUser(dsPC.Tables(0).Rows(i)("userId"))
-            ColReturn.Add(cat)
+            Dim user As New passCacheUser(dsPC.Tables(0).Rows(i)("userId"))
+            ColReturn.Add(user)
         Next i
 
         Return ColReturn
@@ -593,10 +591,8 @@ Public Class passCacheXmlMgr
 
         ds = LoadDatasetFromXML(XML_FILE.PASSCACHE)
 
-        Dim Max_Key As Integer = 0
         For record = 0 To ds.Tables(0).Rows.Count - 1
-            If ds.Tables(0).Rows(record)("recKey") > Max And ds.Tables(0).Rows(record)("recKey") > Max_Key Then
-                Max_Key = ds.Tables(0).Rows(record)("recKey")
+            If ds.Tables(0).Rows(record)("recKey") > Max Then
                 Max = ds.Tables(0).Rows(record)("recKey")
             End If
         Next record
@@ -653,8 +649,7 @@ Public Class passCacheXmlMgr
                 Case XML_FILE.CATEGORY
                     dsReturn.ReadXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("CategoryXMLDataFile"))
                 Case XML_FILE.USER
-                    Dim XMLFilename As String = CType(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"), String)
-                    dsReturn.ReadXml(XMLFilename)
+                    dsReturn.ReadXml(mXmlFileLocation & mPassCacheGlobal.GetParameterValue("UserXMLDataFile"))
             End Select
             Return dsReturn
         Catch ex As Exception
