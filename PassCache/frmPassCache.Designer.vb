@@ -19,7 +19,7 @@ Partial Class frmPassCache
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 	
-	Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+	Friend WithEvents lbRecords As System.Windows.Forms.ListBox
 	Friend WithEvents txtTarget As System.Windows.Forms.TextBox
 	Friend WithEvents Label1 As System.Windows.Forms.Label
 	Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -81,7 +81,7 @@ Partial Class frmPassCache
         Me.pnlBarLeft = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarUser = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
-        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.lbRecords = New System.Windows.Forms.ListBox
         Me.txtTarget = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -166,14 +166,14 @@ Partial Class frmPassCache
         Me.pnlBarToday.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
         Me.pnlBarToday.Width = 213
         '
-        'ListBox1
+        'lbRecords
         '
-        Me.ListBox1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListBox1.Location = New System.Drawing.Point(2, 2)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(220, 368)
-        Me.ListBox1.TabIndex = 4
-        Me.ListBox1.TabStop = False
+        Me.lbRecords.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lbRecords.Location = New System.Drawing.Point(2, 2)
+        Me.lbRecords.Name = "lbRecords"
+        Me.lbRecords.Size = New System.Drawing.Size(220, 368)
+        Me.lbRecords.TabIndex = 4
+        Me.lbRecords.TabStop = False
         '
         'txtTarget
         '
@@ -314,7 +314,7 @@ Partial Class frmPassCache
         '
         'Panel1
         '
-        Me.Panel1.Controls.Add(Me.ListBox1)
+        Me.Panel1.Controls.Add(Me.lbRecords)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel1.DockPadding.All = 2
         Me.Panel1.Location = New System.Drawing.Point(0, 0)

@@ -53,7 +53,7 @@ Public Class frmPassCache
         LoadCategoryCombo()
         LoadListBox()
 
-        If mCurrentRecord > 0 Then ListBox1.SelectedValue = mCurrentRecord
+        If mCurrentRecord > 0 Then lbRecords.SelectedValue = mCurrentRecord
 
         If CType(theGlobal.GetParameterValue("ShowPassword"), Boolean) = True Then
             mnuShowPassword.Checked = True
@@ -105,8 +105,8 @@ Public Class frmPassCache
         hpPassCacheEdit.SetHelpString(txtNotes, "Notes or comments about this target.")
         hpPassCacheEdit.SetShowHelp(txtNotes, True)
 
-        hpPassCacheEdit.SetHelpString(ListBox1, "Select a target to be displayed.")
-        hpPassCacheEdit.SetShowHelp(ListBox1, True)
+        hpPassCacheEdit.SetHelpString(lbRecords, "Select a target to be displayed.")
+        hpPassCacheEdit.SetShowHelp(lbRecords, True)
 
         hpPassCacheEdit.SetHelpString(btnAutoGen, "Generates a new password automatically.")
         hpPassCacheEdit.SetShowHelp(btnAutoGen, True)
@@ -123,7 +123,7 @@ Public Class frmPassCache
         Set(ByVal Value As Object)
             mCurrentRecord = CType(Value, Integer)
             If mFormIsLoaded = True AndAlso mCurrentRecord > 0 Then
-                ListBox1.SelectedValue = mCurrentRecord
+                lbRecords.SelectedValue = mCurrentRecord
             End If
         End Set
     End Property
@@ -179,19 +179,19 @@ Public Class frmPassCache
     End Sub
 
     ''' <summary>
-    ''' RecordId is the value member, so ListBox1.SelectedValue is a record id. CurrentRecordId
+    ''' RecordId is the value member, so lbRecords.SelectedValue is a record id. CurrentRecordId
     ''' relies on this.
     ''' </summary>
     Private Sub LoadListBox()
         LoadPassCacheList()
 
         ' The members are set before the data source, so that Mono keeps the first record selected.
-        ListBox1.DisplayMember = "Description"
-        ListBox1.ValueMember = "RecordId"
-        ListBox1.DataSource = mPcList
+        lbRecords.DisplayMember = "Description"
+        lbRecords.ValueMember = "RecordId"
+        lbRecords.DataSource = mPcList
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox1.SelectedIndexChanged
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.SelectedIndexChanged
         ' A record picked in the list is edited, so a pending new record is left.
         mNewRecord = False
         LoadScreenFields()
@@ -201,12 +201,12 @@ Public Class frmPassCache
     ''' The site text is passed to the shell, which opens it with the default handler for its
     ''' scheme. Any failure, including an empty or invalid address, shows the same error message.
     ''' </summary>
-    Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox1.DoubleClick
+    Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.DoubleClick
         Dim browse As String
         Dim p As Process
 
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        browse = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite, String)
+        If lbRecords.SelectedItem Is Nothing Then Exit Sub
+        browse = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).WebSite, String)
         p = New Process
 
         Try
@@ -221,18 +221,18 @@ Public Class frmPassCache
     ''' edits. With no record selected it does nothing.
     ''' </summary>
     Private Sub LoadScreenFields()
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        txtTarget.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Description, String)
+        If lbRecords.SelectedItem Is Nothing Then Exit Sub
+        txtTarget.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).Description, String)
         ' The data files keep categoryId as text, so the record's numeric Category is matched as text.
-        cmbCategory.SelectedValue = CStr((CType(ListBox1.SelectedItem, obmeVex.passCache)).Category)
-        txtLogin.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).LogIn, String)
-        txtPassword.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Password, String)
-        txtAnswer.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer, String)
-        txtUserName.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).UserName, String)
-        txtEmail.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Email, String)
-        txtWebSite.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite, String)
-        txtFtpSite.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Ftp, String)
-        txtNotes.Text = CType((CType(ListBox1.SelectedItem, obmeVex.passCache)).Notes, String)
+        cmbCategory.SelectedValue = CStr((CType(lbRecords.SelectedItem, obmeVex.passCache)).Category)
+        txtLogin.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).LogIn, String)
+        txtPassword.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).Password, String)
+        txtAnswer.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer, String)
+        txtUserName.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).UserName, String)
+        txtEmail.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).Email, String)
+        txtWebSite.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).WebSite, String)
+        txtFtpSite.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).Ftp, String)
+        txtNotes.Text = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).Notes, String)
 
         pnlBarLeft.Text = "Record Loaded..."
     End Sub
@@ -258,7 +258,7 @@ Public Class frmPassCache
             If ScreenHasChanges() = True Then
                 ' The screen values are written into a copy of the selected record, so a refused or
                 ' failed save leaves the list item as stored and the screen still counts as changed.
-                pcItem = New obmeVex.passCache(CType(ListBox1.SelectedItem, obmeVex.passCache).RecordId)
+                pcItem = New obmeVex.passCache(CType(lbRecords.SelectedItem, obmeVex.passCache).RecordId)
                 UnloadScreen(pcItem)
                 SavePassCacheRecord(pcItem)
             End If
@@ -272,19 +272,19 @@ Public Class frmPassCache
     Private Function ScreenHasChanges() As Boolean
         Dim changesExist As Boolean = False
 
-        If ListBox1.SelectedItem IsNot Nothing Then
-            If txtTarget.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Description Then changesExist = True
+        If lbRecords.SelectedItem IsNot Nothing Then
+            If txtTarget.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Description Then changesExist = True
             ' SelectedValue is compared late-bound against the record's Category, which holds the
             ' categoryId value.
-            If cmbCategory.SelectedValue <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Category Then changesExist = True
-            If txtLogin.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).LogIn Then changesExist = True
-            If txtPassword.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Password Then changesExist = True
-            If txtUserName.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).UserName Then changesExist = True
-            If txtEmail.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Email Then changesExist = True
-            If txtWebSite.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).WebSite Then changesExist = True
-            If txtFtpSite.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Ftp Then changesExist = True
-            If txtNotes.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).Notes Then changesExist = True
-            If txtAnswer.Text <> (CType(ListBox1.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer Then changesExist = True
+            If cmbCategory.SelectedValue <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Category Then changesExist = True
+            If txtLogin.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).LogIn Then changesExist = True
+            If txtPassword.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Password Then changesExist = True
+            If txtUserName.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).UserName Then changesExist = True
+            If txtEmail.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Email Then changesExist = True
+            If txtWebSite.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).WebSite Then changesExist = True
+            If txtFtpSite.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Ftp Then changesExist = True
+            If txtNotes.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).Notes Then changesExist = True
+            If txtAnswer.Text <> (CType(lbRecords.SelectedItem, obmeVex.passCache)).PasswordQuestionAnswer Then changesExist = True
         End If
 
         Return changesExist
@@ -418,7 +418,7 @@ Public Class frmPassCache
         If mNewRecord Then
             EmptyScreenFields()
 
-            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
+            If lbRecords.Items.Count > 0 Then lbRecords.SelectedIndex = 0
 
             LoadScreenFields()
 
@@ -433,14 +433,14 @@ Public Class frmPassCache
         Dim updatedArgs As PassCacheUpdatedArgs
 
         ' With no record selected there is nothing to delete.
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
+        If lbRecords.SelectedItem Is Nothing Then Exit Sub
         response = MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
         Select Case response
             Case DialogResult.Yes
                 ' After a successful delete the list is reloaded and PassCacheUpdated is raised,
                 ' so other views can refresh.
-                If (CType(ListBox1.SelectedItem, obmeVex.passCache)).Delete() = True Then
+                If (CType(lbRecords.SelectedItem, obmeVex.passCache)).Delete() = True Then
                     pnlBarLeft.Text = "Record deleted..."
                     EmptyScreenFields()
 

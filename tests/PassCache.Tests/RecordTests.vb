@@ -201,7 +201,7 @@ Public Class RecordTests
             ' New, then a record picked in the list: Save changes that record and adds none.
             edit.CurrentRecordId = Stored(user, "RecordId")(1)
             FormHarness.Invoke(edit, "btnNew_Click")
-            FormHarness.Field(Of ListBox)(edit, "ListBox1").SelectedIndex = 0
+            FormHarness.Field(Of ListBox)(edit, "lbRecords").SelectedIndex = 0
             Box(edit, "txtNotes").Text = "picked"
             FormHarness.Invoke(edit, "btnSave_Click")
             Assert.Equal({"picked", ""}, Stored(user, "Notes"))
@@ -232,7 +232,7 @@ Public Class RecordTests
 
             ' Delete asks, then the record leaves the file and the quick list; so does the last one.
             FormHarness.Invoke(quick, "mnuQuickEditRecs_Click")
-            FormHarness.Field(Of ListBox)(edit, "ListBox1").SelectedIndex = 0
+            FormHarness.Field(Of ListBox)(edit, "lbRecords").SelectedIndex = 0
             FormHarness.Invoke(edit, "btnDelete_Click")
             Assert.Equal("Are you sure you want to delete this record?", harness.Messages(4))
             Assert.Equal({"New " & mTag}, Stored(user, "Description"))
