@@ -63,7 +63,7 @@ Partial Class frmPassCache
 	Friend WithEvents mnuToolsCustomize As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainFileExport As System.Windows.Forms.MenuItem
 	Friend WithEvents hpPassCacheEdit As System.Windows.Forms.HelpProvider
-	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuHelpPcHelp As System.Windows.Forms.MenuItem
 	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
 	Friend WithEvents btnClose As System.Windows.Forms.Button
 	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
@@ -125,7 +125,7 @@ Partial Class frmPassCache
         Me.mnuMainTools = New System.Windows.Forms.MenuItem
         Me.mnuToolsCustomize = New System.Windows.Forms.MenuItem
         Me.mnuMainHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.mnuHelpPcHelp = New System.Windows.Forms.MenuItem
         Me.MenuItem6 = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutPassCache = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutBrarimex = New System.Windows.Forms.MenuItem
@@ -522,13 +522,13 @@ Partial Class frmPassCache
         'mnuMainHelp
         '
         Me.mnuMainHelp.Index = 4
-        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem5, Me.MenuItem6, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
+        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpPcHelp, Me.MenuItem6, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
         Me.mnuMainHelp.Text = "Help"
         '
-        'MenuItem5
+        'mnuHelpPcHelp
         '
-        Me.MenuItem5.Index = 0
-        Me.MenuItem5.Text = "Pass Cache Help..."
+        Me.mnuHelpPcHelp.Index = 0
+        Me.mnuHelpPcHelp.Text = "Pass Cache Help..."
         '
         'MenuItem6
         '

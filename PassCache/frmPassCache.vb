@@ -577,7 +577,7 @@ Public Class frmPassCache
         p = Nothing
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+    Private Sub mnuHelpPcHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpPcHelp.Click
         ' The help file is looked up in a Help folder under the application's startup directory.
         Dim path As String = Application.StartupPath & "\Help\pcHelp.chm"
         Dim p As Process
