@@ -203,11 +203,9 @@ Public Class frmPassCache
     ''' </summary>
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.DoubleClick
         Dim browse As String
-        Dim p As Process
 
         If lbRecords.SelectedItem Is Nothing Then Exit Sub
         browse = CType((CType(lbRecords.SelectedItem, obmeVex.passCache)).WebSite, String)
-        p = New Process
 
         Try
             Process.Start(browse)
@@ -291,16 +289,16 @@ Public Class frmPassCache
     End Function
 
     Private Sub UnloadScreen(ByVal passCacheItem As obmeVex.passCache)
-        passCacheItem.Description = CType(txtTarget.Text, Object)
+        passCacheItem.Description = txtTarget.Text
         passCacheItem.Category = cmbCategory.SelectedValue
-        passCacheItem.LogIn = CType(txtLogin.Text, Object)
-        passCacheItem.Password = CType(txtPassword.Text, Object)
-        passCacheItem.UserName = CType(txtUserName.Text, Object)
-        passCacheItem.Email = CType(txtEmail.Text, Object)
-        passCacheItem.WebSite = CType(txtWebSite.Text, Object)
-        passCacheItem.Ftp = CType(txtFtpSite.Text, Object)
-        passCacheItem.Notes = CType(txtNotes.Text, Object)
-        passCacheItem.PasswordQuestionAnswer = CType(txtAnswer.Text, Object)
+        passCacheItem.LogIn = txtLogin.Text
+        passCacheItem.Password = txtPassword.Text
+        passCacheItem.UserName = txtUserName.Text
+        passCacheItem.Email = txtEmail.Text
+        passCacheItem.WebSite = txtWebSite.Text
+        passCacheItem.Ftp = txtFtpSite.Text
+        passCacheItem.Notes = txtNotes.Text
+        passCacheItem.PasswordQuestionAnswer = txtAnswer.Text
     End Sub
 
     ''' <summary>
@@ -580,9 +578,6 @@ Public Class frmPassCache
     Private Sub mnuHelpPcHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpPcHelp.Click
         ' The help file is looked up in a Help folder under the application's startup directory.
         Dim path As String = Application.StartupPath & "\Help\pcHelp.chm"
-        Dim p As Process
-
-        p = New Process
 
         Try
             Process.Start(path)
