@@ -30,7 +30,7 @@ Partial Class frmPassCacheQuick
     Friend WithEvents ntfyIconPassCache As System.Windows.Forms.NotifyIcon
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents cmNotify As System.Windows.Forms.ContextMenu
-    Friend WithEvents mnuSHowPc As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuShowPc As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExitPc As System.Windows.Forms.MenuItem
     Friend WithEvents mnuPcHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOpenSite As System.Windows.Forms.MenuItem
@@ -51,7 +51,7 @@ Partial Class frmPassCacheQuick
     Friend WithEvents mnuConCopyPassword As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConEditRecord As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConAddNew As System.Windows.Forms.MenuItem
-    Friend WithEvents mnuCOnEditCategories As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConEditCategories As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConEditUser As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickRefresh As System.Windows.Forms.MenuItem
@@ -92,7 +92,7 @@ Partial Class frmPassCacheQuick
         Me.mnuConEditRecord = New System.Windows.Forms.MenuItem
         Me.mnuConAddNew = New System.Windows.Forms.MenuItem
         Me.MenuItem8 = New System.Windows.Forms.MenuItem
-        Me.mnuCOnEditCategories = New System.Windows.Forms.MenuItem
+        Me.mnuConEditCategories = New System.Windows.Forms.MenuItem
         Me.mnuConEditUser = New System.Windows.Forms.MenuItem
         Me.mnuConHelp = New System.Windows.Forms.MenuItem
         Me.MenuItem4 = New System.Windows.Forms.MenuItem
@@ -103,7 +103,7 @@ Partial Class frmPassCacheQuick
         Me.siteListBox = New System.Windows.Forms.ListBox
         Me.ntfyIconPassCache = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.cmNotify = New System.Windows.Forms.ContextMenu
-        Me.mnuSHowPc = New System.Windows.Forms.MenuItem
+        Me.mnuShowPc = New System.Windows.Forms.MenuItem
         Me.mnuExitPc = New System.Windows.Forms.MenuItem
         Me.pnlQuick.SuspendLayout()
         Me.SuspendLayout()
@@ -210,7 +210,7 @@ Partial Class frmPassCacheQuick
         '
         'pcqContextMenu
         '
-        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.MenuItem1, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.MenuItem7, Me.mnuConEditRecord, Me.mnuConAddNew, Me.MenuItem8, Me.mnuCOnEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.MenuItem4, Me.mnuContextItemFind, Me.MenuItem3, Me.mnuConnRefresh})
+        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.MenuItem1, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.MenuItem7, Me.mnuConEditRecord, Me.mnuConAddNew, Me.MenuItem8, Me.mnuConEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.MenuItem4, Me.mnuContextItemFind, Me.MenuItem3, Me.mnuConnRefresh})
         '
         'mnuOpenSite
         '
@@ -252,10 +252,10 @@ Partial Class frmPassCacheQuick
         Me.MenuItem8.Index = 7
         Me.MenuItem8.Text = "-"
         '
-        'mnuCOnEditCategories
+        'mnuConEditCategories
         '
-        Me.mnuCOnEditCategories.Index = 8
-        Me.mnuCOnEditCategories.Text = "Edit Categories..."
+        Me.mnuConEditCategories.Index = 8
+        Me.mnuConEditCategories.Text = "Edit Categories..."
         '
         'mnuConEditUser
         '
@@ -315,12 +315,12 @@ Partial Class frmPassCacheQuick
         '
         'cmNotify
         '
-        Me.cmNotify.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSHowPc, Me.mnuExitPc})
+        Me.cmNotify.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuShowPc, Me.mnuExitPc})
         '
-        'mnuSHowPc
+        'mnuShowPc
         '
-        Me.mnuSHowPc.Index = 0
-        Me.mnuSHowPc.Text = "Show Pass Cache..."
+        Me.mnuShowPc.Index = 0
+        Me.mnuShowPc.Text = "Show Pass Cache..."
         '
         'mnuExitPc
         '

@@ -149,7 +149,7 @@ Public Class frmPassCacheQuick
         End If
     End Sub
 
-    Private Sub mnuCOnEditCategories_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCOnEditCategories.Click
+    Private Sub mnuConEditCategories_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConEditCategories.Click
         OpenCategoriesForm()
     End Sub
 
@@ -348,7 +348,7 @@ Public Class frmPassCacheQuick
         End If
     End Sub
 
-    Private Sub mnuSHowPc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSHowPc.Click
+    Private Sub mnuShowPc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShowPc.Click
         ntfyIconPassCache.Visible = False
         Me.Show()
     End Sub

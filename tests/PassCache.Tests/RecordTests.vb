@@ -95,7 +95,7 @@ Public Class RecordTests
             ' File > Exit hides the window to the tray; the tray shows it again or ends it.
             FormHarness.Invoke(quick, "mnuQuickExit_Click")
             Assert.True(tray.Visible And Not quick.Visible)
-            FormHarness.Invoke(quick, "mnuSHowPc_Click")
+            FormHarness.Invoke(quick, "mnuShowPc_Click")
             Assert.True(quick.Visible And Not tray.Visible)
             FormHarness.Invoke(quick, "mnuExitPc_Click")
             Application.DoEvents()
