@@ -56,7 +56,7 @@ Partial Class frmPassCacheQuick
     Friend WithEvents mnuConHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickRefresh As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
-    Friend WithEvents mnuConnRefresh As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConRefresh As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBrarimexAbout As System.Windows.Forms.MenuItem
     Friend WithEvents mnuContextItemFind As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem22 As System.Windows.Forms.MenuItem
@@ -98,7 +98,7 @@ Partial Class frmPassCacheQuick
         Me.MenuItem4 = New System.Windows.Forms.MenuItem
         Me.mnuContextItemFind = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
-        Me.mnuConnRefresh = New System.Windows.Forms.MenuItem
+        Me.mnuConRefresh = New System.Windows.Forms.MenuItem
         Me.pnlQuick = New System.Windows.Forms.Panel
         Me.siteListBox = New System.Windows.Forms.ListBox
         Me.ntfyIconPassCache = New System.Windows.Forms.NotifyIcon(Me.components)
@@ -210,7 +210,7 @@ Partial Class frmPassCacheQuick
         '
         'pcqContextMenu
         '
-        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.MenuItem1, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.MenuItem7, Me.mnuConEditRecord, Me.mnuConAddNew, Me.MenuItem8, Me.mnuConEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.MenuItem4, Me.mnuContextItemFind, Me.MenuItem3, Me.mnuConnRefresh})
+        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.MenuItem1, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.MenuItem7, Me.mnuConEditRecord, Me.mnuConAddNew, Me.MenuItem8, Me.mnuConEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.MenuItem4, Me.mnuContextItemFind, Me.MenuItem3, Me.mnuConRefresh})
         '
         'mnuOpenSite
         '
@@ -282,10 +282,10 @@ Partial Class frmPassCacheQuick
         Me.MenuItem3.Index = 13
         Me.MenuItem3.Text = "-"
         '
-        'mnuConnRefresh
+        'mnuConRefresh
         '
-        Me.mnuConnRefresh.Index = 14
-        Me.mnuConnRefresh.Text = "Refresh List"
+        Me.mnuConRefresh.Index = 14
+        Me.mnuConRefresh.Text = "Refresh List"
         '
         'pnlQuick
         '

@@ -122,7 +122,7 @@ Public Class frmPassCacheQuick
         FillListBox()
     End Sub
 
-    Private Sub mnuConnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConnRefresh.Click
+    Private Sub mnuConRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConRefresh.Click
         RefreshList()
     End Sub
 
