@@ -58,8 +58,7 @@ Public Class frmPassCacheQuick
             mFrmPassCache = New frmPassCache
             AddHandler mFrmPassCache.PassCacheUpdated, AddressOf PassCacheRecordUpdates
         Else
-            Dim ex As New BrarimexException("Error loading global within frmPassCacheQuickLoad.  Contact The Quavatix Group for assistance.")
-            Throw ex
+            Throw New BrarimexException("Error loading global within frmPassCacheQuickLoad.  Contact The Quavatix Group for assistance.")
         End If
     End Sub
 
@@ -69,7 +68,6 @@ Public Class frmPassCacheQuick
     ''' </summary>
     Private Sub FillListBox()
         mPcList = mPcMgr.GetPassCacheList(CInt(theGlobal.BrarimexUserId))
-        Dim sortList As New passCacheListSort
         With siteListBox
             .DataSource = mPcList
             If mnuQuickShowUserId.Checked Then
@@ -277,7 +275,6 @@ Public Class frmPassCacheQuick
     Private Sub OpenSelectedSite()
         If siteListBox.SelectedIndex > -1 Then
             Dim siteToLaunch As String = CStr(CType(siteListBox.SelectedItem, obmeVex.passCache).WebSite)
-            Dim webProc As New System.Diagnostics.Process
             Try
                 System.Diagnostics.Process.Start(siteToLaunch)
             Catch ex As Exception
@@ -288,7 +285,6 @@ Public Class frmPassCacheQuick
 
     Private Sub mnuPcHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPcHelp.Click, mnuConHelp.Click
         Dim helpFile As String = Application.StartupPath & "\Help\pcHelp.chm"
-        Dim helpProc As New System.Diagnostics.Process
         Try
             System.Diagnostics.Process.Start(helpFile)
         Catch ex As Exception
