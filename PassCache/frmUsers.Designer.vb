@@ -24,7 +24,7 @@ Partial Class frmUsers
     Friend WithEvents pnlBarUser As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlBarToday As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlBar As System.Windows.Forms.StatusBar
-    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents lbUsers As System.Windows.Forms.ListBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
@@ -55,7 +55,7 @@ Partial Class frmUsers
         Me.pnlBarLeft = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarUser = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
-        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.lbUsers = New System.Windows.Forms.ListBox
         Me.txtUserLogon = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -109,14 +109,14 @@ Partial Class frmUsers
         Me.pnlBarToday.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Contents
         Me.pnlBarToday.Width = 10
         '
-        'ListBox1
+        'lbUsers
         '
-        Me.ListBox1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListBox1.Location = New System.Drawing.Point(2, 2)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(140, 199)
-        Me.ListBox1.TabIndex = 4
-        Me.ListBox1.TabStop = False
+        Me.lbUsers.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lbUsers.Location = New System.Drawing.Point(2, 2)
+        Me.lbUsers.Name = "lbUsers"
+        Me.lbUsers.Size = New System.Drawing.Size(140, 199)
+        Me.lbUsers.TabIndex = 4
+        Me.lbUsers.TabStop = False
         '
         'txtUserLogon
         '
@@ -155,7 +155,7 @@ Partial Class frmUsers
         '
         'pnlListUsers
         '
-        Me.pnlListUsers.Controls.Add(Me.ListBox1)
+        Me.pnlListUsers.Controls.Add(Me.lbUsers)
         Me.pnlListUsers.Dock = System.Windows.Forms.DockStyle.Left
         Me.pnlListUsers.DockPadding.All = 2
         Me.pnlListUsers.Location = New System.Drawing.Point(0, 0)

@@ -93,7 +93,7 @@ Public Class frmUsers
 
         LoadPassCacheUserList()
 
-        With ListBox1
+        With lbUsers
             ' The members come before the data source: set after it, they rebind the items and drop the selection.
             .DisplayMember = "UserName"
             .ValueMember = "UserId"
@@ -109,7 +109,7 @@ Public Class frmUsers
         End If
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+    Private Sub lbUsers_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbUsers.SelectedIndexChanged
         ' A user picked in the list is edited, so a pending new record is left.
         mNewRecord = False
         LoadScreenFields()
@@ -121,11 +121,11 @@ Public Class frmUsers
     ''' </summary>
     Private Sub LoadScreenFields()
 
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
-        txtUserId.Text = CType(ListBox1.SelectedItem, passCacheUser).UserId
-        txtUserLogon.Text = CType(ListBox1.SelectedItem, passCacheUser).UserLogon
-        txtUserFullName.Text = CType(ListBox1.SelectedItem, passCacheUser).UserName
-        txtUserPassword.Text = CType(ListBox1.SelectedItem, passCacheUser).UserPassword
+        If lbUsers.SelectedItem Is Nothing Then Exit Sub
+        txtUserId.Text = CType(lbUsers.SelectedItem, passCacheUser).UserId
+        txtUserLogon.Text = CType(lbUsers.SelectedItem, passCacheUser).UserLogon
+        txtUserFullName.Text = CType(lbUsers.SelectedItem, passCacheUser).UserName
+        txtUserPassword.Text = CType(lbUsers.SelectedItem, passCacheUser).UserPassword
 
         pnlBarLeft.Text = "Record Loaded..."
 
@@ -165,7 +165,7 @@ Public Class frmUsers
             If ScreenHasChanges() Then
                 ' The screen goes into a copy of the selected item, so a refused or failed save
                 ' leaves the item as stored and the screen still counts as changed.
-                Dim passCacheUserItem As New passCacheUser(CInt(CType(ListBox1.SelectedItem, passCacheUser).UserId))
+                Dim passCacheUserItem As New passCacheUser(CInt(CType(lbUsers.SelectedItem, passCacheUser).UserId))
                 If UnloadScreen(passCacheUserItem) Then SavePassCacheUserRecord(passCacheUserItem)
             End If
         End If
@@ -178,16 +178,16 @@ Public Class frmUsers
     Private Function ScreenHasChanges() As Boolean
         Dim blnChanged As Boolean = False
 
-        If ListBox1.SelectedItem IsNot Nothing Then
-            If txtUserLogon.Text <> CType(ListBox1.SelectedItem, passCacheUser).UserLogon Then
+        If lbUsers.SelectedItem IsNot Nothing Then
+            If txtUserLogon.Text <> CType(lbUsers.SelectedItem, passCacheUser).UserLogon Then
                 blnChanged = True
             End If
 
-            If txtUserFullName.Text <> CType(ListBox1.SelectedItem, passCacheUser).UserName Then
+            If txtUserFullName.Text <> CType(lbUsers.SelectedItem, passCacheUser).UserName Then
                 blnChanged = True
             End If
 
-            If txtUserPassword.Text <> CType(ListBox1.SelectedItem, passCacheUser).UserPassword Then
+            If txtUserPassword.Text <> CType(lbUsers.SelectedItem, passCacheUser).UserPassword Then
                 blnChanged = True
             End If
         End If
@@ -319,7 +319,7 @@ Public Class frmUsers
         If mNewRecord Then
             EmptyScreenFields()
             ' The first user is selected again, when the list has one.
-            If ListBox1.Items.Count > 0 Then ListBox1.SelectedIndex = 0
+            If lbUsers.Items.Count > 0 Then lbUsers.SelectedIndex = 0
             LoadScreenFields()
             btnNew.Enabled = True
             btnDelete.Enabled = True
@@ -338,11 +338,11 @@ Public Class frmUsers
         Dim intResult As Integer
 
         ' With no user selected there is nothing to delete.
-        If ListBox1.SelectedItem Is Nothing Then Exit Sub
+        If lbUsers.SelectedItem Is Nothing Then Exit Sub
         ' No is the default, so pressing Enter does not delete.
         userResponse = MessageBox.Show("Are you sure you want to delete this record?", "Save Changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If userResponse = DialogResult.Yes Then
-            intResult = CType(ListBox1.SelectedItem, passCacheUser).Delete
+            intResult = CType(lbUsers.SelectedItem, passCacheUser).Delete
             ' Delete result codes: 0 is deleted, 1 is in use by a Pass Cache record, 2 is a
             ' database error. Any other value shows nothing.
             Select Case intResult

@@ -155,12 +155,12 @@ Public Class ListTests
                 Assert.True(mgr.CheckUserAndPassword("second.user", "first"))
                 Assert.True(FormHarness.Field(Of Panel)(form, "pnlListUsers").Visible)
                 ' A later edit of a name is saved: the password change is over.
-                SelectItem(FormHarness.Field(Of ListBox)(form, "ListBox1"), Function(u) CInt(CType(u, passCacheUser).UserId) = CInt(only.UserId))
+                SelectItem(FormHarness.Field(Of ListBox)(form, "lbUsers"), Function(u) CInt(CType(u, passCacheUser).UserId) = CInt(only.UserId))
                 FormHarness.Field(Of TextBox)(form, "txtUserFullName").Text = "Person Again"
                 FormHarness.Invoke(form, "btnSave_Click")
                 Assert.Equal("Person Again", New passCacheUser(CInt(only.UserId)).UserName)
 
-                SelectItem(FormHarness.Field(Of ListBox)(form, "ListBox1"), Function(u) CStr(CType(u, passCacheUser).UserLogon) = "second.user")
+                SelectItem(FormHarness.Field(Of ListBox)(form, "lbUsers"), Function(u) CStr(CType(u, passCacheUser).UserLogon) = "second.user")
                 FormHarness.Invoke(form, "btnDelete_Click")
                 Assert.Equal({CStr(only.UserLogon)}, Users().Select(Function(u) CStr(u.UserLogon)))
                 Assert.Equal(3, harness.Messages.Count)
@@ -182,7 +182,7 @@ Public Class ListTests
             Assert.Contains(CStr(used.Category), Categories())
 
             userForm.Show()
-            SelectItem(FormHarness.Field(Of ListBox)(userForm, "ListBox1"), Function(u) CInt(CType(u, passCacheUser).UserId) = CInt(user.UserId))
+            SelectItem(FormHarness.Field(Of ListBox)(userForm, "lbUsers"), Function(u) CInt(CType(u, passCacheUser).UserId) = CInt(user.UserId))
             FormHarness.Invoke(userForm, "btnDelete_Click")
             Assert.Contains(Users(), Function(u) CInt(u.UserId) = CInt(user.UserId))
             Assert.Equal({"Cannot Delete a category that is bing used in a Pass Cache record.", "Cannot Delete a User that is being used in a Pass Cache record."},
