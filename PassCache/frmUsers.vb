@@ -202,17 +202,17 @@ Public Class frmUsers
     ''' </summary>
     Private Function UnloadScreen(ByVal passCacheUserItem As passCacheUser) As Boolean
 
-        passCacheUserItem.UserLogon = CType(txtUserLogon.Text, Object)
-        passCacheUserItem.UserName = CType(txtUserFullName.Text, Object)
+        passCacheUserItem.UserLogon = txtUserLogon.Text
+        passCacheUserItem.UserName = txtUserFullName.Text
         If mNewPassword Or mNewRecord Then
             If txtUserPassword.Text = txtConfirmPassword.Text Then
-                passCacheUserItem.UserPassword = CType(txtUserPassword.Text, Object)
+                passCacheUserItem.UserPassword = txtUserPassword.Text
             Else
                 MessageBox.Show("System Password and Password Confirmation do not match.  Cannot continue.", "Password Error")
                 Return False
             End If
         Else
-            passCacheUserItem.UserPassword = CType(txtUserPassword.Text, Object)
+            passCacheUserItem.UserPassword = txtUserPassword.Text
         End If
         Return True
 
