@@ -346,15 +346,15 @@ Public Class frmUsers
             ' Delete result codes: 0 is deleted, 1 is in use by a Pass Cache record, 2 is a
             ' database error. Any other value shows nothing.
             Select Case intResult
-                Case 0
+                Case passCacheMgr.DeleteResults.Deleted
                     pnlBarLeft.Text = "Record deleted..."
                     EmptyScreenFields()
                     LoadPassCacheUserList()
                     LoadListBox()
                     mNewRecord = False
-                Case 1
+                Case passCacheMgr.DeleteResults.NotDeletedForeignKey
                     MessageBox.Show("Cannot Delete a User that is being used in a Pass Cache record.", "Category In Use", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Case 2
+                Case passCacheMgr.DeleteResults.NotDeletedDbError
                     MessageBox.Show("User deletion caused a database error.  Contact System Support.", "Category Deletion Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Select
         ElseIf userResponse = DialogResult.No Then
