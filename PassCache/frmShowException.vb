@@ -135,7 +135,7 @@ Partial Public Class frmShowException
 	End Sub
 
 	Private WithEvents pDoc As New Drawing.Printing.PrintDocument
-	Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pDoc.PrintPage
+	Private Sub pDoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pDoc.PrintPage
 
 		' Static, so the offset survives between PrintPage calls and each page continues where the
 		' last one stopped.
