@@ -125,7 +125,7 @@ Partial Public Class frmShowException
 	Private Sub BuildPrintString()
 
 		' Same exact-name check as in Load, so subclasses print through ToString.
-		If CType(mException, Object).GetType.ToString = "quaroVio.BrarimexException" Then
+		If mException.GetType.ToString = "quaroVio.BrarimexException" Then
 			mPrintString = CType(mException, quaroVio.BrarimexException).Print
 		Else
 			mPrintString = mException.ToString
@@ -140,7 +140,6 @@ Partial Public Class frmShowException
 		' Static, so the offset survives between PrintPage calls and each page continues where the
 		' last one stopped.
 		Static intCurrentChar As Integer
-		Dim font As New Font("Trebuchet MS", 24)
 		Dim intPrintAreaHeight, intPrintAreaWidth, marginLeft, marginTop As Integer
 		With pDoc.DefaultPageSettings
 			intPrintAreaHeight = .PaperSize.Height - .Margins.Top - .Margins.Bottom
@@ -178,7 +177,6 @@ Partial Public Class frmShowException
 			intCurrentChar = 0
 
 		End If
-		font.Dispose()
 		objFormat.Dispose()
 
 	End Sub
