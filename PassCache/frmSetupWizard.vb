@@ -285,7 +285,6 @@ Public Class frmSetupWizard
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
 
         Dim hlpFileFullPath As String
-        Dim viewHelp As New System.Diagnostics.Process()
 
         hlpFileFullPath = Application.StartupPath & "\Help\pcWizHelp.chm"
         Try
