@@ -19,7 +19,7 @@ Partial Class frmPassCache
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 	
-	Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+	Friend WithEvents lbRecords As System.Windows.Forms.ListBox
 	Friend WithEvents txtTarget As System.Windows.Forms.TextBox
 	Friend WithEvents Label1 As System.Windows.Forms.Label
 	Friend WithEvents Label2 As System.Windows.Forms.Label
@@ -63,7 +63,7 @@ Partial Class frmPassCache
 	Friend WithEvents mnuToolsCustomize As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainFileExport As System.Windows.Forms.MenuItem
 	Friend WithEvents hpPassCacheEdit As System.Windows.Forms.HelpProvider
-	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuHelpPcHelp As System.Windows.Forms.MenuItem
 	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
 	Friend WithEvents btnClose As System.Windows.Forms.Button
 	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
@@ -81,7 +81,7 @@ Partial Class frmPassCache
         Me.pnlBarLeft = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarUser = New System.Windows.Forms.StatusBarPanel
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
-        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.lbRecords = New System.Windows.Forms.ListBox
         Me.txtTarget = New System.Windows.Forms.TextBox
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -125,7 +125,7 @@ Partial Class frmPassCache
         Me.mnuMainTools = New System.Windows.Forms.MenuItem
         Me.mnuToolsCustomize = New System.Windows.Forms.MenuItem
         Me.mnuMainHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.mnuHelpPcHelp = New System.Windows.Forms.MenuItem
         Me.MenuItem6 = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutPassCache = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutBrarimex = New System.Windows.Forms.MenuItem
@@ -166,14 +166,14 @@ Partial Class frmPassCache
         Me.pnlBarToday.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
         Me.pnlBarToday.Width = 213
         '
-        'ListBox1
+        'lbRecords
         '
-        Me.ListBox1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListBox1.Location = New System.Drawing.Point(2, 2)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(220, 368)
-        Me.ListBox1.TabIndex = 4
-        Me.ListBox1.TabStop = False
+        Me.lbRecords.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lbRecords.Location = New System.Drawing.Point(2, 2)
+        Me.lbRecords.Name = "lbRecords"
+        Me.lbRecords.Size = New System.Drawing.Size(220, 368)
+        Me.lbRecords.TabIndex = 4
+        Me.lbRecords.TabStop = False
         '
         'txtTarget
         '
@@ -314,7 +314,7 @@ Partial Class frmPassCache
         '
         'Panel1
         '
-        Me.Panel1.Controls.Add(Me.ListBox1)
+        Me.Panel1.Controls.Add(Me.lbRecords)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
         Me.Panel1.DockPadding.All = 2
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
@@ -522,13 +522,13 @@ Partial Class frmPassCache
         'mnuMainHelp
         '
         Me.mnuMainHelp.Index = 4
-        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem5, Me.MenuItem6, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
+        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpPcHelp, Me.MenuItem6, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
         Me.mnuMainHelp.Text = "Help"
         '
-        'MenuItem5
+        'mnuHelpPcHelp
         '
-        Me.MenuItem5.Index = 0
-        Me.MenuItem5.Text = "Pass Cache Help..."
+        Me.mnuHelpPcHelp.Index = 0
+        Me.mnuHelpPcHelp.Text = "Pass Cache Help..."
         '
         'MenuItem6
         '
