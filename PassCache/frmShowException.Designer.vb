@@ -12,11 +12,11 @@ Partial Public Class frmShowException
 		MyBase.Dispose(disposing)
 	End Sub
 
-	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents lblExceptionType As System.Windows.Forms.Label
 	Friend WithEvents txtExceptionType As System.Windows.Forms.TextBox
-	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents lblExceptionCode As System.Windows.Forms.Label
 	Friend WithEvents txtExceptionCode As System.Windows.Forms.TextBox
-	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents lblMessage As System.Windows.Forms.Label
 	Friend WithEvents txtBoxInner As System.Windows.Forms.TextBox
 	Friend WithEvents pnlExcTop As System.Windows.Forms.Panel
 	Friend WithEvents pnlExcMore As System.Windows.Forms.Panel
@@ -25,26 +25,26 @@ Partial Public Class frmShowException
 	Friend WithEvents btnMore As System.Windows.Forms.Button
 	Friend WithEvents btnPrint As System.Windows.Forms.Button
 	Friend WithEvents btnClose As System.Windows.Forms.Button
-	Friend WithEvents Label4 As System.Windows.Forms.Label
-	Friend WithEvents Label5 As System.Windows.Forms.Label
+	Friend WithEvents lblBoxInner As System.Windows.Forms.Label
+	Friend WithEvents lblTrace As System.Windows.Forms.Label
 	Friend WithEvents txtMessage As System.Windows.Forms.TextBox
 	Friend WithEvents txtTrace As System.Windows.Forms.TextBox
 	Friend WithEvents txtExceptionNotify As System.Windows.Forms.TextBox
-	Friend WithEvents Label6 As System.Windows.Forms.Label
-	Friend WithEvents Label7 As System.Windows.Forms.Label
+	Friend WithEvents lblExceptionNotify As System.Windows.Forms.Label
+	Friend WithEvents lblDate As System.Windows.Forms.Label
 	Friend WithEvents txtDate As System.Windows.Forms.TextBox
 	Friend WithEvents txtTime As System.Windows.Forms.TextBox
-	Friend WithEvents Label8 As System.Windows.Forms.Label
+	Friend WithEvents lblTime As System.Windows.Forms.Label
 	Friend WithEvents txtCode As System.Windows.Forms.TextBox
-	Friend WithEvents Label9 As System.Windows.Forms.Label
-	Friend WithEvents Label10 As System.Windows.Forms.Label
-	Friend WithEvents Label11 As System.Windows.Forms.Label
+	Friend WithEvents lblCode As System.Windows.Forms.Label
+	Friend WithEvents lblModule As System.Windows.Forms.Label
+	Friend WithEvents lblFunction As System.Windows.Forms.Label
 	Friend WithEvents txtSuggestion As System.Windows.Forms.TextBox
 	Friend WithEvents txtModule As System.Windows.Forms.TextBox
 	Friend WithEvents txtFunction As System.Windows.Forms.TextBox
 	Friend WithEvents txtString As System.Windows.Forms.TextBox
-	Friend WithEvents Label12 As System.Windows.Forms.Label
-	Friend WithEvents Label13 As System.Windows.Forms.Label
+	Friend WithEvents lblString As System.Windows.Forms.Label
+	Friend WithEvents lblSuggestion As System.Windows.Forms.Label
 
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
@@ -54,34 +54,34 @@ Partial Public Class frmShowException
 	'Do not modify it using the code editor.
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmShowException))
-		Me.Label1 = New System.Windows.Forms.Label()
+		Me.lblExceptionType = New System.Windows.Forms.Label()
 		Me.txtExceptionType = New System.Windows.Forms.TextBox()
-		Me.Label2 = New System.Windows.Forms.Label()
+		Me.lblExceptionCode = New System.Windows.Forms.Label()
 		Me.txtExceptionCode = New System.Windows.Forms.TextBox()
 		Me.txtMessage = New System.Windows.Forms.TextBox()
-		Me.Label3 = New System.Windows.Forms.Label()
+		Me.lblMessage = New System.Windows.Forms.Label()
 		Me.txtBoxInner = New System.Windows.Forms.TextBox()
 		Me.pnlExcTop = New System.Windows.Forms.Panel()
-		Me.Label6 = New System.Windows.Forms.Label()
+		Me.lblExceptionNotify = New System.Windows.Forms.Label()
 		Me.txtExceptionNotify = New System.Windows.Forms.TextBox()
 		Me.pnlExcMore = New System.Windows.Forms.Panel()
-		Me.Label13 = New System.Windows.Forms.Label()
-		Me.Label12 = New System.Windows.Forms.Label()
+		Me.lblSuggestion = New System.Windows.Forms.Label()
+		Me.lblString = New System.Windows.Forms.Label()
 		Me.txtString = New System.Windows.Forms.TextBox()
 		Me.txtFunction = New System.Windows.Forms.TextBox()
-		Me.Label11 = New System.Windows.Forms.Label()
+		Me.lblFunction = New System.Windows.Forms.Label()
 		Me.txtModule = New System.Windows.Forms.TextBox()
-		Me.Label10 = New System.Windows.Forms.Label()
+		Me.lblModule = New System.Windows.Forms.Label()
 		Me.txtSuggestion = New System.Windows.Forms.TextBox()
 		Me.txtCode = New System.Windows.Forms.TextBox()
-		Me.Label9 = New System.Windows.Forms.Label()
+		Me.lblCode = New System.Windows.Forms.Label()
 		Me.txtTime = New System.Windows.Forms.TextBox()
-		Me.Label8 = New System.Windows.Forms.Label()
+		Me.lblTime = New System.Windows.Forms.Label()
 		Me.txtDate = New System.Windows.Forms.TextBox()
-		Me.Label7 = New System.Windows.Forms.Label()
-		Me.Label5 = New System.Windows.Forms.Label()
+		Me.lblDate = New System.Windows.Forms.Label()
+		Me.lblTrace = New System.Windows.Forms.Label()
 		Me.txtTrace = New System.Windows.Forms.TextBox()
-		Me.Label4 = New System.Windows.Forms.Label()
+		Me.lblBoxInner = New System.Windows.Forms.Label()
 		Me.pnlBottom = New System.Windows.Forms.Panel()
 		Me.btnClose = New System.Windows.Forms.Button()
 		Me.btnPrint = New System.Windows.Forms.Button()
@@ -92,14 +92,14 @@ Partial Public Class frmShowException
 		Me.pnlBottom.SuspendLayout()
 		Me.SuspendLayout()
 		'
-		'Label1
+		'lblExceptionType
 		'
-		Me.Label1.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label1.Location = New System.Drawing.Point(8, 16)
-		Me.Label1.Name = "Label1"
-		Me.Label1.Size = New System.Drawing.Size(64, 23)
-		Me.Label1.TabIndex = 0
-		Me.Label1.Text = "Type:"
+		Me.lblExceptionType.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblExceptionType.Location = New System.Drawing.Point(8, 16)
+		Me.lblExceptionType.Name = "lblExceptionType"
+		Me.lblExceptionType.Size = New System.Drawing.Size(64, 23)
+		Me.lblExceptionType.TabIndex = 0
+		Me.lblExceptionType.Text = "Type:"
 		'
 		'txtExceptionType
 		'
@@ -111,14 +111,14 @@ Partial Public Class frmShowException
 		Me.txtExceptionType.TabStop = False
 		Me.txtExceptionType.Text = ""
 		'
-		'Label2
+		'lblExceptionCode
 		'
-		Me.Label2.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label2.Location = New System.Drawing.Point(8, 40)
-		Me.Label2.Name = "Label2"
-		Me.Label2.Size = New System.Drawing.Size(64, 23)
-		Me.Label2.TabIndex = 2
-		Me.Label2.Text = "Code:"
+		Me.lblExceptionCode.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblExceptionCode.Location = New System.Drawing.Point(8, 40)
+		Me.lblExceptionCode.Name = "lblExceptionCode"
+		Me.lblExceptionCode.Size = New System.Drawing.Size(64, 23)
+		Me.lblExceptionCode.TabIndex = 2
+		Me.lblExceptionCode.Text = "Code:"
 		'
 		'txtExceptionCode
 		'
@@ -142,14 +142,14 @@ Partial Public Class frmShowException
 		Me.txtMessage.TabStop = False
 		Me.txtMessage.Text = ""
 		'
-		'Label3
+		'lblMessage
 		'
-		Me.Label3.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label3.Location = New System.Drawing.Point(8, 118)
-		Me.Label3.Name = "Label3"
-		Me.Label3.Size = New System.Drawing.Size(64, 23)
-		Me.Label3.TabIndex = 4
-		Me.Label3.Text = "Message:"
+		Me.lblMessage.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblMessage.Location = New System.Drawing.Point(8, 118)
+		Me.lblMessage.Name = "lblMessage"
+		Me.lblMessage.Size = New System.Drawing.Size(64, 23)
+		Me.lblMessage.TabIndex = 4
+		Me.lblMessage.Text = "Message:"
 		'
 		'txtBoxInner
 		'
@@ -165,28 +165,28 @@ Partial Public Class frmShowException
 		'
 		'pnlExcTop
 		'
-		Me.pnlExcTop.Controls.Add(Me.Label6)
+		Me.pnlExcTop.Controls.Add(Me.lblExceptionNotify)
 		Me.pnlExcTop.Controls.Add(Me.txtExceptionNotify)
-		Me.pnlExcTop.Controls.Add(Me.Label3)
+		Me.pnlExcTop.Controls.Add(Me.lblMessage)
 		Me.pnlExcTop.Controls.Add(Me.txtMessage)
 		Me.pnlExcTop.Controls.Add(Me.txtExceptionCode)
-		Me.pnlExcTop.Controls.Add(Me.Label2)
+		Me.pnlExcTop.Controls.Add(Me.lblExceptionCode)
 		Me.pnlExcTop.Controls.Add(Me.txtExceptionType)
-		Me.pnlExcTop.Controls.Add(Me.Label1)
+		Me.pnlExcTop.Controls.Add(Me.lblExceptionType)
 		Me.pnlExcTop.Dock = System.Windows.Forms.DockStyle.Top
 		Me.pnlExcTop.Location = New System.Drawing.Point(0, 0)
 		Me.pnlExcTop.Name = "pnlExcTop"
 		Me.pnlExcTop.Size = New System.Drawing.Size(576, 184)
 		Me.pnlExcTop.TabIndex = 8
 		'
-		'Label6
+		'lblExceptionNotify
 		'
-		Me.Label6.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label6.Location = New System.Drawing.Point(8, 64)
-		Me.Label6.Name = "Label6"
-		Me.Label6.Size = New System.Drawing.Size(64, 23)
-		Me.Label6.TabIndex = 7
-		Me.Label6.Text = "Descrip:"
+		Me.lblExceptionNotify.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblExceptionNotify.Location = New System.Drawing.Point(8, 64)
+		Me.lblExceptionNotify.Name = "lblExceptionNotify"
+		Me.lblExceptionNotify.Size = New System.Drawing.Size(64, 23)
+		Me.lblExceptionNotify.TabIndex = 7
+		Me.lblExceptionNotify.Text = "Descrip:"
 		'
 		'txtExceptionNotify
 		'
@@ -202,23 +202,23 @@ Partial Public Class frmShowException
 		'
 		'pnlExcMore
 		'
-		Me.pnlExcMore.Controls.Add(Me.Label13)
-		Me.pnlExcMore.Controls.Add(Me.Label12)
+		Me.pnlExcMore.Controls.Add(Me.lblSuggestion)
+		Me.pnlExcMore.Controls.Add(Me.lblString)
 		Me.pnlExcMore.Controls.Add(Me.txtString)
 		Me.pnlExcMore.Controls.Add(Me.txtFunction)
-		Me.pnlExcMore.Controls.Add(Me.Label11)
+		Me.pnlExcMore.Controls.Add(Me.lblFunction)
 		Me.pnlExcMore.Controls.Add(Me.txtModule)
-		Me.pnlExcMore.Controls.Add(Me.Label10)
+		Me.pnlExcMore.Controls.Add(Me.lblModule)
 		Me.pnlExcMore.Controls.Add(Me.txtSuggestion)
 		Me.pnlExcMore.Controls.Add(Me.txtCode)
-		Me.pnlExcMore.Controls.Add(Me.Label9)
+		Me.pnlExcMore.Controls.Add(Me.lblCode)
 		Me.pnlExcMore.Controls.Add(Me.txtTime)
-		Me.pnlExcMore.Controls.Add(Me.Label8)
+		Me.pnlExcMore.Controls.Add(Me.lblTime)
 		Me.pnlExcMore.Controls.Add(Me.txtDate)
-		Me.pnlExcMore.Controls.Add(Me.Label7)
-		Me.pnlExcMore.Controls.Add(Me.Label5)
+		Me.pnlExcMore.Controls.Add(Me.lblDate)
+		Me.pnlExcMore.Controls.Add(Me.lblTrace)
 		Me.pnlExcMore.Controls.Add(Me.txtTrace)
-		Me.pnlExcMore.Controls.Add(Me.Label4)
+		Me.pnlExcMore.Controls.Add(Me.lblBoxInner)
 		Me.pnlExcMore.Controls.Add(Me.txtBoxInner)
 		Me.pnlExcMore.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.pnlExcMore.DockPadding.All = 2
@@ -227,23 +227,23 @@ Partial Public Class frmShowException
 		Me.pnlExcMore.Size = New System.Drawing.Size(576, 381)
 		Me.pnlExcMore.TabIndex = 9
 		'
-		'Label13
+		'lblSuggestion
 		'
-		Me.Label13.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label13.Location = New System.Drawing.Point(8, 256)
-		Me.Label13.Name = "Label13"
-		Me.Label13.Size = New System.Drawing.Size(64, 23)
-		Me.Label13.TabIndex = 24
-		Me.Label13.Text = "Suggestion:"
+		Me.lblSuggestion.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblSuggestion.Location = New System.Drawing.Point(8, 256)
+		Me.lblSuggestion.Name = "lblSuggestion"
+		Me.lblSuggestion.Size = New System.Drawing.Size(64, 23)
+		Me.lblSuggestion.TabIndex = 24
+		Me.lblSuggestion.Text = "Suggestion:"
 		'
-		'Label12
+		'lblString
 		'
-		Me.Label12.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label12.Location = New System.Drawing.Point(8, 192)
-		Me.Label12.Name = "Label12"
-		Me.Label12.Size = New System.Drawing.Size(56, 23)
-		Me.Label12.TabIndex = 23
-		Me.Label12.Text = "Issue:"
+		Me.lblString.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblString.Location = New System.Drawing.Point(8, 192)
+		Me.lblString.Name = "lblString"
+		Me.lblString.Size = New System.Drawing.Size(56, 23)
+		Me.lblString.TabIndex = 23
+		Me.lblString.Text = "Issue:"
 		'
 		'txtString
 		'
@@ -266,14 +266,14 @@ Partial Public Class frmShowException
 		Me.txtFunction.TabStop = False
 		Me.txtFunction.Text = ""
 		'
-		'Label11
+		'lblFunction
 		'
-		Me.Label11.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label11.Location = New System.Drawing.Point(202, 159)
-		Me.Label11.Name = "Label11"
-		Me.Label11.Size = New System.Drawing.Size(56, 23)
-		Me.Label11.TabIndex = 20
-		Me.Label11.Text = "Function:"
+		Me.lblFunction.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblFunction.Location = New System.Drawing.Point(202, 159)
+		Me.lblFunction.Name = "lblFunction"
+		Me.lblFunction.Size = New System.Drawing.Size(56, 23)
+		Me.lblFunction.TabIndex = 20
+		Me.lblFunction.Text = "Function:"
 		'
 		'txtModule
 		'
@@ -284,14 +284,14 @@ Partial Public Class frmShowException
 		Me.txtModule.TabStop = False
 		Me.txtModule.Text = ""
 		'
-		'Label10
+		'lblModule
 		'
-		Me.Label10.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label10.Location = New System.Drawing.Point(8, 160)
-		Me.Label10.Name = "Label10"
-		Me.Label10.Size = New System.Drawing.Size(56, 23)
-		Me.Label10.TabIndex = 18
-		Me.Label10.Text = "Module:"
+		Me.lblModule.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblModule.Location = New System.Drawing.Point(8, 160)
+		Me.lblModule.Name = "lblModule"
+		Me.lblModule.Size = New System.Drawing.Size(56, 23)
+		Me.lblModule.TabIndex = 18
+		Me.lblModule.Text = "Module:"
 		'
 		'txtSuggestion
 		'
@@ -314,14 +314,14 @@ Partial Public Class frmShowException
 		Me.txtCode.TabStop = False
 		Me.txtCode.Text = ""
 		'
-		'Label9
+		'lblCode
 		'
-		Me.Label9.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label9.Location = New System.Drawing.Point(392, 136)
-		Me.Label9.Name = "Label9"
-		Me.Label9.Size = New System.Drawing.Size(56, 23)
-		Me.Label9.TabIndex = 15
-		Me.Label9.Text = "Code:"
+		Me.lblCode.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblCode.Location = New System.Drawing.Point(392, 136)
+		Me.lblCode.Name = "lblCode"
+		Me.lblCode.Size = New System.Drawing.Size(56, 23)
+		Me.lblCode.TabIndex = 15
+		Me.lblCode.Text = "Code:"
 		'
 		'txtTime
 		'
@@ -332,14 +332,14 @@ Partial Public Class frmShowException
 		Me.txtTime.TabStop = False
 		Me.txtTime.Text = ""
 		'
-		'Label8
+		'lblTime
 		'
-		Me.Label8.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label8.Location = New System.Drawing.Point(200, 136)
-		Me.Label8.Name = "Label8"
-		Me.Label8.Size = New System.Drawing.Size(56, 23)
-		Me.Label8.TabIndex = 13
-		Me.Label8.Text = "Time:"
+		Me.lblTime.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblTime.Location = New System.Drawing.Point(200, 136)
+		Me.lblTime.Name = "lblTime"
+		Me.lblTime.Size = New System.Drawing.Size(56, 23)
+		Me.lblTime.TabIndex = 13
+		Me.lblTime.Text = "Time:"
 		'
 		'txtDate
 		'
@@ -350,23 +350,23 @@ Partial Public Class frmShowException
 		Me.txtDate.TabStop = False
 		Me.txtDate.Text = ""
 		'
-		'Label7
+		'lblDate
 		'
-		Me.Label7.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label7.Location = New System.Drawing.Point(8, 136)
-		Me.Label7.Name = "Label7"
-		Me.Label7.Size = New System.Drawing.Size(56, 23)
-		Me.Label7.TabIndex = 11
-		Me.Label7.Text = "Date:"
+		Me.lblDate.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblDate.Location = New System.Drawing.Point(8, 136)
+		Me.lblDate.Name = "lblDate"
+		Me.lblDate.Size = New System.Drawing.Size(56, 23)
+		Me.lblDate.TabIndex = 11
+		Me.lblDate.Text = "Date:"
 		'
-		'Label5
+		'lblTrace
 		'
-		Me.Label5.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label5.Location = New System.Drawing.Point(8, 64)
-		Me.Label5.Name = "Label5"
-		Me.Label5.Size = New System.Drawing.Size(64, 32)
-		Me.Label5.TabIndex = 10
-		Me.Label5.Text = "Trace:"
+		Me.lblTrace.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblTrace.Location = New System.Drawing.Point(8, 64)
+		Me.lblTrace.Name = "lblTrace"
+		Me.lblTrace.Size = New System.Drawing.Size(64, 32)
+		Me.lblTrace.TabIndex = 10
+		Me.lblTrace.Text = "Trace:"
 		'
 		'txtTrace
 		'
@@ -380,14 +380,14 @@ Partial Public Class frmShowException
 		Me.txtTrace.TabStop = False
 		Me.txtTrace.Text = ""
 		'
-		'Label4
+		'lblBoxInner
 		'
-		Me.Label4.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-		Me.Label4.Location = New System.Drawing.Point(8, 8)
-		Me.Label4.Name = "Label4"
-		Me.Label4.Size = New System.Drawing.Size(64, 32)
-		Me.Label4.TabIndex = 8
-		Me.Label4.Text = "Inner Exc:"
+		Me.lblBoxInner.Font = New System.Drawing.Font("Trebuchet MS", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.lblBoxInner.Location = New System.Drawing.Point(8, 8)
+		Me.lblBoxInner.Name = "lblBoxInner"
+		Me.lblBoxInner.Size = New System.Drawing.Size(64, 32)
+		Me.lblBoxInner.TabIndex = 8
+		Me.lblBoxInner.Text = "Inner Exc:"
 		'
 		'pnlBottom
 		'
