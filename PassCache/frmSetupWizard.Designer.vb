@@ -21,23 +21,23 @@ Partial Class frmSetupWizard
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmSetupWizard))
         Me.txtDefaultEmail = New System.Windows.Forms.TextBox
         Me.txtDefaultName = New System.Windows.Forms.TextBox
-        Me.Label3 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblDefaultEmail = New System.Windows.Forms.Label
+        Me.lblDefaultName = New System.Windows.Forms.Label
+        Me.lblDefaultLogin = New System.Windows.Forms.Label
         Me.txtDefaultLogin = New System.Windows.Forms.TextBox
         Me.lblConfPassword = New System.Windows.Forms.Label
         Me.txtConfirmPassword = New System.Windows.Forms.TextBox
         Me.lblSysPassword = New System.Windows.Forms.Label
         Me.txtUserPassword = New System.Windows.Forms.TextBox
-        Me.Label4 = New System.Windows.Forms.Label
-        Me.Label5 = New System.Windows.Forms.Label
+        Me.lblPasswordHint = New System.Windows.Forms.Label
+        Me.lblSerialNum = New System.Windows.Forms.Label
         Me.txtSerialNum = New System.Windows.Forms.TextBox
         Me.btnOkay = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
-        Me.Label6 = New System.Windows.Forms.Label
-        Me.Label7 = New System.Windows.Forms.Label
-        Me.Label8 = New System.Windows.Forms.Label
-        Me.Label9 = New System.Windows.Forms.Label
+        Me.lblLoginHint = New System.Windows.Forms.Label
+        Me.lblNameHint = New System.Windows.Forms.Label
+        Me.lblEmailHint = New System.Windows.Forms.Label
+        Me.lblSerialHint = New System.Windows.Forms.Label
         Me.btnHelp = New System.Windows.Forms.Button
         Me.btnModify = New System.Windows.Forms.Button
         Me.SuspendLayout()
@@ -58,32 +58,32 @@ Partial Class frmSetupWizard
         Me.txtDefaultName.TabIndex = 1
         Me.txtDefaultName.Text = ""
         '
-        'Label3
+        'lblDefaultEmail
         '
-        Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label3.Location = New System.Drawing.Point(40, 112)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(88, 23)
-        Me.Label3.TabIndex = 12
-        Me.Label3.Text = "User Email:"
+        Me.lblDefaultEmail.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblDefaultEmail.Location = New System.Drawing.Point(40, 112)
+        Me.lblDefaultEmail.Name = "lblDefaultEmail"
+        Me.lblDefaultEmail.Size = New System.Drawing.Size(88, 23)
+        Me.lblDefaultEmail.TabIndex = 12
+        Me.lblDefaultEmail.Text = "User Email:"
         '
-        'Label2
+        'lblDefaultName
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(40, 64)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(88, 23)
-        Me.Label2.TabIndex = 11
-        Me.Label2.Text = "User Name:"
+        Me.lblDefaultName.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblDefaultName.Location = New System.Drawing.Point(40, 64)
+        Me.lblDefaultName.Name = "lblDefaultName"
+        Me.lblDefaultName.Size = New System.Drawing.Size(88, 23)
+        Me.lblDefaultName.TabIndex = 11
+        Me.lblDefaultName.Text = "User Name:"
         '
-        'Label1
+        'lblDefaultLogin
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(40, 16)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(88, 23)
-        Me.Label1.TabIndex = 10
-        Me.Label1.Text = "User Login:"
+        Me.lblDefaultLogin.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblDefaultLogin.Location = New System.Drawing.Point(40, 16)
+        Me.lblDefaultLogin.Name = "lblDefaultLogin"
+        Me.lblDefaultLogin.Size = New System.Drawing.Size(88, 23)
+        Me.lblDefaultLogin.TabIndex = 10
+        Me.lblDefaultLogin.Text = "User Login:"
         '
         'txtDefaultLogin
         '
@@ -129,27 +129,27 @@ Partial Class frmSetupWizard
         Me.txtUserPassword.TabIndex = 3
         Me.txtUserPassword.Text = "TextBox1"
         '
-        'Label4
+        'lblPasswordHint
         '
-        Me.Label4.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label4.ForeColor = System.Drawing.Color.Gray
-        Me.Label4.Location = New System.Drawing.Point(128, 232)
-        Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(440, 24)
-        Me.Label4.TabIndex = 36
-        Me.Label4.Text = "(Please choose and verify a password with which to access the Pass Cache system.)" & _
+        Me.lblPasswordHint.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblPasswordHint.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblPasswordHint.ForeColor = System.Drawing.Color.Gray
+        Me.lblPasswordHint.Location = New System.Drawing.Point(128, 232)
+        Me.lblPasswordHint.Name = "lblPasswordHint"
+        Me.lblPasswordHint.Size = New System.Drawing.Size(440, 24)
+        Me.lblPasswordHint.TabIndex = 36
+        Me.lblPasswordHint.Text = "(Please choose and verify a password with which to access the Pass Cache system.)" & _
         ""
-        Me.Label4.Visible = False
+        Me.lblPasswordHint.Visible = False
         '
-        'Label5
+        'lblSerialNum
         '
-        Me.Label5.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label5.Location = New System.Drawing.Point(40, 272)
-        Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(88, 23)
-        Me.Label5.TabIndex = 37
-        Me.Label5.Text = "Serial Number:"
+        Me.lblSerialNum.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblSerialNum.Location = New System.Drawing.Point(40, 272)
+        Me.lblSerialNum.Name = "lblSerialNum"
+        Me.lblSerialNum.Size = New System.Drawing.Size(88, 23)
+        Me.lblSerialNum.TabIndex = 37
+        Me.lblSerialNum.Text = "Serial Number:"
         '
         'txtSerialNum
         '
@@ -173,50 +173,50 @@ Partial Class frmSetupWizard
         Me.btnCancel.TabIndex = 7
         Me.btnCancel.Text = "Cancel"
         '
-        'Label6
+        'lblLoginHint
         '
-        Me.Label6.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label6.ForeColor = System.Drawing.Color.Gray
-        Me.Label6.Location = New System.Drawing.Point(128, 40)
-        Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(336, 23)
-        Me.Label6.TabIndex = 38
-        Me.Label6.Text = "(Login Id you will use for access to the PassCache System)"
+        Me.lblLoginHint.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblLoginHint.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblLoginHint.ForeColor = System.Drawing.Color.Gray
+        Me.lblLoginHint.Location = New System.Drawing.Point(128, 40)
+        Me.lblLoginHint.Name = "lblLoginHint"
+        Me.lblLoginHint.Size = New System.Drawing.Size(336, 23)
+        Me.lblLoginHint.TabIndex = 38
+        Me.lblLoginHint.Text = "(Login Id you will use for access to the PassCache System)"
         '
-        'Label7
+        'lblNameHint
         '
-        Me.Label7.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label7.ForeColor = System.Drawing.Color.Gray
-        Me.Label7.Location = New System.Drawing.Point(128, 88)
-        Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(384, 23)
-        Me.Label7.TabIndex = 39
-        Me.Label7.Text = "(User Name  - First and Last Name work well here... i.e. Joe Public)"
+        Me.lblNameHint.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblNameHint.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblNameHint.ForeColor = System.Drawing.Color.Gray
+        Me.lblNameHint.Location = New System.Drawing.Point(128, 88)
+        Me.lblNameHint.Name = "lblNameHint"
+        Me.lblNameHint.Size = New System.Drawing.Size(384, 23)
+        Me.lblNameHint.TabIndex = 39
+        Me.lblNameHint.Text = "(User Name  - First and Last Name work well here... i.e. Joe Public)"
         '
-        'Label8
+        'lblEmailHint
         '
-        Me.Label8.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label8.ForeColor = System.Drawing.Color.Gray
-        Me.Label8.Location = New System.Drawing.Point(128, 136)
-        Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(440, 23)
-        Me.Label8.TabIndex = 40
-        Me.Label8.Text = "(Email Address - Please use the same address that you  used to register Pass Cach" & _
+        Me.lblEmailHint.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblEmailHint.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblEmailHint.ForeColor = System.Drawing.Color.Gray
+        Me.lblEmailHint.Location = New System.Drawing.Point(128, 136)
+        Me.lblEmailHint.Name = "lblEmailHint"
+        Me.lblEmailHint.Size = New System.Drawing.Size(440, 23)
+        Me.lblEmailHint.TabIndex = 40
+        Me.lblEmailHint.Text = "(Email Address - Please use the same address that you  used to register Pass Cach" & _
         "e)"
         '
-        'Label9
+        'lblSerialHint
         '
-        Me.Label9.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.Label9.ForeColor = System.Drawing.Color.Gray
-        Me.Label9.Location = New System.Drawing.Point(128, 296)
-        Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(416, 23)
-        Me.Label9.TabIndex = 41
-        Me.Label9.Text = "(Copy and Paste the serial number provided when you registered Pass Cache)"
+        Me.lblSerialHint.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblSerialHint.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.0!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSerialHint.ForeColor = System.Drawing.Color.Gray
+        Me.lblSerialHint.Location = New System.Drawing.Point(128, 296)
+        Me.lblSerialHint.Name = "lblSerialHint"
+        Me.lblSerialHint.Size = New System.Drawing.Size(416, 23)
+        Me.lblSerialHint.TabIndex = 41
+        Me.lblSerialHint.Text = "(Copy and Paste the serial number provided when you registered Pass Cache)"
         '
         'btnHelp
         '
@@ -239,10 +239,10 @@ Partial Class frmSetupWizard
         Me.ClientSize = New System.Drawing.Size(592, 365)
         Me.Controls.Add(Me.btnModify)
         Me.Controls.Add(Me.btnHelp)
-        Me.Controls.Add(Me.Label9)
-        Me.Controls.Add(Me.Label8)
-        Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.lblSerialHint)
+        Me.Controls.Add(Me.lblEmailHint)
+        Me.Controls.Add(Me.lblNameHint)
+        Me.Controls.Add(Me.lblLoginHint)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOkay)
         Me.Controls.Add(Me.txtSerialNum)
@@ -251,13 +251,13 @@ Partial Class frmSetupWizard
         Me.Controls.Add(Me.txtDefaultEmail)
         Me.Controls.Add(Me.txtDefaultName)
         Me.Controls.Add(Me.txtDefaultLogin)
-        Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.lblSerialNum)
+        Me.Controls.Add(Me.lblPasswordHint)
         Me.Controls.Add(Me.lblConfPassword)
         Me.Controls.Add(Me.lblSysPassword)
-        Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblDefaultEmail)
+        Me.Controls.Add(Me.lblDefaultName)
+        Me.Controls.Add(Me.lblDefaultLogin)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmSetupWizard"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -270,23 +270,23 @@ Partial Class frmSetupWizard
 
     Friend WithEvents txtDefaultEmail As System.Windows.Forms.TextBox
     Friend WithEvents txtDefaultName As System.Windows.Forms.TextBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblDefaultEmail As System.Windows.Forms.Label
+    Friend WithEvents lblDefaultName As System.Windows.Forms.Label
+    Friend WithEvents lblDefaultLogin As System.Windows.Forms.Label
     Friend WithEvents txtDefaultLogin As System.Windows.Forms.TextBox
     Friend WithEvents lblConfPassword As System.Windows.Forms.Label
     Friend WithEvents txtConfirmPassword As System.Windows.Forms.TextBox
     Friend WithEvents lblSysPassword As System.Windows.Forms.Label
     Friend WithEvents txtUserPassword As System.Windows.Forms.TextBox
-    Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblPasswordHint As System.Windows.Forms.Label
+    Friend WithEvents lblSerialNum As System.Windows.Forms.Label
     Friend WithEvents txtSerialNum As System.Windows.Forms.TextBox
     Friend WithEvents btnOkay As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Label7 As System.Windows.Forms.Label
-    Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents lblLoginHint As System.Windows.Forms.Label
+    Friend WithEvents lblNameHint As System.Windows.Forms.Label
+    Friend WithEvents lblEmailHint As System.Windows.Forms.Label
+    Friend WithEvents lblSerialHint As System.Windows.Forms.Label
     Friend WithEvents btnHelp As System.Windows.Forms.Button
     Friend WithEvents btnModify As System.Windows.Forms.Button
 End Class
