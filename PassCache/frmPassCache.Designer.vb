@@ -21,52 +21,52 @@ Partial Class frmPassCache
 	
 	Friend WithEvents lbRecords As System.Windows.Forms.ListBox
 	Friend WithEvents txtTarget As System.Windows.Forms.TextBox
-	Friend WithEvents Label1 As System.Windows.Forms.Label
-	Friend WithEvents Label2 As System.Windows.Forms.Label
+	Friend WithEvents lblTarget As System.Windows.Forms.Label
+	Friend WithEvents lblLogin As System.Windows.Forms.Label
 	Friend WithEvents txtLogin As System.Windows.Forms.TextBox
-	Friend WithEvents Label3 As System.Windows.Forms.Label
+	Friend WithEvents lblPassword As System.Windows.Forms.Label
 	Friend WithEvents txtPassword As System.Windows.Forms.TextBox
-	Friend WithEvents Label4 As System.Windows.Forms.Label
+	Friend WithEvents lblUserName As System.Windows.Forms.Label
 	Friend WithEvents txtUserName As System.Windows.Forms.TextBox
-	Friend WithEvents Label5 As System.Windows.Forms.Label
+	Friend WithEvents lblEmail As System.Windows.Forms.Label
 	Friend WithEvents txtEmail As System.Windows.Forms.TextBox
-	Friend WithEvents Label6 As System.Windows.Forms.Label
+	Friend WithEvents lblWebSite As System.Windows.Forms.Label
 	Friend WithEvents txtWebSite As System.Windows.Forms.TextBox
-	Friend WithEvents Label7 As System.Windows.Forms.Label
+	Friend WithEvents lblFtpSite As System.Windows.Forms.Label
 	Friend WithEvents txtFtpSite As System.Windows.Forms.TextBox
-	Friend WithEvents Label8 As System.Windows.Forms.Label
+	Friend WithEvents lblNotes As System.Windows.Forms.Label
 	Friend WithEvents txtNotes As System.Windows.Forms.TextBox
-	Friend WithEvents Panel1 As System.Windows.Forms.Panel
-	Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
-	Friend WithEvents Panel2 As System.Windows.Forms.Panel
+	Friend WithEvents pnlListRecords As System.Windows.Forms.Panel
+	Friend WithEvents splRecords As System.Windows.Forms.Splitter
+	Friend WithEvents pnlEditRecord As System.Windows.Forms.Panel
 	Friend WithEvents btnNew As System.Windows.Forms.Button
 	Friend WithEvents btnSave As System.Windows.Forms.Button
 	Friend WithEvents btnDelete As System.Windows.Forms.Button
 	Friend WithEvents btnCancel As System.Windows.Forms.Button
-	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents mnuMain As System.Windows.Forms.MainMenu
 	Friend WithEvents mnuMainFile As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainEdit As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainEditCat As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainHelp As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuHelpAboutPassCache As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuHelpAboutBrarimex As System.Windows.Forms.MenuItem
-	Friend WithEvents Label9 As System.Windows.Forms.Label
+	Friend WithEvents lblCategory As System.Windows.Forms.Label
 	Friend WithEvents cmbCategory As System.Windows.Forms.ComboBox
 	Friend WithEvents mnuMainEditUsers As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuMainFileSep As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainFileExit As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuMainView As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuShowPassword As System.Windows.Forms.MenuItem
 	Friend WithEvents txtAnswer As System.Windows.Forms.TextBox
-	Friend WithEvents Label10 As System.Windows.Forms.Label
+	Friend WithEvents lblAnswer As System.Windows.Forms.Label
 	Friend WithEvents mnuMainTools As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuToolsCustomize As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainFileExport As System.Windows.Forms.MenuItem
 	Friend WithEvents hpPassCacheEdit As System.Windows.Forms.HelpProvider
 	Friend WithEvents mnuHelpPcHelp As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuMainHelpSep As System.Windows.Forms.MenuItem
 	Friend WithEvents btnClose As System.Windows.Forms.Button
-	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuMainEditSep As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuMainEditFind As System.Windows.Forms.MenuItem
 	Friend WithEvents btnAutoGen As System.Windows.Forms.Button
 	Friend WithEvents ttPassCache As System.Windows.Forms.ToolTip
@@ -83,50 +83,50 @@ Partial Class frmPassCache
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
         Me.lbRecords = New System.Windows.Forms.ListBox
         Me.txtTarget = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblTarget = New System.Windows.Forms.Label
+        Me.lblLogin = New System.Windows.Forms.Label
         Me.txtLogin = New System.Windows.Forms.TextBox
-        Me.Label3 = New System.Windows.Forms.Label
+        Me.lblPassword = New System.Windows.Forms.Label
         Me.txtPassword = New System.Windows.Forms.TextBox
-        Me.Label4 = New System.Windows.Forms.Label
+        Me.lblUserName = New System.Windows.Forms.Label
         Me.txtUserName = New System.Windows.Forms.TextBox
-        Me.Label5 = New System.Windows.Forms.Label
+        Me.lblEmail = New System.Windows.Forms.Label
         Me.txtEmail = New System.Windows.Forms.TextBox
-        Me.Label6 = New System.Windows.Forms.Label
+        Me.lblWebSite = New System.Windows.Forms.Label
         Me.txtWebSite = New System.Windows.Forms.TextBox
-        Me.Label7 = New System.Windows.Forms.Label
+        Me.lblFtpSite = New System.Windows.Forms.Label
         Me.txtFtpSite = New System.Windows.Forms.TextBox
-        Me.Label8 = New System.Windows.Forms.Label
+        Me.lblNotes = New System.Windows.Forms.Label
         Me.txtNotes = New System.Windows.Forms.TextBox
-        Me.Panel1 = New System.Windows.Forms.Panel
-        Me.Splitter1 = New System.Windows.Forms.Splitter
-        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.pnlListRecords = New System.Windows.Forms.Panel
+        Me.splRecords = New System.Windows.Forms.Splitter
+        Me.pnlEditRecord = New System.Windows.Forms.Panel
         Me.btnAutoGen = New System.Windows.Forms.Button
         Me.txtAnswer = New System.Windows.Forms.TextBox
-        Me.Label10 = New System.Windows.Forms.Label
+        Me.lblAnswer = New System.Windows.Forms.Label
         Me.cmbCategory = New System.Windows.Forms.ComboBox
-        Me.Label9 = New System.Windows.Forms.Label
+        Me.lblCategory = New System.Windows.Forms.Label
         Me.btnCancel = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
         Me.btnSave = New System.Windows.Forms.Button
         Me.btnNew = New System.Windows.Forms.Button
-        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.mnuMain = New System.Windows.Forms.MainMenu
         Me.mnuMainFile = New System.Windows.Forms.MenuItem
         Me.mnuMainFileExport = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuMainFileSep = New System.Windows.Forms.MenuItem
         Me.mnuMainFileExit = New System.Windows.Forms.MenuItem
         Me.mnuMainEdit = New System.Windows.Forms.MenuItem
         Me.mnuMainEditCat = New System.Windows.Forms.MenuItem
         Me.mnuMainEditUsers = New System.Windows.Forms.MenuItem
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.mnuMainEditSep = New System.Windows.Forms.MenuItem
         Me.mnuMainEditFind = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuMainView = New System.Windows.Forms.MenuItem
         Me.mnuShowPassword = New System.Windows.Forms.MenuItem
         Me.mnuMainTools = New System.Windows.Forms.MenuItem
         Me.mnuToolsCustomize = New System.Windows.Forms.MenuItem
         Me.mnuMainHelp = New System.Windows.Forms.MenuItem
         Me.mnuHelpPcHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.mnuMainHelpSep = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutPassCache = New System.Windows.Forms.MenuItem
         Me.mnuHelpAboutBrarimex = New System.Windows.Forms.MenuItem
         Me.hpPassCacheEdit = New System.Windows.Forms.HelpProvider
@@ -136,8 +136,8 @@ Partial Class frmPassCache
         CType(Me.pnlBarLeft, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.Panel1.SuspendLayout()
-        Me.Panel2.SuspendLayout()
+        Me.pnlListRecords.SuspendLayout()
+        Me.pnlEditRecord.SuspendLayout()
         Me.SuspendLayout()
         '
         'pnlBar
@@ -183,23 +183,23 @@ Partial Class frmPassCache
         Me.txtTarget.TabIndex = 0
         Me.txtTarget.Text = "TextBox1"
         '
-        'Label1
+        'lblTarget
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(8, 8)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(64, 23)
-        Me.Label1.TabIndex = 6
-        Me.Label1.Text = "Description:"
+        Me.lblTarget.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblTarget.Location = New System.Drawing.Point(8, 8)
+        Me.lblTarget.Name = "lblTarget"
+        Me.lblTarget.Size = New System.Drawing.Size(64, 23)
+        Me.lblTarget.TabIndex = 6
+        Me.lblTarget.Text = "Description:"
         '
-        'Label2
+        'lblLogin
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(8, 56)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(64, 23)
-        Me.Label2.TabIndex = 8
-        Me.Label2.Text = "Log In:"
+        Me.lblLogin.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblLogin.Location = New System.Drawing.Point(8, 56)
+        Me.lblLogin.Name = "lblLogin"
+        Me.lblLogin.Size = New System.Drawing.Size(64, 23)
+        Me.lblLogin.TabIndex = 8
+        Me.lblLogin.Text = "Log In:"
         '
         'txtLogin
         '
@@ -209,14 +209,14 @@ Partial Class frmPassCache
         Me.txtLogin.TabIndex = 2
         Me.txtLogin.Text = "TextBox1"
         '
-        'Label3
+        'lblPassword
         '
-        Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label3.Location = New System.Drawing.Point(8, 80)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(64, 23)
-        Me.Label3.TabIndex = 10
-        Me.Label3.Text = "Password:"
+        Me.lblPassword.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblPassword.Location = New System.Drawing.Point(8, 80)
+        Me.lblPassword.Name = "lblPassword"
+        Me.lblPassword.Size = New System.Drawing.Size(64, 23)
+        Me.lblPassword.TabIndex = 10
+        Me.lblPassword.Text = "Password:"
         '
         'txtPassword
         '
@@ -226,14 +226,14 @@ Partial Class frmPassCache
         Me.txtPassword.TabIndex = 3
         Me.txtPassword.Text = "TextBox1"
         '
-        'Label4
+        'lblUserName
         '
-        Me.Label4.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label4.Location = New System.Drawing.Point(8, 128)
-        Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(64, 23)
-        Me.Label4.TabIndex = 12
-        Me.Label4.Text = "User Name:"
+        Me.lblUserName.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblUserName.Location = New System.Drawing.Point(8, 128)
+        Me.lblUserName.Name = "lblUserName"
+        Me.lblUserName.Size = New System.Drawing.Size(64, 23)
+        Me.lblUserName.TabIndex = 12
+        Me.lblUserName.Text = "User Name:"
         '
         'txtUserName
         '
@@ -243,14 +243,14 @@ Partial Class frmPassCache
         Me.txtUserName.TabIndex = 5
         Me.txtUserName.Text = "TextBox1"
         '
-        'Label5
+        'lblEmail
         '
-        Me.Label5.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label5.Location = New System.Drawing.Point(8, 152)
-        Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(64, 23)
-        Me.Label5.TabIndex = 14
-        Me.Label5.Text = "Email:"
+        Me.lblEmail.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblEmail.Location = New System.Drawing.Point(8, 152)
+        Me.lblEmail.Name = "lblEmail"
+        Me.lblEmail.Size = New System.Drawing.Size(64, 23)
+        Me.lblEmail.TabIndex = 14
+        Me.lblEmail.Text = "Email:"
         '
         'txtEmail
         '
@@ -260,14 +260,14 @@ Partial Class frmPassCache
         Me.txtEmail.TabIndex = 6
         Me.txtEmail.Text = "TextBox1"
         '
-        'Label6
+        'lblWebSite
         '
-        Me.Label6.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label6.Location = New System.Drawing.Point(8, 176)
-        Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(64, 23)
-        Me.Label6.TabIndex = 16
-        Me.Label6.Text = "Web Site:"
+        Me.lblWebSite.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblWebSite.Location = New System.Drawing.Point(8, 176)
+        Me.lblWebSite.Name = "lblWebSite"
+        Me.lblWebSite.Size = New System.Drawing.Size(64, 23)
+        Me.lblWebSite.TabIndex = 16
+        Me.lblWebSite.Text = "Web Site:"
         '
         'txtWebSite
         '
@@ -277,14 +277,14 @@ Partial Class frmPassCache
         Me.txtWebSite.TabIndex = 7
         Me.txtWebSite.Text = "TextBox1"
         '
-        'Label7
+        'lblFtpSite
         '
-        Me.Label7.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label7.Location = New System.Drawing.Point(8, 200)
-        Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(64, 23)
-        Me.Label7.TabIndex = 18
-        Me.Label7.Text = "FTP Site:"
+        Me.lblFtpSite.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblFtpSite.Location = New System.Drawing.Point(8, 200)
+        Me.lblFtpSite.Name = "lblFtpSite"
+        Me.lblFtpSite.Size = New System.Drawing.Size(64, 23)
+        Me.lblFtpSite.TabIndex = 18
+        Me.lblFtpSite.Text = "FTP Site:"
         '
         'txtFtpSite
         '
@@ -294,14 +294,14 @@ Partial Class frmPassCache
         Me.txtFtpSite.TabIndex = 8
         Me.txtFtpSite.Text = "TextBox1"
         '
-        'Label8
+        'lblNotes
         '
-        Me.Label8.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label8.Location = New System.Drawing.Point(8, 224)
-        Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(56, 23)
-        Me.Label8.TabIndex = 20
-        Me.Label8.Text = "Notes:"
+        Me.lblNotes.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblNotes.Location = New System.Drawing.Point(8, 224)
+        Me.lblNotes.Name = "lblNotes"
+        Me.lblNotes.Size = New System.Drawing.Size(56, 23)
+        Me.lblNotes.TabIndex = 20
+        Me.lblNotes.Text = "Notes:"
         '
         'txtNotes
         '
@@ -312,58 +312,58 @@ Partial Class frmPassCache
         Me.txtNotes.TabIndex = 9
         Me.txtNotes.Text = "TextBox1"
         '
-        'Panel1
+        'pnlListRecords
         '
-        Me.Panel1.Controls.Add(Me.lbRecords)
-        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
-        Me.Panel1.DockPadding.All = 2
-        Me.Panel1.Location = New System.Drawing.Point(0, 0)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(224, 375)
-        Me.Panel1.TabIndex = 21
+        Me.pnlListRecords.Controls.Add(Me.lbRecords)
+        Me.pnlListRecords.Dock = System.Windows.Forms.DockStyle.Left
+        Me.pnlListRecords.DockPadding.All = 2
+        Me.pnlListRecords.Location = New System.Drawing.Point(0, 0)
+        Me.pnlListRecords.Name = "pnlListRecords"
+        Me.pnlListRecords.Size = New System.Drawing.Size(224, 375)
+        Me.pnlListRecords.TabIndex = 21
         '
-        'Splitter1
+        'splRecords
         '
-        Me.Splitter1.Location = New System.Drawing.Point(224, 0)
-        Me.Splitter1.Name = "Splitter1"
-        Me.Splitter1.Size = New System.Drawing.Size(8, 375)
-        Me.Splitter1.TabIndex = 22
-        Me.Splitter1.TabStop = False
+        Me.splRecords.Location = New System.Drawing.Point(224, 0)
+        Me.splRecords.Name = "splRecords"
+        Me.splRecords.Size = New System.Drawing.Size(8, 375)
+        Me.splRecords.TabIndex = 22
+        Me.splRecords.TabStop = False
         '
-        'Panel2
+        'pnlEditRecord
         '
-        Me.Panel2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel2.Controls.Add(Me.btnClose)
-        Me.Panel2.Controls.Add(Me.btnAutoGen)
-        Me.Panel2.Controls.Add(Me.txtAnswer)
-        Me.Panel2.Controls.Add(Me.Label10)
-        Me.Panel2.Controls.Add(Me.cmbCategory)
-        Me.Panel2.Controls.Add(Me.Label9)
-        Me.Panel2.Controls.Add(Me.btnCancel)
-        Me.Panel2.Controls.Add(Me.btnDelete)
-        Me.Panel2.Controls.Add(Me.btnSave)
-        Me.Panel2.Controls.Add(Me.btnNew)
-        Me.Panel2.Controls.Add(Me.Label1)
-        Me.Panel2.Controls.Add(Me.Label2)
-        Me.Panel2.Controls.Add(Me.txtLogin)
-        Me.Panel2.Controls.Add(Me.txtUserName)
-        Me.Panel2.Controls.Add(Me.Label4)
-        Me.Panel2.Controls.Add(Me.Label5)
-        Me.Panel2.Controls.Add(Me.txtEmail)
-        Me.Panel2.Controls.Add(Me.Label7)
-        Me.Panel2.Controls.Add(Me.txtFtpSite)
-        Me.Panel2.Controls.Add(Me.Label3)
-        Me.Panel2.Controls.Add(Me.Label6)
-        Me.Panel2.Controls.Add(Me.txtWebSite)
-        Me.Panel2.Controls.Add(Me.Label8)
-        Me.Panel2.Controls.Add(Me.txtNotes)
-        Me.Panel2.Controls.Add(Me.txtPassword)
-        Me.Panel2.Controls.Add(Me.txtTarget)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel2.Location = New System.Drawing.Point(232, 0)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(424, 375)
-        Me.Panel2.TabIndex = 0
+        Me.pnlEditRecord.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlEditRecord.Controls.Add(Me.btnClose)
+        Me.pnlEditRecord.Controls.Add(Me.btnAutoGen)
+        Me.pnlEditRecord.Controls.Add(Me.txtAnswer)
+        Me.pnlEditRecord.Controls.Add(Me.lblAnswer)
+        Me.pnlEditRecord.Controls.Add(Me.cmbCategory)
+        Me.pnlEditRecord.Controls.Add(Me.lblCategory)
+        Me.pnlEditRecord.Controls.Add(Me.btnCancel)
+        Me.pnlEditRecord.Controls.Add(Me.btnDelete)
+        Me.pnlEditRecord.Controls.Add(Me.btnSave)
+        Me.pnlEditRecord.Controls.Add(Me.btnNew)
+        Me.pnlEditRecord.Controls.Add(Me.lblTarget)
+        Me.pnlEditRecord.Controls.Add(Me.lblLogin)
+        Me.pnlEditRecord.Controls.Add(Me.txtLogin)
+        Me.pnlEditRecord.Controls.Add(Me.txtUserName)
+        Me.pnlEditRecord.Controls.Add(Me.lblUserName)
+        Me.pnlEditRecord.Controls.Add(Me.lblEmail)
+        Me.pnlEditRecord.Controls.Add(Me.txtEmail)
+        Me.pnlEditRecord.Controls.Add(Me.lblFtpSite)
+        Me.pnlEditRecord.Controls.Add(Me.txtFtpSite)
+        Me.pnlEditRecord.Controls.Add(Me.lblPassword)
+        Me.pnlEditRecord.Controls.Add(Me.lblWebSite)
+        Me.pnlEditRecord.Controls.Add(Me.txtWebSite)
+        Me.pnlEditRecord.Controls.Add(Me.lblNotes)
+        Me.pnlEditRecord.Controls.Add(Me.txtNotes)
+        Me.pnlEditRecord.Controls.Add(Me.txtPassword)
+        Me.pnlEditRecord.Controls.Add(Me.txtTarget)
+        Me.pnlEditRecord.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlEditRecord.Location = New System.Drawing.Point(232, 0)
+        Me.pnlEditRecord.Name = "pnlEditRecord"
+        Me.pnlEditRecord.Size = New System.Drawing.Size(424, 375)
+        Me.pnlEditRecord.TabIndex = 0
         '
         'btnAutoGen
         '
@@ -383,14 +383,14 @@ Partial Class frmPassCache
         Me.txtAnswer.TabIndex = 4
         Me.txtAnswer.Text = "TextBox1"
         '
-        'Label10
+        'lblAnswer
         '
-        Me.Label10.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label10.Location = New System.Drawing.Point(8, 104)
-        Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(64, 23)
-        Me.Label10.TabIndex = 28
-        Me.Label10.Text = "Answer:"
+        Me.lblAnswer.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblAnswer.Location = New System.Drawing.Point(8, 104)
+        Me.lblAnswer.Name = "lblAnswer"
+        Me.lblAnswer.Size = New System.Drawing.Size(64, 23)
+        Me.lblAnswer.TabIndex = 28
+        Me.lblAnswer.Text = "Answer:"
         '
         'cmbCategory
         '
@@ -400,14 +400,14 @@ Partial Class frmPassCache
         Me.cmbCategory.TabIndex = 1
         Me.cmbCategory.Text = "ComboBox1"
         '
-        'Label9
+        'lblCategory
         '
-        Me.Label9.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label9.Location = New System.Drawing.Point(8, 32)
-        Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(64, 23)
-        Me.Label9.TabIndex = 26
-        Me.Label9.Text = "Category:"
+        Me.lblCategory.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblCategory.Location = New System.Drawing.Point(8, 32)
+        Me.lblCategory.Name = "lblCategory"
+        Me.lblCategory.Size = New System.Drawing.Size(64, 23)
+        Me.lblCategory.TabIndex = 26
+        Me.lblCategory.Text = "Category:"
         '
         'btnCancel
         '
@@ -445,14 +445,14 @@ Partial Class frmPassCache
         Me.btnNew.Text = "New"
         Me.ttPassCache.SetToolTip(Me.btnNew, "Create a new Pass Cache Record.")
         '
-        'MainMenu1
+        'mnuMain
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainFile, Me.mnuMainEdit, Me.MenuItem2, Me.mnuMainTools, Me.mnuMainHelp})
+        Me.mnuMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainFile, Me.mnuMainEdit, Me.mnuMainView, Me.mnuMainTools, Me.mnuMainHelp})
         '
         'mnuMainFile
         '
         Me.mnuMainFile.Index = 0
-        Me.mnuMainFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainFileImport, Me.mnuMainFileExport, Me.MenuItem1, Me.mnuMainFileExit})
+        Me.mnuMainFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainFileImport, Me.mnuMainFileExport, Me.mnuMainFileSep, Me.mnuMainFileExit})
         Me.mnuMainFile.Text = "File"
         '
         'mnuMainFileExport
@@ -460,10 +460,10 @@ Partial Class frmPassCache
         Me.mnuMainFileExport.Index = 1
         Me.mnuMainFileExport.Text = "Export..."
         '
-        'MenuItem1
+        'mnuMainFileSep
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.Text = "-"
+        Me.mnuMainFileSep.Index = 2
+        Me.mnuMainFileSep.Text = "-"
         '
         'mnuMainFileExit
         '
@@ -473,7 +473,7 @@ Partial Class frmPassCache
         'mnuMainEdit
         '
         Me.mnuMainEdit.Index = 1
-        Me.mnuMainEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainEditCat, Me.mnuMainEditUsers, Me.MenuItem3, Me.mnuMainEditFind})
+        Me.mnuMainEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuMainEditCat, Me.mnuMainEditUsers, Me.mnuMainEditSep, Me.mnuMainEditFind})
         Me.mnuMainEdit.Text = "Edit"
         '
         'mnuMainEditCat
@@ -486,21 +486,21 @@ Partial Class frmPassCache
         Me.mnuMainEditUsers.Index = 1
         Me.mnuMainEditUsers.Text = "Users..."
         '
-        'MenuItem3
+        'mnuMainEditSep
         '
-        Me.MenuItem3.Index = 2
-        Me.MenuItem3.Text = "-"
+        Me.mnuMainEditSep.Index = 2
+        Me.mnuMainEditSep.Text = "-"
         '
         'mnuMainEditFind
         '
         Me.mnuMainEditFind.Index = 3
         Me.mnuMainEditFind.Text = "Find..."
         '
-        'MenuItem2
+        'mnuMainView
         '
-        Me.MenuItem2.Index = 2
-        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuShowPassword})
-        Me.MenuItem2.Text = "View"
+        Me.mnuMainView.Index = 2
+        Me.mnuMainView.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuShowPassword})
+        Me.mnuMainView.Text = "View"
         '
         'mnuShowPassword
         '
@@ -522,7 +522,7 @@ Partial Class frmPassCache
         'mnuMainHelp
         '
         Me.mnuMainHelp.Index = 4
-        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpPcHelp, Me.MenuItem6, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
+        Me.mnuMainHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpPcHelp, Me.mnuMainHelpSep, Me.mnuHelpAboutPassCache, Me.mnuHelpAboutBrarimex})
         Me.mnuMainHelp.Text = "Help"
         '
         'mnuHelpPcHelp
@@ -530,10 +530,10 @@ Partial Class frmPassCache
         Me.mnuHelpPcHelp.Index = 0
         Me.mnuHelpPcHelp.Text = "Pass Cache Help..."
         '
-        'MenuItem6
+        'mnuMainHelpSep
         '
-        Me.MenuItem6.Index = 1
-        Me.MenuItem6.Text = "-"
+        Me.mnuMainHelpSep.Index = 1
+        Me.mnuMainHelpSep.Text = "-"
         '
         'mnuHelpAboutPassCache
         '
@@ -563,20 +563,20 @@ Partial Class frmPassCache
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(656, 397)
-        Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.Splitter1)
-        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.pnlEditRecord)
+        Me.Controls.Add(Me.splRecords)
+        Me.Controls.Add(Me.pnlListRecords)
         Me.Controls.Add(Me.pnlBar)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Menu = Me.MainMenu1
+        Me.Menu = Me.mnuMain
         Me.Name = "frmPassCache"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "frmPassCache"
         CType(Me.pnlBarLeft, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.Panel1.ResumeLayout(False)
-        Me.Panel2.ResumeLayout(False)
+        Me.pnlListRecords.ResumeLayout(False)
+        Me.pnlEditRecord.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
