@@ -20,21 +20,21 @@ Partial Class frmPassCacheQuick
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
-    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents mnuMain As System.Windows.Forms.MainMenu
     Friend WithEvents pcqContextMenu As System.Windows.Forms.ContextMenu
     Friend WithEvents pnlQuick As System.Windows.Forms.Panel
     Friend WithEvents siteListBox As System.Windows.Forms.ListBox
-    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuQuickFileSep As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConSepRecord As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConSepEdit As System.Windows.Forms.MenuItem
     Friend WithEvents ntfyIconPassCache As System.Windows.Forms.NotifyIcon
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuQuickHelpSep As System.Windows.Forms.MenuItem
     Friend WithEvents cmNotify As System.Windows.Forms.ContextMenu
     Friend WithEvents mnuShowPc As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExitPc As System.Windows.Forms.MenuItem
     Friend WithEvents mnuPcHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOpenSite As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConSepRefresh As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickFile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickNew As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickExit As System.Windows.Forms.MenuItem
@@ -55,49 +55,49 @@ Partial Class frmPassCacheQuick
     Friend WithEvents mnuConEditUser As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConHelp As System.Windows.Forms.MenuItem
     Friend WithEvents mnuQuickRefresh As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConSepFind As System.Windows.Forms.MenuItem
     Friend WithEvents mnuConRefresh As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBrarimexAbout As System.Windows.Forms.MenuItem
     Friend WithEvents mnuContextItemFind As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem22 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuQuickEditSep As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuConSepCopy As System.Windows.Forms.MenuItem
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmPassCacheQuick))
-        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.mnuMain = New System.Windows.Forms.MainMenu
         Me.mnuQuickFile = New System.Windows.Forms.MenuItem
         Me.mnuQuickNew = New System.Windows.Forms.MenuItem
-        Me.MenuItem18 = New System.Windows.Forms.MenuItem
+        Me.mnuQuickFileSep = New System.Windows.Forms.MenuItem
         Me.mnuQuickExit = New System.Windows.Forms.MenuItem
         Me.mnuQuickEdit = New System.Windows.Forms.MenuItem
         Me.mnuQuickEditRecs = New System.Windows.Forms.MenuItem
         Me.mnuQuickEditCategories = New System.Windows.Forms.MenuItem
         Me.mnuQuickEditUsers = New System.Windows.Forms.MenuItem
-        Me.MenuItem22 = New System.Windows.Forms.MenuItem
+        Me.mnuQuickEditSep = New System.Windows.Forms.MenuItem
         Me.mnuQuickFind = New System.Windows.Forms.MenuItem
         Me.mnuQuickView = New System.Windows.Forms.MenuItem
         Me.mnuQuickShowUserId = New System.Windows.Forms.MenuItem
         Me.mnuQuickRefresh = New System.Windows.Forms.MenuItem
         Me.mnuQuickHelp = New System.Windows.Forms.MenuItem
         Me.mnuPcHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.mnuQuickHelpSep = New System.Windows.Forms.MenuItem
         Me.mnuQuickAbout = New System.Windows.Forms.MenuItem
         Me.mnuBrarimexAbout = New System.Windows.Forms.MenuItem
         Me.pcqContextMenu = New System.Windows.Forms.ContextMenu
         Me.mnuOpenSite = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mnuConSepCopy = New System.Windows.Forms.MenuItem
         Me.mnuConCopyUserId = New System.Windows.Forms.MenuItem
         Me.mnuConCopyPassword = New System.Windows.Forms.MenuItem
-        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.mnuConSepRecord = New System.Windows.Forms.MenuItem
         Me.mnuConEditRecord = New System.Windows.Forms.MenuItem
         Me.mnuConAddNew = New System.Windows.Forms.MenuItem
-        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.mnuConSepEdit = New System.Windows.Forms.MenuItem
         Me.mnuConEditCategories = New System.Windows.Forms.MenuItem
         Me.mnuConEditUser = New System.Windows.Forms.MenuItem
         Me.mnuConHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.mnuConSepFind = New System.Windows.Forms.MenuItem
         Me.mnuContextItemFind = New System.Windows.Forms.MenuItem
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.mnuConSepRefresh = New System.Windows.Forms.MenuItem
         Me.mnuConRefresh = New System.Windows.Forms.MenuItem
         Me.pnlQuick = New System.Windows.Forms.Panel
         Me.siteListBox = New System.Windows.Forms.ListBox
@@ -108,14 +108,14 @@ Partial Class frmPassCacheQuick
         Me.pnlQuick.SuspendLayout()
         Me.SuspendLayout()
         '
-        'MainMenu1
+        'mnuMain
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickFile, Me.mnuQuickEdit, Me.mnuQuickView, Me.mnuQuickHelp})
+        Me.mnuMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickFile, Me.mnuQuickEdit, Me.mnuQuickView, Me.mnuQuickHelp})
         '
         'mnuQuickFile
         '
         Me.mnuQuickFile.Index = 0
-        Me.mnuQuickFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickNew, Me.MenuItem18, Me.mnuQuickExit})
+        Me.mnuQuickFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickNew, Me.mnuQuickFileSep, Me.mnuQuickExit})
         Me.mnuQuickFile.Text = "&File"
         '
         'mnuQuickNew
@@ -123,10 +123,10 @@ Partial Class frmPassCacheQuick
         Me.mnuQuickNew.Index = 0
         Me.mnuQuickNew.Text = "New..."
         '
-        'MenuItem18
+        'mnuQuickFileSep
         '
-        Me.MenuItem18.Index = 1
-        Me.MenuItem18.Text = "-"
+        Me.mnuQuickFileSep.Index = 1
+        Me.mnuQuickFileSep.Text = "-"
         '
         'mnuQuickExit
         '
@@ -136,7 +136,7 @@ Partial Class frmPassCacheQuick
         'mnuQuickEdit
         '
         Me.mnuQuickEdit.Index = 1
-        Me.mnuQuickEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickEditRecs, Me.mnuQuickEditCategories, Me.mnuQuickEditUsers, Me.MenuItem22, Me.mnuQuickFind})
+        Me.mnuQuickEdit.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuQuickEditRecs, Me.mnuQuickEditCategories, Me.mnuQuickEditUsers, Me.mnuQuickEditSep, Me.mnuQuickFind})
         Me.mnuQuickEdit.Text = "&Edit"
         '
         'mnuQuickEditRecs
@@ -154,10 +154,10 @@ Partial Class frmPassCacheQuick
         Me.mnuQuickEditUsers.Index = 2
         Me.mnuQuickEditUsers.Text = "Edit Users..."
         '
-        'MenuItem22
+        'mnuQuickEditSep
         '
-        Me.MenuItem22.Index = 3
-        Me.MenuItem22.Text = "-"
+        Me.mnuQuickEditSep.Index = 3
+        Me.mnuQuickEditSep.Text = "-"
         '
         'mnuQuickFind
         '
@@ -184,7 +184,7 @@ Partial Class frmPassCacheQuick
         'mnuQuickHelp
         '
         Me.mnuQuickHelp.Index = 3
-        Me.mnuQuickHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuPcHelp, Me.MenuItem2, Me.mnuQuickAbout, Me.mnuBrarimexAbout})
+        Me.mnuQuickHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuPcHelp, Me.mnuQuickHelpSep, Me.mnuQuickAbout, Me.mnuBrarimexAbout})
         Me.mnuQuickHelp.Text = "&Help"
         '
         'mnuPcHelp
@@ -193,10 +193,10 @@ Partial Class frmPassCacheQuick
         Me.mnuPcHelp.Shortcut = System.Windows.Forms.Shortcut.F1
         Me.mnuPcHelp.Text = "Pass Cache Help..."
         '
-        'MenuItem2
+        'mnuQuickHelpSep
         '
-        Me.MenuItem2.Index = 1
-        Me.MenuItem2.Text = "-"
+        Me.mnuQuickHelpSep.Index = 1
+        Me.mnuQuickHelpSep.Text = "-"
         '
         'mnuQuickAbout
         '
@@ -210,17 +210,17 @@ Partial Class frmPassCacheQuick
         '
         'pcqContextMenu
         '
-        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.MenuItem1, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.MenuItem7, Me.mnuConEditRecord, Me.mnuConAddNew, Me.MenuItem8, Me.mnuConEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.MenuItem4, Me.mnuContextItemFind, Me.MenuItem3, Me.mnuConRefresh})
+        Me.pcqContextMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuOpenSite, Me.mnuConSepCopy, Me.mnuConCopyUserId, Me.mnuConCopyPassword, Me.mnuConSepRecord, Me.mnuConEditRecord, Me.mnuConAddNew, Me.mnuConSepEdit, Me.mnuConEditCategories, Me.mnuConEditUser, Me.mnuConHelp, Me.mnuConSepFind, Me.mnuContextItemFind, Me.mnuConSepRefresh, Me.mnuConRefresh})
         '
         'mnuOpenSite
         '
         Me.mnuOpenSite.Index = 0
         Me.mnuOpenSite.Text = "Open Site..."
         '
-        'MenuItem1
+        'mnuConSepCopy
         '
-        Me.MenuItem1.Index = 1
-        Me.MenuItem1.Text = "-"
+        Me.mnuConSepCopy.Index = 1
+        Me.mnuConSepCopy.Text = "-"
         '
         'mnuConCopyUserId
         '
@@ -232,10 +232,10 @@ Partial Class frmPassCacheQuick
         Me.mnuConCopyPassword.Index = 3
         Me.mnuConCopyPassword.Text = "Copy Password"
         '
-        'MenuItem7
+        'mnuConSepRecord
         '
-        Me.MenuItem7.Index = 4
-        Me.MenuItem7.Text = "-"
+        Me.mnuConSepRecord.Index = 4
+        Me.mnuConSepRecord.Text = "-"
         '
         'mnuConEditRecord
         '
@@ -247,10 +247,10 @@ Partial Class frmPassCacheQuick
         Me.mnuConAddNew.Index = 6
         Me.mnuConAddNew.Text = "Add New..."
         '
-        'MenuItem8
+        'mnuConSepEdit
         '
-        Me.MenuItem8.Index = 7
-        Me.MenuItem8.Text = "-"
+        Me.mnuConSepEdit.Index = 7
+        Me.mnuConSepEdit.Text = "-"
         '
         'mnuConEditCategories
         '
@@ -267,20 +267,20 @@ Partial Class frmPassCacheQuick
         Me.mnuConHelp.Index = 10
         Me.mnuConHelp.Text = "Help..."
         '
-        'MenuItem4
+        'mnuConSepFind
         '
-        Me.MenuItem4.Index = 11
-        Me.MenuItem4.Text = "-"
+        Me.mnuConSepFind.Index = 11
+        Me.mnuConSepFind.Text = "-"
         '
         'mnuContextItemFind
         '
         Me.mnuContextItemFind.Index = 12
         Me.mnuContextItemFind.Text = "Find..."
         '
-        'MenuItem3
+        'mnuConSepRefresh
         '
-        Me.MenuItem3.Index = 13
-        Me.MenuItem3.Text = "-"
+        Me.mnuConSepRefresh.Index = 13
+        Me.mnuConSepRefresh.Text = "-"
         '
         'mnuConRefresh
         '
@@ -333,7 +333,7 @@ Partial Class frmPassCacheQuick
         Me.ClientSize = New System.Drawing.Size(292, 273)
         Me.Controls.Add(Me.pnlQuick)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Menu = Me.MainMenu1
+        Me.Menu = Me.mnuMain
         Me.Name = "frmPassCacheQuick"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Pass Cache"
