@@ -25,16 +25,16 @@ Partial Class frmUsers
     Friend WithEvents pnlBarToday As System.Windows.Forms.StatusBarPanel
     Friend WithEvents pnlBar As System.Windows.Forms.StatusBar
     Friend WithEvents lbUsers As System.Windows.Forms.ListBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents lblUserLogon As System.Windows.Forms.Label
+    Friend WithEvents lblUserId As System.Windows.Forms.Label
+    Friend WithEvents splUsers As System.Windows.Forms.Splitter
+    Friend WithEvents pnlEditUser As System.Windows.Forms.Panel
     Friend WithEvents btnNew As System.Windows.Forms.Button
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents pbBrarimex As System.Windows.Forms.PictureBox
+    Friend WithEvents lblUserFullName As System.Windows.Forms.Label
     Friend WithEvents txtUserLogon As System.Windows.Forms.TextBox
     Friend WithEvents txtUserId As System.Windows.Forms.TextBox
     Friend WithEvents txtUserFullName As System.Windows.Forms.TextBox
@@ -57,20 +57,20 @@ Partial Class frmUsers
         Me.pnlBarToday = New System.Windows.Forms.StatusBarPanel
         Me.lbUsers = New System.Windows.Forms.ListBox
         Me.txtUserLogon = New System.Windows.Forms.TextBox
-        Me.Label1 = New System.Windows.Forms.Label
-        Me.Label2 = New System.Windows.Forms.Label
+        Me.lblUserLogon = New System.Windows.Forms.Label
+        Me.lblUserId = New System.Windows.Forms.Label
         Me.txtUserId = New System.Windows.Forms.TextBox
         Me.pnlListUsers = New System.Windows.Forms.Panel
-        Me.Splitter1 = New System.Windows.Forms.Splitter
-        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.splUsers = New System.Windows.Forms.Splitter
+        Me.pnlEditUser = New System.Windows.Forms.Panel
         Me.btnChangePassword = New System.Windows.Forms.Button
         Me.lblConfPassword = New System.Windows.Forms.Label
         Me.txtConfirmPassword = New System.Windows.Forms.TextBox
         Me.lblSysPassword = New System.Windows.Forms.Label
         Me.txtUserPassword = New System.Windows.Forms.TextBox
-        Me.Label3 = New System.Windows.Forms.Label
+        Me.lblUserFullName = New System.Windows.Forms.Label
         Me.txtUserFullName = New System.Windows.Forms.TextBox
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.pbBrarimex = New System.Windows.Forms.PictureBox
         Me.btnCancel = New System.Windows.Forms.Button
         Me.btnDelete = New System.Windows.Forms.Button
         Me.btnSave = New System.Windows.Forms.Button
@@ -80,7 +80,7 @@ Partial Class frmUsers
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnlListUsers.SuspendLayout()
-        Me.Panel2.SuspendLayout()
+        Me.pnlEditUser.SuspendLayout()
         Me.SuspendLayout()
         '
         'pnlBar
@@ -126,23 +126,23 @@ Partial Class frmUsers
         Me.txtUserLogon.TabIndex = 0
         Me.txtUserLogon.Text = "TextBox1"
         '
-        'Label1
+        'lblUserLogon
         '
-        Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label1.Location = New System.Drawing.Point(8, 32)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(80, 23)
-        Me.Label1.TabIndex = 6
-        Me.Label1.Text = "Logon:"
+        Me.lblUserLogon.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblUserLogon.Location = New System.Drawing.Point(8, 32)
+        Me.lblUserLogon.Name = "lblUserLogon"
+        Me.lblUserLogon.Size = New System.Drawing.Size(80, 23)
+        Me.lblUserLogon.TabIndex = 6
+        Me.lblUserLogon.Text = "Logon:"
         '
-        'Label2
+        'lblUserId
         '
-        Me.Label2.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label2.Location = New System.Drawing.Point(8, 8)
-        Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(80, 23)
-        Me.Label2.TabIndex = 8
-        Me.Label2.Text = "User Id:"
+        Me.lblUserId.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblUserId.Location = New System.Drawing.Point(8, 8)
+        Me.lblUserId.Name = "lblUserId"
+        Me.lblUserId.Size = New System.Drawing.Size(80, 23)
+        Me.lblUserId.TabIndex = 8
+        Me.lblUserId.Text = "User Id:"
         '
         'txtUserId
         '
@@ -163,38 +163,38 @@ Partial Class frmUsers
         Me.pnlListUsers.Size = New System.Drawing.Size(144, 207)
         Me.pnlListUsers.TabIndex = 21
         '
-        'Splitter1
+        'splUsers
         '
-        Me.Splitter1.Location = New System.Drawing.Point(144, 0)
-        Me.Splitter1.Name = "Splitter1"
-        Me.Splitter1.Size = New System.Drawing.Size(3, 207)
-        Me.Splitter1.TabIndex = 22
-        Me.Splitter1.TabStop = False
+        Me.splUsers.Location = New System.Drawing.Point(144, 0)
+        Me.splUsers.Name = "splUsers"
+        Me.splUsers.Size = New System.Drawing.Size(3, 207)
+        Me.splUsers.TabIndex = 22
+        Me.splUsers.TabStop = False
         '
-        'Panel2
+        'pnlEditUser
         '
-        Me.Panel2.Controls.Add(Me.btnClose)
-        Me.Panel2.Controls.Add(Me.btnChangePassword)
-        Me.Panel2.Controls.Add(Me.lblConfPassword)
-        Me.Panel2.Controls.Add(Me.txtConfirmPassword)
-        Me.Panel2.Controls.Add(Me.lblSysPassword)
-        Me.Panel2.Controls.Add(Me.txtUserPassword)
-        Me.Panel2.Controls.Add(Me.Label3)
-        Me.Panel2.Controls.Add(Me.txtUserFullName)
-        Me.Panel2.Controls.Add(Me.PictureBox1)
-        Me.Panel2.Controls.Add(Me.btnCancel)
-        Me.Panel2.Controls.Add(Me.btnDelete)
-        Me.Panel2.Controls.Add(Me.btnSave)
-        Me.Panel2.Controls.Add(Me.btnNew)
-        Me.Panel2.Controls.Add(Me.Label1)
-        Me.Panel2.Controls.Add(Me.Label2)
-        Me.Panel2.Controls.Add(Me.txtUserId)
-        Me.Panel2.Controls.Add(Me.txtUserLogon)
-        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Panel2.Location = New System.Drawing.Point(147, 0)
-        Me.Panel2.Name = "Panel2"
-        Me.Panel2.Size = New System.Drawing.Size(453, 207)
-        Me.Panel2.TabIndex = 23
+        Me.pnlEditUser.Controls.Add(Me.btnClose)
+        Me.pnlEditUser.Controls.Add(Me.btnChangePassword)
+        Me.pnlEditUser.Controls.Add(Me.lblConfPassword)
+        Me.pnlEditUser.Controls.Add(Me.txtConfirmPassword)
+        Me.pnlEditUser.Controls.Add(Me.lblSysPassword)
+        Me.pnlEditUser.Controls.Add(Me.txtUserPassword)
+        Me.pnlEditUser.Controls.Add(Me.lblUserFullName)
+        Me.pnlEditUser.Controls.Add(Me.txtUserFullName)
+        Me.pnlEditUser.Controls.Add(Me.pbBrarimex)
+        Me.pnlEditUser.Controls.Add(Me.btnCancel)
+        Me.pnlEditUser.Controls.Add(Me.btnDelete)
+        Me.pnlEditUser.Controls.Add(Me.btnSave)
+        Me.pnlEditUser.Controls.Add(Me.btnNew)
+        Me.pnlEditUser.Controls.Add(Me.lblUserLogon)
+        Me.pnlEditUser.Controls.Add(Me.lblUserId)
+        Me.pnlEditUser.Controls.Add(Me.txtUserId)
+        Me.pnlEditUser.Controls.Add(Me.txtUserLogon)
+        Me.pnlEditUser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlEditUser.Location = New System.Drawing.Point(147, 0)
+        Me.pnlEditUser.Name = "pnlEditUser"
+        Me.pnlEditUser.Size = New System.Drawing.Size(453, 207)
+        Me.pnlEditUser.TabIndex = 23
         '
         'btnChangePassword
         '
@@ -245,14 +245,14 @@ Partial Class frmUsers
         Me.txtUserPassword.Text = "TextBox1"
         Me.txtUserPassword.Visible = False
         '
-        'Label3
+        'lblUserFullName
         '
-        Me.Label3.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Label3.Location = New System.Drawing.Point(8, 56)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(80, 23)
-        Me.Label3.TabIndex = 27
-        Me.Label3.Text = "Full Name:"
+        Me.lblUserFullName.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.lblUserFullName.Location = New System.Drawing.Point(8, 56)
+        Me.lblUserFullName.Name = "lblUserFullName"
+        Me.lblUserFullName.Size = New System.Drawing.Size(80, 23)
+        Me.lblUserFullName.TabIndex = 27
+        Me.lblUserFullName.Text = "Full Name:"
         '
         'txtUserFullName
         '
@@ -262,15 +262,15 @@ Partial Class frmUsers
         Me.txtUserFullName.TabIndex = 1
         Me.txtUserFullName.Text = "TextBox1"
         '
-        'PictureBox1
+        'pbBrarimex
         '
-        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
-        Me.PictureBox1.Location = New System.Drawing.Point(352, 328)
-        Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Size = New System.Drawing.Size(48, 40)
-        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
-        Me.PictureBox1.TabIndex = 25
-        Me.PictureBox1.TabStop = False
+        Me.pbBrarimex.Image = CType(resources.GetObject("pbBrarimex.Image"), System.Drawing.Image)
+        Me.pbBrarimex.Location = New System.Drawing.Point(352, 328)
+        Me.pbBrarimex.Name = "pbBrarimex"
+        Me.pbBrarimex.Size = New System.Drawing.Size(48, 40)
+        Me.pbBrarimex.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.pbBrarimex.TabIndex = 25
+        Me.pbBrarimex.TabStop = False
         '
         'btnCancel
         '
@@ -316,8 +316,8 @@ Partial Class frmUsers
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(600, 229)
-        Me.Controls.Add(Me.Panel2)
-        Me.Controls.Add(Me.Splitter1)
+        Me.Controls.Add(Me.pnlEditUser)
+        Me.Controls.Add(Me.splUsers)
         Me.Controls.Add(Me.pnlListUsers)
         Me.Controls.Add(Me.pnlBar)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -328,7 +328,7 @@ Partial Class frmUsers
         CType(Me.pnlBarUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pnlBarToday, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlListUsers.ResumeLayout(False)
-        Me.Panel2.ResumeLayout(False)
+        Me.pnlEditUser.ResumeLayout(False)
         Me.ResumeLayout(False)
 
     End Sub
