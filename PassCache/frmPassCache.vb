@@ -191,7 +191,7 @@ Public Class frmPassCache
         lbRecords.DataSource = mPcList
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.SelectedIndexChanged
+    Private Sub lbRecords_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.SelectedIndexChanged
         ' A record picked in the list is edited, so a pending new record is left.
         mNewRecord = False
         LoadScreenFields()
@@ -201,7 +201,7 @@ Public Class frmPassCache
     ''' The site text is passed to the shell, which opens it with the default handler for its
     ''' scheme. Any failure, including an empty or invalid address, shows the same error message.
     ''' </summary>
-    Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.DoubleClick
+    Private Sub lbRecords_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lbRecords.DoubleClick
         Dim browse As String
 
         If lbRecords.SelectedItem Is Nothing Then Exit Sub
